@@ -1,0 +1,7 @@
+''' <summary>
+''' En is 0 and therefore the default language value.
+''' </summary>
+Public Enum enumLanguage
+        En
+        Sv
+    End Enum

@@ -1,0 +1,8 @@
+Public Enum enumSLSStatusCode
+        Ok
+        I
+        II
+        III
+        ToManyLayers
+        SectionError
+    End Enum

@@ -1,0 +1,356 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class dlgLastKombinationer
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing Then
+                If Not (components Is Nothing) Then
+                    components.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents OKButton As System.Windows.Forms.Button
+    Friend WithEvents btnBacka As System.Windows.Forms.Button
+    Friend WithEvents GridEdit As clsGridViewEdit
+    Friend WithEvents dlgCommonDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblFil As System.Windows.Forms.Label
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuArkiv As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents mnuArkiv_SparaLastkombinationsfil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuArkiv_SparaLastkombinationsfilSom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuArkiv_SkrivUt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents mnuArkiv_KopplaLastkombinationsfil As System.Windows.Forms.ToolStripMenuItem
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dlgLastKombinationer))
+        Me.OKButton = New System.Windows.Forms.Button()
+        Me.btnBacka = New System.Windows.Forms.Button()
+        Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.dlgCommonDialog = New System.Windows.Forms.OpenFileDialog()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblFil = New System.Windows.Forms.Label()
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
+        Me.GridEdit = New synolor.clsGridViewEdit()
+        Me.DataGridViewTextBoxColumn19 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn20 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn17 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn18 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn15 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn16 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn13 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn14 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn11 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn12 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        Me.mnuArkiv = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuArkiv_KopplaLastkombinationsfil = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuArkiv_SparaLastkombinationsfil = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuArkiv_SparaLastkombinationsfilSom = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.mnuArkiv_SkrivUt = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataGridViewTextBoxColumn9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn10 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        CType(Me.GridEdit, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.MenuStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'OKButton
+        '
+        Me.OKButton.BackColor = System.Drawing.SystemColors.Control
+        Me.OKButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.OKButton.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.OKButton.Location = New System.Drawing.Point(578, 385)
+        Me.OKButton.Name = "OKButton"
+        Me.OKButton.Size = New System.Drawing.Size(81, 25)
+        Me.OKButton.TabIndex = 0
+        Me.OKButton.Text = "&Nästa >"
+        Me.OKButton.UseVisualStyleBackColor = True
+        '
+        'btnBacka
+        '
+        Me.btnBacka.BackColor = System.Drawing.SystemColors.Control
+        Me.btnBacka.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnBacka.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnBacka.Location = New System.Drawing.Point(489, 385)
+        Me.btnBacka.Name = "btnBacka"
+        Me.btnBacka.Size = New System.Drawing.Size(81, 25)
+        Me.btnBacka.TabIndex = 2
+        Me.btnBacka.Text = "< &Föregående"
+        Me.btnBacka.UseVisualStyleBackColor = True
+        '
+        'DataGridViewTextBoxColumn1
+        '
+        Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
+        '
+        'DataGridViewTextBoxColumn2
+        '
+        Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.SystemColors.Control
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label1.Location = New System.Drawing.Point(9, 393)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(109, 17)
+        Me.Label1.TabIndex = 5
+        Me.Label1.Text = "Kopplad fil:"
+        '
+        'lblFil
+        '
+        Me.lblFil.BackColor = System.Drawing.SystemColors.Control
+        Me.lblFil.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblFil.Location = New System.Drawing.Point(124, 393)
+        Me.lblFil.Name = "lblFil"
+        Me.lblFil.Size = New System.Drawing.Size(446, 17)
+        Me.lblFil.TabIndex = 4
+        Me.lblFil.Text = "Label1"
+        '
+        'GridEdit
+        '
+        Me.GridEdit.AllowUserToResizeColumns = False
+        Me.GridEdit.AllowUserToResizeRows = False
+        Me.GridEdit.Bool = False
+        Me.GridEdit.ColAlign = System.Windows.Forms.DataGridViewContentAlignment.NotSet
+        Me.GridEdit.ColLabel = "DataGridViewTextBoxColumn11"
+        Me.GridEdit.ColumnHeadersHeight = 25
+        Me.GridEdit.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.GridEdit.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn19, Me.DataGridViewTextBoxColumn20})
+        Me.GridEdit.ColWidth = 100
+        Me.GridEdit.CornerLabel = Nothing
+        Me.GridEdit.CornerToolTip = ""
+        Me.GridEdit.CurrentCol = 0
+        Me.GridEdit.CurrentRow = 0
+        Me.GridEdit.Location = New System.Drawing.Point(12, 27)
+        Me.GridEdit.Name = "GridEdit"
+        Me.GridEdit.Num = 0.0!
+        Me.GridEdit.NumberOfCols = 2
+        Me.GridEdit.NumberOfRows = 2
+        Me.GridEdit.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
+        Me.GridEdit.RowHeight = 22
+        Me.GridEdit.RowLabel = Nothing
+        Me.GridEdit.RowLabelWidth = 41
+        Me.GridEdit.Size = New System.Drawing.Size(647, 352)
+        Me.GridEdit.TabIndex = 1
+        Me.GridEdit.ToolTip = ""
+        Me.GridEdit.Txt = Nothing
+        '
+        'DataGridViewTextBoxColumn19
+        '
+        Me.DataGridViewTextBoxColumn19.HeaderText = "DataGridViewTextBoxColumn11"
+        Me.DataGridViewTextBoxColumn19.Name = "DataGridViewTextBoxColumn19"
+        Me.DataGridViewTextBoxColumn19.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn20
+        '
+        Me.DataGridViewTextBoxColumn20.Name = "DataGridViewTextBoxColumn20"
+        Me.DataGridViewTextBoxColumn20.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn17
+        '
+        Me.DataGridViewTextBoxColumn17.HeaderText = "DataGridViewTextBoxColumn11"
+        Me.DataGridViewTextBoxColumn17.Name = "DataGridViewTextBoxColumn17"
+        Me.DataGridViewTextBoxColumn17.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn18
+        '
+        Me.DataGridViewTextBoxColumn18.Name = "DataGridViewTextBoxColumn18"
+        Me.DataGridViewTextBoxColumn18.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn15
+        '
+        Me.DataGridViewTextBoxColumn15.HeaderText = "DataGridViewTextBoxColumn11"
+        Me.DataGridViewTextBoxColumn15.Name = "DataGridViewTextBoxColumn15"
+        Me.DataGridViewTextBoxColumn15.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn16
+        '
+        Me.DataGridViewTextBoxColumn16.Name = "DataGridViewTextBoxColumn16"
+        Me.DataGridViewTextBoxColumn16.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn13
+        '
+        Me.DataGridViewTextBoxColumn13.HeaderText = "DataGridViewTextBoxColumn11"
+        Me.DataGridViewTextBoxColumn13.Name = "DataGridViewTextBoxColumn13"
+        Me.DataGridViewTextBoxColumn13.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn14
+        '
+        Me.DataGridViewTextBoxColumn14.Name = "DataGridViewTextBoxColumn14"
+        Me.DataGridViewTextBoxColumn14.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn11
+        '
+        Me.DataGridViewTextBoxColumn11.Name = "DataGridViewTextBoxColumn11"
+        '
+        'DataGridViewTextBoxColumn12
+        '
+        Me.DataGridViewTextBoxColumn12.Name = "DataGridViewTextBoxColumn12"
+        '
+        'DataGridViewTextBoxColumn7
+        '
+        Me.DataGridViewTextBoxColumn7.HeaderText = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn7.Name = "DataGridViewTextBoxColumn7"
+        Me.DataGridViewTextBoxColumn7.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn8
+        '
+        Me.DataGridViewTextBoxColumn8.Name = "DataGridViewTextBoxColumn8"
+        Me.DataGridViewTextBoxColumn8.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn5
+        '
+        Me.DataGridViewTextBoxColumn5.HeaderText = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn5.Name = "DataGridViewTextBoxColumn5"
+        Me.DataGridViewTextBoxColumn5.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn6
+        '
+        Me.DataGridViewTextBoxColumn6.Name = "DataGridViewTextBoxColumn6"
+        Me.DataGridViewTextBoxColumn6.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn3
+        '
+        Me.DataGridViewTextBoxColumn3.HeaderText = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn3.Name = "DataGridViewTextBoxColumn3"
+        Me.DataGridViewTextBoxColumn3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn4
+        '
+        Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
+        Me.DataGridViewTextBoxColumn4.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'MenuStrip1
+        '
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuArkiv})
+        Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuStrip1.Size = New System.Drawing.Size(668, 24)
+        Me.MenuStrip1.TabIndex = 6
+        Me.MenuStrip1.Text = "MenuStrip1"
+        '
+        'mnuArkiv
+        '
+        Me.mnuArkiv.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuArkiv_KopplaLastkombinationsfil, Me.mnuArkiv_SparaLastkombinationsfil, Me.mnuArkiv_SparaLastkombinationsfilSom, Me.ToolStripSeparator1, Me.mnuArkiv_SkrivUt})
+        Me.mnuArkiv.Name = "mnuArkiv"
+        Me.mnuArkiv.Size = New System.Drawing.Size(46, 20)
+        Me.mnuArkiv.Text = "&Arkiv"
+        '
+        'mnuArkiv_KopplaLastkombinationsfil
+        '
+        Me.mnuArkiv_KopplaLastkombinationsfil.Name = "mnuArkiv_KopplaLastkombinationsfil"
+        Me.mnuArkiv_KopplaLastkombinationsfil.Size = New System.Drawing.Size(242, 22)
+        Me.mnuArkiv_KopplaLastkombinationsfil.Text = "Koppla lastkombinationsfil..."
+        '
+        'mnuArkiv_SparaLastkombinationsfil
+        '
+        Me.mnuArkiv_SparaLastkombinationsfil.Name = "mnuArkiv_SparaLastkombinationsfil"
+        Me.mnuArkiv_SparaLastkombinationsfil.Size = New System.Drawing.Size(242, 22)
+        Me.mnuArkiv_SparaLastkombinationsfil.Text = "Spara lastkombinationsfil..."
+        '
+        'mnuArkiv_SparaLastkombinationsfilSom
+        '
+        Me.mnuArkiv_SparaLastkombinationsfilSom.Name = "mnuArkiv_SparaLastkombinationsfilSom"
+        Me.mnuArkiv_SparaLastkombinationsfilSom.Size = New System.Drawing.Size(242, 22)
+        Me.mnuArkiv_SparaLastkombinationsfilSom.Text = "Spara lastkombinationsfil som..."
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(239, 6)
+        '
+        'mnuArkiv_SkrivUt
+        '
+        Me.mnuArkiv_SkrivUt.Image = Global.synolor.My.Resources.Resources.Print_11009
+        Me.mnuArkiv_SkrivUt.Name = "mnuArkiv_SkrivUt"
+        Me.mnuArkiv_SkrivUt.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.mnuArkiv_SkrivUt.Size = New System.Drawing.Size(242, 22)
+        Me.mnuArkiv_SkrivUt.Text = "Skriv ut..."
+        '
+        'DataGridViewTextBoxColumn9
+        '
+        Me.DataGridViewTextBoxColumn9.HeaderText = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn9.Name = "DataGridViewTextBoxColumn9"
+        Me.DataGridViewTextBoxColumn9.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'DataGridViewTextBoxColumn10
+        '
+        Me.DataGridViewTextBoxColumn10.Name = "DataGridViewTextBoxColumn10"
+        Me.DataGridViewTextBoxColumn10.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'dlgLastKombinationer
+        '
+        Me.BackColor = System.Drawing.SystemColors.Control
+        Me.CancelButton = Me.OKButton
+        Me.ClientSize = New System.Drawing.Size(668, 544)
+        Me.Controls.Add(Me.OKButton)
+        Me.Controls.Add(Me.btnBacka)
+        Me.Controls.Add(Me.GridEdit)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblFil)
+        Me.Controls.Add(Me.MenuStrip1)
+        Me.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MainMenuStrip = Me.MenuStrip1
+        Me.MaximizeBox = False
+        Me.Menu = Me.MainMenu1
+        Me.MinimizeBox = False
+        Me.Name = "dlgLastKombinationer"
+        Me.ShowInTaskbar = False
+        Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Lastkombinationer"
+        CType(Me.GridEdit, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.MenuStrip1.ResumeLayout(False)
+        Me.MenuStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
