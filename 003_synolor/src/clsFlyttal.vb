@@ -365,6 +365,9 @@ Public Class clsFlyttal
             End If
         End If
     End Function
+    Public Function Validate(ByVal text As String) As String
+        Return Validate(text, False)
+    End Function
     Public Function Validatemm(ByVal text As String, ByRef Cancel As Boolean) As String
         txtmm = text
         If Valid() Then

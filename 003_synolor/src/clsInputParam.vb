@@ -192,7 +192,7 @@ Partial Public Class clsInputParam
 
                 sTemp = SIndata
 
-                For iEndRowCounter = 0 To iAntalInPar
+                For iEndRowCounter = 0 To iAntalInPar - 1
                     If pInParDef(iEndRowCounter).text = SIndata Then
                         If pInParDef(iEndRowCounter).datatyp = enumDataTyper.eheltal Then
                             iArg = CInt(sArg)

@@ -45,7 +45,12 @@ Public Class clsLicens
       {"exit", "Exit"}
    }
 
-    Private Info As clsInformation = New clsInformation()
+    ' The customer data is the program's own (cyraDex.Info), which dlgLicens shows and edits.
+    Private ReadOnly Property Info As clsInformation
+        Get
+            Return cyraDex.Info
+        End Get
+    End Property
     Private m_licenseStatus As enumLicensStatus
 
     Public Sub New()
@@ -109,7 +114,7 @@ Public Class clsLicens
         Dim kundStr As String = GetHashedCustomerData()
         Dim appName As String = My.Application.Info.AssemblyName
         Dim version As String = Info.Version
-        Dim baseURL As String = "http://www.licensserver.example/php/"
+        Dim baseURL As String = GetSetting("GarraLor", "Info", "LicensServer", "http://www.licensserver.example/php/")
         Dim url As String = baseURL + "licens.php" +
       "?fetch=" +
       "&user=" + kundStr +

@@ -157,7 +157,7 @@ Public Class clsLicensLista
         Dim hash_string As String = LicensInfo.GetHash(KundNr)
         ' The query parameters are concatenated directly into the URI. The fetch parameter is sent
         ' with an empty value and the app parameter is fixed.
-        Dim URI As String = "https://www.licensserver.example/php/licens.php?fetch=&user=" +
+        Dim URI As String = GetSetting("GarraLor", "Info", "LicensServer", "https://www.licensserver.example/php/") + "licens.php?fetch=&user=" +
                             hash_string +
                             "&app=cyraDex&version=" +
                             version

@@ -111,9 +111,10 @@ Private m_WebMapPath As String = "http://www.konstruktionsprogram.example/map/"
 
         ToolStrip1.Items.Clear()
 
-        ' Buttons come from Mylist, but icons are loaded only for the programs in MyProgramList().
+        ' Buttons come from the whole list when "Visa alla programen" is checked, else from Mylist,
+        ' but icons are loaded only for the programs in MyProgramList().
         ' A button gets an image only when its key is in both lists.
-        For Each key As KeyValuePair(Of String, String) In ProgramList.Mylist
+        For Each key As KeyValuePair(Of String, String) In If(chkVisa_alla_programen.Checked, ProgramList.list, ProgramList.Mylist)
             ' The first space-delimited word of the program text is used as the image key, the
             ' button name and the executable name.
             Dim sKey As String = key.Value.Split(" "c)(0)

@@ -50,7 +50,7 @@ Public Class clsGlidning
   Public Function Modifierad_SetIndataParam() As Boolean
 
     Modifierad_SetIndataParam = Modifierad()
-    If Modifierad() Then SetIndataParam()
+    If Modifierad_SetIndataParam Then SetIndataParam()
 
   End Function
 

@@ -130,6 +130,7 @@ Public Class frmMain
                     Status = dlgLaster.Status
                 Case 4
                     cyraDex.frm.ShowDlgModal(Me, dlgJord)
+                    cyraDex.Construction.Jord.Save(CShort(cyraDex.Construction.Jord.Antal - 1))
                     Status = dlgJord.Status
             End Select
             ' Redraw after every step, including Break, so the model shown matches whatever the
@@ -203,6 +204,7 @@ Public Class frmMain
     End Sub
     Private Sub mnuIndata_Jord_Click(sender As Object, e As EventArgs) Handles mnuIndata_Jord.Click
         cyraDex.frm.ShowDlgModal(Me, dlgJord)
+        cyraDex.Construction.Jord.Save(CShort(cyraDex.Construction.Jord.Antal - 1))
         Modifierad()
     End Sub
 

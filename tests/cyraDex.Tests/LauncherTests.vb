@@ -1,0 +1,126 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports synolor
+
+''' <summary>The launcher's jobs, through its own forms and classes.</summary>
+Public Class LauncherTests
+    Public Sub New()
+        basCyraDex.cyraDex = New clsCyraDex()
+        clsfrm.bWindowsform = False
+    End Sub
+
+    ''' <summary>Raises a control's event the way Windows Forms does, through its protected On-method.</summary>
+    Private Shared Sub Utlos(ctrl As Object, metod As String, e As EventArgs)
+        ctrl.GetType().GetMethod(metod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctrl, {e})
+    End Sub
+
+    ''' <summary>Types a text into a box and leaves it (its Validating runs).</summary>
+    Private Shared Sub Mata(box As Control, text As String)
+        box.Text = text
+        Utlos(box, "OnValidating", New System.ComponentModel.CancelEventArgs())
+    End Sub
+
+    Private Shared Function Texter(lista As ListView) As List(Of String)
+        Return (From it As ListViewItem In lista.Items Select it.Text).ToList()
+    End Function
+
+    <Fact>
+    Public Sub ProgramList_FiltersOnEurocode()
+        Using f As New frmMain()
+            f.Show()
+            f.ComboBox1.SelectedItem = "ec7 Grundläggning"
+            Assert.Equal({"caeEc701 Rymdpålgrupp", "caeEc702 Rymdpålgrupp lastkombinering", "caeEc710 Vinkelstödmur", "caeEc711 Vinge", "caeEc712 Plattgrundläggning"}, Texter(f.ListView1))
+            f.ComboBox1.SelectedItem = "Alla program"
+            Assert.Equal(f.ProgramList.list.Count, f.ListView1.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Toolbar_StartsProgramAndCountsIt()
+        Dim exe As String = IO.Path.Combine(Application.StartupPath, "caeEc101.exe")
+        IO.File.WriteAllText(exe, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & exe & """").WaitForExit()
+        Using f As New frmMain()
+            f.Show()
+            f.chkVisa_alla_programen.Checked = False
+            Assert.Null(f.ToolStrip1.Items("caeEc101"))
+            f.chkVisa_alla_programen.Checked = True
+            Dim antal = Function() CInt((From s As String In synolor.My.MySettings.Default.RecentPrograms Where s.StartsWith("caeEc101 ")).First().Split(";"c)(1))
+            Dim fore As Integer = antal()
+            Utlos(f.ToolStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(f.ToolStrip1.Items("caeEc101")))
+            Assert.Equal(fore + 1, antal())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SnowBarrier_GivesDriftLengthAndShapeFactor()
+        Using d As New dlgSnowBarrier()
+            d.Show()
+            Assert.Equal("5,0", d.lblls.Text)
+            Assert.Equal("2,00", d.lblmy2.Text)
+            Mata(d.edth, "abc")
+            Assert.Equal("2,0", d.edth.Text)
+            Assert.Equal("2,00", d.lblmy2.Text)
+            Mata(d.edth, "0,5")
+            Assert.Equal("0,80", d.lblmy2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SnowPockets_SplitsDriftIntoSlidingAndWind()
+        Using d As New dlgSnowPockets()
+            d.Show()
+            Mata(d.alpha, "30")
+            Assert.Equal({"5,00", "1,60", "2,00", "3,60", "0,80"}, {d.lblls.Text, d.lblmys.Text, d.lblmyw.Text, d.lblmy2.Text, d.lblmy1.Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SnowMultipleAndDuopitchRoofs()
+        Using d As New dlgSnowMultipleTak()
+            d.Show()
+            Mata(d.alpha1, "20")
+            Mata(d.alpha2, "30")
+            Assert.Equal("1,47", d.lblmy2.Text)
+        End Using
+        Using d As New dlgFormFactorSadeltack()
+            d.Show()
+            Mata(d.alpha1, "45")
+            Assert.Equal("0,40", d.lblmy1Result.Text)
+            Assert.Equal("0,60", d.lblmy4Result.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WindLoad_PeakPressureAndZoneCoefficients()
+        Using d As New dlgWindLoad()
+            d.Show()
+            Assert.Equal("0,78", d.lblqp.Text)
+            d.cmbWindLoads.SelectedIndex = 3
+            d.cmbTerrainType.SelectedIndex = 0
+            Assert.Equal("1,07", d.lblqp.Text)
+        End Using
+        Using d As New dlgWindSecondDlg()
+            d.Show()
+            Mata(d.edtd, "10")
+            Assert.Equal({"-1,20", "-0,80", "-0,50", "0,80", "-0,50"}, {d.lblCpe1A.Text, d.lblCpe1B.Text, d.lblCpe1C.Text, d.lblCpe1D.Text, d.lblCpe1E.Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceUpdate_RegistersProgramsButExpiredStaysExpired()
+        Dim lista As New clsLicensLista()
+        Dim info As clsLicensInfo = lista.lista("201904100")
+        info.AdjustLicenseEndDate()
+        Assert.True(info.LicenseEndDate < Date.Today)
+        lista.SetLicensSetData("201904100", info)
+        Try
+            Dim program As New clsProgramList()
+            Assert.Equal({"Ec701", "Ec702"}, program.Mylist.Keys.ToArray())
+        Finally
+            DeleteSetting("Ec701")
+            DeleteSetting("Ec702")
+            DeleteSetting("GarraLor", "Info", "Customer")
+        End Try
+    End Sub
+End Class
