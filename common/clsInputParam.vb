@@ -660,7 +660,8 @@ Partial Public Class clsInputParam
             New typeInParDef(enumInPar.eTvarsnitt_Tra_rad_Klimatklass, enumDataTyper.eheltal, "Tvarsnitt_Tra_Rad##_Klimatklass"),
             New typeInParDef(enumInPar.eTvarsnitt_Tra_rad_Material, enumDataTyper.estrang, "Tvarsnitt_Tra_Rad##_Material"),
             New typeInParDef(enumInPar.eTvarsnitt_Tra_rad_SamvMedSpanskiva, enumDataTyper.estrang, "Tvarsnitt_Tra_Rad##_SamvMedSpanskiva"),
-            New typeInParDef(enumInPar.eTvarsnitt_Tra_rad_StyvhetVinkelrat, enumDataTyper.eflyttal, "Tvarsnitt_Tra_Rad##_StyvhetVinkelrat")}
+            New typeInParDef(enumInPar.eTvarsnitt_Tra_rad_StyvhetVinkelrat, enumDataTyper.eflyttal, "Tvarsnitt_Tra_Rad##_StyvhetVinkelrat"),
+            New typeInParDef(enumInPar.eSnittkraft_rad_h, enumDataTyper.eflyttal, "Snittkraft_Rad##_h")}
     End Function
 #End Region
 

@@ -134,4 +134,12 @@ Public Class clscaeApp_bas
         Return dlg.FileName
     End Function
 #End Region
+
+    ''' <summary>
+    ''' Row r of the program's description in Hjälp > Om (dlgAbout). A program whose clscaeApp has
+    ''' no description of its own shows none: there is no row.
+    ''' </summary>
+    Public Function GetAboutText(ByVal r As Integer, ByRef szRad As String, ByRef bRubrik As Boolean) As Boolean
+        Return False
+    End Function
 End Class

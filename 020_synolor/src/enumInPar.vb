@@ -498,4 +498,5 @@ Public Enum enumInPar
     eTvarsnitt_Tra_rad_Material
     eTvarsnitt_Tra_rad_SamvMedSpanskiva
     eTvarsnitt_Tra_rad_StyvhetVinkelrat
+    eSnittkraft_rad_h
 End Enum

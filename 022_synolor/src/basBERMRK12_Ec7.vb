@@ -63,6 +63,8 @@ JordLoop:
 		GoTo JordLoop
 
 ExitJordLoop:
+		' An empty sublayer ends the list, so sublayers of a removed layer are not read again.
+		If NS < 20 Then Call FSATT(NS + 1, 0, 0, 0, "SAVE")
 
 		'BÄRANDE MARKKONSTRUKTION:
 

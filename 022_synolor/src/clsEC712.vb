@@ -62,12 +62,13 @@ Public Class clsEc712
   Private fYrdg As Single
 
   ''' <summary>
-  ''' Defaults are set before the first Calc, so results exist before any input is read.
+  ''' Defaults are set before the first Calc, so results exist before any input is read. They are
+  ''' also written to InputParam, so a file saved at once holds them.
   ''' </summary>
   Public Sub Initialize()
 
     Ec7()
-    Calc()
+    CheckModifierad(True)
 
   End Sub
 
@@ -96,7 +97,7 @@ Public Class clsEc712
     Dim bModPlattstr As Boolean
     bModPlattstr = PlattstrimlaJN.Modifierad
 
-    CheckModifierad = Designsituation.Modifierad_SetIndataParam Or bModPlattstr Or Glidning.Modifierad_SetIndataParam Or Sattning.Modifierad_SetIndataParam Or Geometri.Modifierad_SetIndataParam Or Jord.Modifierad_SetIndataParam Or Mark.Modifierad_SetIndataParam Or Laster.Modifierad_SetIndataParam
+    CheckModifierad = Designsituation.Modifierad_SetIndataParam Or bModPlattstr Or Glidning.Modifierad_SetIndataParam Or Sattning.Modifierad_SetIndataParam Or Geometri.Modifierad_SetIndataParam Or Jord.Modifierad_SetIndataParam Or Mark.Modifierad_SetIndataParam Or Laster.Modifierad_SetIndataParam Or CalcEgvJordtryckJN.Modifierad
 
     ' Only when the strip flag has just changed and is now on. The strip geometry is then in place
     ' before Calc reads Geometri.

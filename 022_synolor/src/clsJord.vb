@@ -30,6 +30,7 @@ Public Class clsJord
   Private fYm As Single
 
   Private m_Antal As Int16
+  Private m_bAntalModifierad As Boolean
 
 
   Private m_Rad As Int16
@@ -97,6 +98,7 @@ Public Class clsJord
     End Get
     Set(ByVal Value As Short)
 
+      If Value <> m_Antal Then m_bAntalModifierad = True
       m_Antal = Value
 
     End Set
@@ -125,8 +127,8 @@ Public Class clsJord
   End Sub
 
   ''' <summary>
-  ''' Rows 0 to Antal-1 in row storage are overwritten from the store. Rows at or beyond the new
-  ''' count are not touched by this loop.
+  ''' Rows 0 to Antal-1 in row storage are overwritten from the store, and an empty row after them
+  ''' ends the layer list there.
   ''' </summary>
   Public Sub getIndataParam()
     m_Antal = cyraDex.InputParam.GetIndataParamInteger(enumInPar.eGrund_platta_jord_Antal, 0, 0)
@@ -144,13 +146,16 @@ Public Class clsJord
       Me.Ym.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_jord_rad_ym, iJordnr, 0)
       Call Me.Save(iJordnr)
     Next
+    Call FJORD(m_Antal + 1, 0, 0, 0, 0, 0, 0, 0, 0, 0, "SAVE")
 
   End Sub
 
   Public Function Modifierad() As Boolean
 
-    ' Or, not OrElse, so every field's Modifierad runs even after one returns True.
-    Modifierad = dz.Modifierad() Or Ck.Modifierad() Or Ymc.Modifierad() Or Fik.Modifierad() Or Ymfi.Modifierad() Or Ek.Modifierad() Or Yme.Modifierad() Or y.Modifierad() Or Ym.Modifierad()
+    ' Or, not OrElse, so every field's Modifierad runs even after one returns True. A layer added
+    ' or removed counts as well.
+    Modifierad = dz.Modifierad() Or Ck.Modifierad() Or Ymc.Modifierad() Or Fik.Modifierad() Or Ymfi.Modifierad() Or Ek.Modifierad() Or Yme.Modifierad() Or y.Modifierad() Or Ym.Modifierad() Or m_bAntalModifierad
+    m_bAntalModifierad = False
 
   End Function
 
@@ -168,6 +173,7 @@ Public Class clsJord
   Public Sub Add()
     Call Save(m_Antal)
     m_Antal += 1
+    m_bAntalModifierad = True
   End Sub
 
   ''' <summary>

@@ -79,6 +79,7 @@ Public Class clsLaster
     End Get
     Set(ByVal Value As Short)
 
+      If Value <> m_Antal Then bAntalModifierad = True
       m_Antal = Value
 
     End Set
@@ -134,8 +135,10 @@ Public Class clsLaster
 
   Public Function Modifierad() As Boolean
 
-    ' Or evaluates every field. Lasttyp is not part of the check.
-    Modifierad = Spxd.Modifierad() Or Spyd.Modifierad() Or Spzd.Modifierad() Or Smxd.Modifierad() Or Smyd.Modifierad()
+    ' Or evaluates every field. Lasttyp is checked through bAntalModifierad, set by Save and by a
+    ' new count.
+    Modifierad = Spxd.Modifierad() Or Spyd.Modifierad() Or Spzd.Modifierad() Or Smxd.Modifierad() Or Smyd.Modifierad() Or bAntalModifierad
+    bAntalModifierad = False
 
   End Function
 
@@ -155,6 +158,7 @@ Public Class clsLaster
   Public Sub Save(ByVal iLastNr As Short)
 
     iLsttyp = CShort(Lasttyp.Index)
+    bAntalModifierad = True
     fSpxd = Spxd.num
     fSpyd = Spyd.num
     fSpzd = Spzd.num

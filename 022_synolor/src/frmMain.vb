@@ -66,6 +66,8 @@ Public Class frmMain
     End Sub
 
     Public Sub OpenRecentFile()
+        ' The file was read into the model: recalculate even where no field reports a change.
+        cyraDex.Construction.CheckModifierad(True)
         Modifierad()
         cyraDex.frm.SetCaptionAndStatusBar(Me, StatusStrip1, Nothing)
 
@@ -80,6 +82,7 @@ Public Class frmMain
     End Sub
     Private Sub OpenFile()
         cyraDex.RecentFiles.OpenInputfile()
+        cyraDex.Construction.CheckModifierad(True)
         Modifierad()
         cyraDex.frm.SetCaptionAndStatusBar(Me, StatusStrip1, Nothing)
     End Sub

@@ -120,7 +120,9 @@ Public Class LauncherTests
         Finally
             DeleteSetting("Ec701")
             DeleteSetting("Ec702")
-            DeleteSetting("GarraLor", "Info", "Customer")
+            For Each nyckel In {"Customer", "Company", "Address", "Zipcode", "City", "Email", "Contact", "ChangeAddress", "Check"}
+                DeleteSetting("GarraLor", "Info", nyckel)
+            Next
         End Try
     End Sub
 End Class
