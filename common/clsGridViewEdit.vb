@@ -136,6 +136,10 @@ Public Class clsGridViewEdit
         Get
             Dim cell As DataGridViewCell = AktuellCell()
             If cell Is Nothing Then Return 0
+            ' A value set through Num keeps its full precision while the cell still shows it.
+            If TypeOf cell.Tag Is Single AndAlso Convert.ToString(cell.Value) = CSng(cell.Tag).ToString(Kolumn(m_CurrentCol).Format) Then
+                Return If(Kolumn(m_CurrentCol).Convert2mm, CSng(cell.Tag) / 1000, CSng(cell.Tag))
+            End If
             Dim tal As Single = TextTillTal(Convert.ToString(cell.Value))
             If Kolumn(m_CurrentCol).Convert2mm Then tal = tal / 1000
             Return tal
@@ -146,6 +150,7 @@ Public Class clsGridViewEdit
             Dim k As clsKolumn = Kolumn(m_CurrentCol)
             If k.Convert2mm Then value = value * 1000
             cell.Value = value.ToString(k.Format)
+            cell.Tag = value
         End Set
     End Property
 

@@ -199,4 +199,5 @@ Public Enum enumGraphics As Integer
     eTvarsnittDiagram = 2
     ePrinter = 3
     ePrinterDiagram = 4
+    eArmeringsbehov = 5
 End Enum

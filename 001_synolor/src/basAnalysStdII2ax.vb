@@ -81,13 +81,13 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
 
     Call TRNMAT((1.0#), (0.0#), fVinkel0, fTranMat)
 
-    Call GenBZ(lGeom, fTranMat, False, bNegMoment, iAntPkt, fAreaTotal, fyPkt, fzPkt, fyp_temp, fzp_temp)
+    Call cyraDex.Construction.Tvarsnitt.GenBZ(lGeom, fTranMat, False, bNegMoment, iAntPkt, fAreaTotal, fyPkt, fzPkt, fyp_temp, fzp_temp)
 
-    Call GenArmLagen(fTranMat, fyp_temp, fzp_temp, bNegMoment, lAntalArmKrd, fyArm, fzArm, fAsArm)
+    Call cyraDex.Construction.Tvarsnitt.GenArmLagen(fTranMat, fyp_temp, fzp_temp, bNegMoment, lAntalArmKrd, fyArm, fzArm, fAsArm)
 
     ' The full depth fAreaTotal*iAntPkt goes into the slot where the loop later passes fAredc. The
     ' starting stiffnesses therefore cover the whole depth.
-    Call CalcIyIzIyz(fElin, fAreaTotal * iAntPkt, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
+    Call cyraDex.Construction.Tvarsnitt.CalcIyIzIyz(fElin, fAreaTotal * iAntPkt, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
 
     '----------------------------------
     ' Beräkna tangens till vinkeln av neutrala axeln vid första iterationen.
@@ -115,9 +115,9 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
         ' fyp_temp and fzp_temp return the new origin.
         Call GetTranMat(fxn, fTranMat)
 
-        Call GenBZ(lGeom, fTranMat, True, bNegMoment, iAntPkt, fAreaTotal, fyPkt, fzPkt, fyp_temp, fzp_temp)
+        Call cyraDex.Construction.Tvarsnitt.GenBZ(lGeom, fTranMat, True, bNegMoment, iAntPkt, fAreaTotal, fyPkt, fzPkt, fyp_temp, fzp_temp)
 
-        Call GenArmLagen(fTranMat, fyp_temp, fzp_temp, bNegMoment, lAntalArmKrd, fyArm, fzArm, fAsArm)
+        Call cyraDex.Construction.Tvarsnitt.GenArmLagen(fTranMat, fyp_temp, fzp_temp, bNegMoment, lAntalArmKrd, fyArm, fzArm, fAsArm)
 
         ' On the first pass fNdi is still 0, so these equal the applied moments. From then on fNdi
         ' holds fNd from the previous pass.
@@ -133,7 +133,7 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
          fzArm, fAsArm, fAredc, fAz0, fddk0, fIz0, fSsc, fSss, szT)
 
         ' Properties of the cracked section, using the compression depth fAredc just found.
-        Call CalcIyIzIyz(fElin, fAredc, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
+        Call cyraDex.Construction.Tvarsnitt.CalcIyIzIyz(fElin, fAredc, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
 
         ' Transformera tyngdpunktens läge tillbaka.
         Call GetTranMat(-(fxn), fTranMat)
@@ -191,7 +191,7 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
 
         Else
 
-            Call AefDef2ax(lGeom, 1, fDef, fAef, fAs, "LOAD")
+            Call cyraDex.Construction.Tvarsnitt.AefDef2ax(lGeom, 1, fDef, fAef, fAs, "LOAD")
 
             If (fDef < 0.001) Then
                 Call CalcDefAef2ax(iAntPkt, fAreaTotal, fyPkt, fh, fz, fddk, lAntalArmKrd, fzArm, fAsArm, fDef, fAef, fAs)
@@ -199,7 +199,7 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
         End If
 
         ' Properties with the full depth fh, used to find the cracking moments.
-        Call CalcIyIzIyz(fElin, fh, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, _
+        Call cyraDex.Construction.Tvarsnitt.CalcIyIzIyz(fElin, fh, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, _
             fIy, fIz, fIyz, fyt, fzt)
 
         Call TransIyIzIyz(fTranMat, fAngl, fyp_temp, fzp_temp, fNdi, fMyd, fMzd, _
@@ -224,7 +224,7 @@ Public Sub AnalysStdII2ax(ByRef lSnitt As Integer, ByRef lGeom As Integer, ByRef
         Call STDII2ax(fDeigz, fNdi, fNp, fEc, fEs, fFieff, fEcs, iAntPkt, fyPkt, fAreaTotal, lAntalArmKrd, _
          fzArm, fAsArm, fAredc, fAz0, fddk0, fIz0, fSsc, fSss, szT)
 
-        Call CalcIyIzIyz(fElin, fAredc, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
+        Call cyraDex.Construction.Tvarsnitt.CalcIyIzIyz(fElin, fAredc, fAreaTotal, fyPkt, fzPkt, lAntalArmKrd, fyArm, fzArm, fAsArm, fArea, fIy, fIz, fIyz, fyt, fzt)
 
         Call TransIyIzIyz(fTranMat, fAngl, fyp_temp, fzp_temp, fNdi, fMyv, fMzv, _
             fIy, fIz, fIyz, fyt, fzt, fIyv, fIzv, fIyzv, fMyi, fMzi)
@@ -288,10 +288,10 @@ Sub ResAnalys2ax(ByRef lSnitt As Integer, ByRef lAntalArmKrd As Integer, _
         ByRef szComnd As String)
 
     Const lAntalVal = 14 ' Antal variabler som sparas från beräknings rutinen
-    Const lmaxSnitt = 100 ' Maximalt antal snitt i plattan
+    Const lmaxSnitt = MaxAntalSnitt ' Maximalt antal snitt i plattan
 
     ' The Static arrays keep every section's results between calls for the life of the
-    ' application. lSnitt must be 0..100, or the index throws.
+    ' application. lSnitt must be 0..MaxAntalSnitt, or the index throws.
     Static fres(lmaxSnitt, lAntalVal) As Single
     Static lAntalKRD(lmaxSnitt, 1) As Integer
 
@@ -401,7 +401,7 @@ Sub CalcMaxSigma(ByRef lGeom As Integer, ByRef lAntalArmKrd As Integer, _
     Dim lAntPkt As Integer
     Dim bGeom As Boolean
 
-    Call BtgGeom(lGeom, 1, bGeom, fPkt, lAntPkt, "LOAD")
+    Call cyraDex.Construction.Tvarsnitt.BtgGeom(lGeom, 1, bGeom, fPkt, lAntPkt, "LOAD")
 
     Dim i As Integer
     For i = 1 To lAntPkt
@@ -429,7 +429,7 @@ Sub CalcMaxSigma(ByRef lGeom As Integer, ByRef lAntalArmKrd As Integer, _
     For i = 1 To lAntalArmKrd
 
         ' Läs in koordinaterna för armeringslagret.
-        Call ArmLagen(i, fyArm, fzArm, fAsArm, "LOAD")
+        Call cyraDex.Construction.Tvarsnitt.ArmLagen(i, fyArm, fzArm, fAsArm, "LOAD")
 
         ' Spänningen i armeringen
         fSigma = Sigmayz(fNd, fMy, fMz, fArea, fIy, fIz, fIyz, fyArm - fytp, fzArm - fztp)
@@ -539,7 +539,7 @@ Sub ResAnalysSektion2ax(ByRef lAntalSnitt As Integer)
     ' Loop snitt
     For lSnitt = 1 To lAntalSnitt
         ' Finns det snittkrafter för 2-axligt.
-        If FinnsSnittKrafter2ax(lSnitt, 2) Then
+        If cyraDex.Construction.FinnsSnittKrafter2ax(lSnitt, 2) Then
 
             Call ResAnalys2ax(lSnitt, lAntalArmKrd, bInvertera, _
                                 fRiktnKoeff, fZ, fytp, fztp, fytrn, fztrn, _
@@ -607,7 +607,7 @@ Sub ResAnalysSigma2ax(ByRef lAntalSnitt As Integer)
     For lSnitt = 1 To lAntalSnitt
 
         ' Finns det snittkrafter för 2-axligt.
-        If FinnsSnittKrafter2ax(lSnitt, 2) Then
+        If cyraDex.Construction.FinnsSnittKrafter2ax(lSnitt, 2) Then
 
             Call ResAnalys2ax(lSnitt, lAntalArmKrd, bInvertera, _
                 fRiktnKoeff, fZ, fytp, fztp, fytrn, fztrn, _
@@ -634,5 +634,149 @@ Sub ResAnalysSigma2ax(ByRef lAntalSnitt As Integer)
 
 End Sub
 
+Sub STDII2ax(ByRef fM As Single, ByRef fN As Single, ByRef fNp As Single, _
+             ByRef fEc As Single, ByRef fEs As Single, ByRef fFieff As Single, ByRef fEcs As Single, _
+             ByRef iAntPkt As Integer, ByRef fBz() As Single, ByRef fDz As Single, _
+             ByRef lAntalArmKrd As Integer, ByRef fzArm() As Single, ByRef fAsArm() As Single, _
+             ByRef fAredc As Single, ByRef fAz0 As Single, ByRef fddk0 As Single, ByRef fIz0 As Single, _
+             ByRef fSsc As Single, ByRef fSss As Single, ByRef szT As String)
+    ' ******************************************************************
+    ' Stadium II (sprucken betong, ingen dragen betong) för ett snitt
+    ' kring den vridna axeln: strimlor 1..iAntPkt med bredden fBz och
+    ' höjden fDz från tryckkanten z = 0, armering fzArm/fAsArm.
+    ' fM är momentet kring tryckkanten (positivt ger tryck vid z = 0) och
+    ' fN normalkraften (positiv drag). Spänningen är k*(z - x) med drag
+    ' positivt; x bestäms ur N*I(x) - M*S(x) = 0, där S och I är ideella
+    ' statiska momentet och momentet kring tryckkanten av ytorna ovanför
+    ' neutrallagret (betong) och av armeringen (Es/Ec*(1+FIeff), i tryckt
+    ' zon en mindre). fNp (förspänning) är 0 i alla anrop.
+    ' Ut: fAredc tryckzonens höjd (0..h), fAz0 tryckzonens betongarea,
+    ' fddk0 dragarmeringens tyngdpunkt från tryckkanten, fIz0 ideellt
+    ' tröghetsmoment kring neutrallagret, fSsc betongspänning i
+    ' tryckkanten och fSss spänningen i dragarmeringens tyngdpunkt.
+    ' ******************************************************************
+    Dim fAlpha As Single = fEs / fEc * (1 + fFieff)
+    Dim fh As Double = iAntPkt * fDz
+    Dim xs(), G() As Double
+    Dim S, I, x, x0, x1, k As Double
+    Dim bFunnen As Boolean = False
+    Dim j As Integer
+
+    ' Sökpunkter för x: tätt över tvärsnittets höjd, glesare utanför.
+    Dim lx As New List(Of Double)
+    For Each t As Double In New Double() {-1000, -100, -20, -5, -2}
+        lx.Add(t * fh)
+    Next
+    For j = 0 To 300
+        lx.Add((-1 + j / 100) * fh)
+    Next
+    For Each t As Double In New Double() {5, 20, 100, 1000}
+        lx.Add(t * fh)
+    Next
+    xs = lx.ToArray
+    ReDim G(xs.Length - 1)
+    For j = 0 To xs.Length - 1
+        Call SIStdII2ax(xs(j), fAlpha, iAntPkt, fBz, fDz, lAntalArmKrd, fzArm, fAsArm, S, I)
+        G(j) = fN * I - fM * S
+    Next
+
+    ' Första teckenbytet vars rot ger tryck vid z = 0 (k > 0).
+    For j = 0 To xs.Length - 2
+        If (G(j) <= 0 And G(j + 1) > 0) Or (G(j) >= 0 And G(j + 1) < 0) Then
+            x0 = xs(j) : x1 = xs(j + 1)
+            For n As Integer = 1 To 60
+                x = (x0 + x1) / 2
+                Call SIStdII2ax(x, fAlpha, iAntPkt, fBz, fDz, lAntalArmKrd, fzArm, fAsArm, S, I)
+                If Math.Sign(fN * I - fM * S) = Math.Sign(G(j)) Then x0 = x Else x1 = x
+            Next
+            x = (x0 + x1) / 2
+            Call SIStdII2ax(x, fAlpha, iAntPkt, fBz, fDz, lAntalArmKrd, fzArm, fAsArm, S, I)
+            If Math.Abs(I) > Math.Abs(S) * fh * 0.000001 Then k = fM / I Else k = fN / S
+            If k > 0 Then bFunnen = True : Exit For
+        End If
+    Next
+
+    szT = ""
+    If Not bFunnen Then
+        ' Ingen jämvikt med sprucken zon: helt tryckt eller helt draget tvärsnitt.
+        If fN < 0 Then x = 1000 * fh Else x = -1000 * fh
+        Call SIStdII2ax(x, fAlpha, iAntPkt, fBz, fDz, lAntalArmKrd, fzArm, fAsArm, S, I)
+        If Math.Abs(S) > 0 Then k = fN / S Else k = 0
+        szT = "Ingen jämvikt i stadium II"
+    End If
+
+    fAredc = CSng(Math.Max(0, Math.Min(x, fh)))
+
+    ' Tryckzonens betongarea och dragarmeringens tyngdpunkt.
+    Dim fAs As Double = 0, fAsz As Double = 0, zmax As Double = 0
+    fAz0 = 0
+    For j = 1 To iAntPkt
+        fAz0 = fAz0 + fBz(j) * CSng(Math.Max(0, Math.Min(fDz, fAredc - (j - 1) * fDz)))
+    Next
+    For j = 1 To lAntalArmKrd
+        If fzArm(j) > x Then fAs += fAsArm(j) : fAsz += fAsArm(j) * fzArm(j)
+        zmax = Math.Max(zmax, fzArm(j))
+    Next
+    If fAs > 0 Then fddk0 = CSng(fAsz / fAs) Else fddk0 = CSng(zmax)
+
+    fIz0 = CSng(I - x * S)
+    fSsc = CSng(-k * fAredc)
+    fSss = CSng(fAlpha * k * (fddk0 - x))
+
+End Sub
+
+Private Sub SIStdII2ax(ByVal x As Double, ByVal fAlpha As Single, _
+            ByRef iAntPkt As Integer, ByRef fBz() As Single, ByRef fDz As Single, _
+            ByRef lAntalArmKrd As Integer, ByRef fzArm() As Single, ByRef fAsArm() As Single, _
+            ByRef S As Double, ByRef I As Double)
+    ' S = summa (z - x) dA och I = summa (z - x) z dA för betongen ovanför
+    ' neutrallagret (z < x) och armeringen, se STDII2ax.
+    Dim a As Double, b As Double
+    S = 0 : I = 0
+    For j As Integer = 1 To iAntPkt
+        a = (j - 1) * fDz
+        If a >= x Then Exit For
+        b = Math.Min(j * fDz, x)
+        S += fBz(j) * ((b * b - a * a) / 2 - x * (b - a))
+        I += fBz(j) * ((b ^ 3 - a ^ 3) / 3 - x * (b * b - a * a) / 2)
+    Next
+    For j As Integer = 1 To lAntalArmKrd
+        ' As in CalcIyIzIyz: bars in the compression zone replace concrete already counted.
+        If fzArm(j) > x Then a = fAlpha * fAsArm(j) Else a = (fAlpha - 1) * fAsArm(j)
+        S += a * (fzArm(j) - x)
+        I += a * (fzArm(j) - x) * fzArm(j)
+    Next
+End Sub
+
+Sub CalcDefAef2ax(ByRef iAntPkt As Integer, ByRef fDz As Single, ByRef fBz() As Single, _
+                  ByRef fh As Single, ByRef fx As Single, ByRef fd As Single, _
+                  ByRef lAntalArmKrd As Integer, ByRef fzArm() As Single, ByRef fAsArm() As Single, _
+                  ByRef fDef As Single, ByRef fAef As Single, ByRef fAs As Single)
+    ' ******************************************************************
+    ' Effektiv dragen höjd fDef, effektiv area fAef och armeringsarean fAs
+    ' i den, Ec2 7.3.2 (3): hc,ef = min(2.5(h - d), (h - x)/3, h/2), högst
+    ' Parametrar Defmax när den är angiven. Höjderna räknas från
+    ' tryckkanten i det vridna systemet (strimlor fBz, armering fzArm).
+    ' Ett givet fDef (och fAef, fAs) behålls.
+    ' ******************************************************************
+    If fDef <= 0.001 Then
+        fDef = Math.Min(2.5 * (fh - fd), Math.Min((fh - fx) / 3, fh / 2))
+        If cyraDex.Construction.Param.Defmax.num > 0 Then fDef = Math.Min(fDef, cyraDex.Construction.Param.Defmax.num)
+    End If
+
+    Dim fzef As Single = fh - fDef
+    If fAef <= 0 Then
+        fAef = 0
+        For j As Integer = 1 To iAntPkt
+            fAef = fAef + fBz(j) * Math.Max(0, Math.Min(fDz, j * fDz - fzef))
+        Next
+    End If
+    If fAs <= 0 Then
+        fAs = 0
+        For j As Integer = 1 To lAntalArmKrd
+            If fzArm(j) >= fzef Then fAs = fAs + fAsArm(j)
+        Next
+    End If
+End Sub
 
 End Module

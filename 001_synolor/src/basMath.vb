@@ -1605,14 +1605,14 @@ Public Class clsArmering2ax
         Set(ByVal value As Short)
             Dim N As Short
 
-            ' Growing the count copies row 0 from the area store into rows m_Antal - 1 through
-            ' value - 1. For example, going from 3 to 5 loads row 0 and saves it into rows 2, 3
-            ' and 4. With no existing rows nothing is copied, and shrinking only changes the
-            ' count.
+            ' Growing the count copies row 0 from the area store into the new rows m_Antal
+            ' through value - 1. For example, going from 3 to 5 loads row 0 and saves it into
+            ' rows 3 and 4. With no existing rows nothing is copied, and shrinking only changes
+            ' the count.
             If m_Antal < value Then
                 ' Nya rader får värdena från rad 0
                 If m_Antal > 0 Then
-                    N = CShort(m_Antal - 1)
+                    N = m_Antal
                     ' Load replaces the four area values held in this object with row 0 before the
                     ' copies are saved.
                     Load(0)

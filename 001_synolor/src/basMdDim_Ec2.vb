@@ -61,8 +61,8 @@ Module basMdDim_Ec2
     End Sub
 
     ''' <summary>
-    ''' Returns how many bars fit in layer lLager at the width found at depth ztp. lKant = 0 selects
-    ''' the top rebar, any other value the bottom rebar.
+    ''' Returns how many bars fit in layer lLager (1-based) at the width found at depth ztp. lKant = 0
+    ''' or 1 (InlaggArm's K = 1 = top) selects the top rebar, any other value the bottom rebar.
     ''' </summary>
     Public Function FNJIL(ByRef lKant As Integer,
                           ByRef lLager As Integer, ByVal ztp As Single)
@@ -74,10 +74,10 @@ Module basMdDim_Ec2
 
         bw = cyraDex.Construction.Tvarsnitt.getbw(ztp)
 
-        If lKant = 0 Then
-            Return cyraDex.Construction.AsTop.BarsLayer(lLager, bw)
+        If lKant <= 1 Then
+            Return cyraDex.Construction.AsTop.BarsLayer(lLager - 1, bw)
         Else
-            Return cyraDex.Construction.AsBottom.BarsLayer(lLager, bw)
+            Return cyraDex.Construction.AsBottom.BarsLayer(lLager - 1, bw)
         End If
     End Function
 

@@ -42,8 +42,8 @@ Module basUtIndata2ax_Ec2
             lSkriv1 = True
             cyraDex.Doc.BeginTable(5)
             For iSN = 1 To lAntalSnitt
-                Call SnittKrafter2ax(iSN, BERTYP, NED, MEDY, MEDZ, "LOAD")
-                Call ArmeringsArea2ax(iSN, BERTYP, Aok1, Auk1, "LOAD")
+                Call cyraDex.Construction.SnittKrafter2ax(iSN, BERTYP, NED, MEDY, MEDZ, "LOAD")
+                Call cyraDex.Construction.ArmeringsAreaYZ.ArmeringsArea2ax(iSN, BERTYP, Aok1, Auk1, "LOAD")
                 ' A section whose force and both moments are within 1e-6 of zero is left out
                 ' entirely, including its reinforcement areas.
                 If Math.Abs(NED) > 0.000001 Or Math.Abs(MEDY) > 0.000001 Or Math.Abs(MEDZ) > 0.000001 Then
@@ -77,7 +77,7 @@ Module basUtIndata2ax_Ec2
 
         Next BERTYP
 
-        Call ResArmeringsAreaYZ()
+        Call cyraDex.Construction.ArmeringsAreaYZ.ResArmeringsAreaYZ()
 
         cyraDex.Doc.BeginTable(5)
         cyraDex.Construction.Tvarsnitt.Report()

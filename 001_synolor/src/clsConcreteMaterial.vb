@@ -94,6 +94,8 @@ Public Class clsConcreteMaterial
         ArmeringOk.lage = enumKant.eok
         ArmeringUk.lage = enumKant.euk
         ArmeringByg.lage = enumKant.ebyg
+        ArmeringOkLag2.lage = enumKant.eokLag2
+        ArmeringUkLag2.lage = enumKant.eukLag2
         CmOk.MinTal = 0
         CmOk.HelTal(2)
         CmUk.MinTal = 0

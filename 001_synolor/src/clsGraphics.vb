@@ -107,9 +107,9 @@ Public Class clsGraphics
         drawObjects.Add(drawObject)
 
 
-        ' The opening reuses xyab. nxa must not exceed nxyab, the number of columns allocated
-        ' above.
-        cyraDex.Construction.Tvarsnitt.GetTvarsnitt2ax(1, 1, xa, za, nxa)
+        ' The opening (part 2) reuses xyab. nxa must not exceed nxyab, the number of columns
+        ' allocated above.
+        cyraDex.Construction.Tvarsnitt.GetTvarsnitt2ax(1, 2, xa, za, nxa)
 
         If nxa > 0 Then
             For i As Integer = 0 To nxa - 1

@@ -44,7 +44,7 @@ Public Class clsParam
 
     Public ReadOnly Property TetaDeg() As Single
         Get
-            TetaDeg = 180 - synolorMath.acot(Teta.num)
+            TetaDeg = 180 - caeMath.acot(Teta.num)
         End Get
     End Property
     Public Sub GetIndataParam()

@@ -251,7 +251,7 @@ Public Class clsRebar
         Dim top As Boolean = True
         Select Case meSectionTension
             ' top is true when these bars lie on the side opposite the tension side.
-            Case enumSectionTensionSide.eTopTension : top = meSectionSide = enumSectionSide.eBottom
+            Case enumSectionTensionSide.eTop : top = meSectionSide = enumSectionSide.eBottom
             Case Else : top = meSectionSide = enumSectionSide.eTop
         End Select
         If top Then

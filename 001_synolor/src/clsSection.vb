@@ -1443,13 +1443,16 @@ Public Class clsSection
 
     End Sub
     ''' <summary>
-    ''' Spacing to the next bar in a layer. With no BarsLayer value, cm_hor is used. For beams the
+    ''' Spacing to the next bar in a layer. With no value set for the layer, cm_hor is used. For beams the
     ''' width less two side covers is divided by cs: 0.4 wide with 0.04 cover and cs = 4 gives 0.08.
     ''' Otherwise the spacing is cs/1000.
     ''' </summary>
     Function chor(ByVal ok As Boolean, cm_sida As Single, cm_hor As Single, ilager As Integer, by As Single) As Single
         Dim cs As Single
-        If ok Then cs = cyraDex.Construction.AsTop.BarsLayer(ilager, by) Else cs = cyraDex.Construction.AsBottom.BarsLayer(ilager, by)
+        ' The value set in Anordning av armering for the layer (bars for beams, mm otherwise), 0 when none.
+        Dim lValue As Integer = 0
+        If ok Then clsRebarArrange.Top.TryGetValue(ilager - 1, lValue) Else clsRebarArrange.Bot.TryGetValue(ilager - 1, lValue)
+        cs = lValue
 
         If cs = 0 Then
             chor = cm_hor
@@ -1552,7 +1555,9 @@ Public Class clsSection
 
         Do
             lNL += 1
-            cyraDex.Construction.AsTop.BarsLayer(lNL, fIL)
+            ' The layer's maximum from Anordning av armering (0 = all the rest), top for lKant 1.
+            lJarn = 0
+            If lKant = 1 Then clsRebarArrange.Top.TryGetValue(lNL - 1, lJarn) Else clsRebarArrange.Bot.TryGetValue(lNL - 1, lJarn)
             If lJarn = 0 Then
                 fJil(lNL) = fasaft
                 fasaft = 0

@@ -39,7 +39,7 @@ Public Class dlgArmeringsAreaYZ
             .Adjust(20)
             .SetRowLabels()
             .SetRowHeight(18)
-            .SetFrmSize(Me, Me.OKButton, 12)
+            .SetFrmSize(Me, Me.btnBacka, Me.OKButton, 12)
         End With
 
     End Sub

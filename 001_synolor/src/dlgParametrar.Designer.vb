@@ -91,7 +91,7 @@ Partial Class dlgParametrar
         Me.chkGeAefDef.AutoSize = True
         Me.chkGeAefDef.BackColor = System.Drawing.SystemColors.Control
         Me.chkGeAefDef.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkGeAefDef.Location = New System.Drawing.Point(0, 0)
+        Me.chkGeAefDef.Location = New System.Drawing.Point(8, 194)
         Me.chkGeAefDef.Name = "chkGeAefDef"
         Me.chkGeAefDef.Size = New System.Drawing.Size(98, 17)
         Me.chkGeAefDef.TabIndex = 8
@@ -101,7 +101,7 @@ Partial Class dlgParametrar
         'frameGeAefDef
         '
         Me.frameGeAefDef.BackColor = System.Drawing.SystemColors.Control
-        Me.frameGeAefDef.Controls.Add(Me.chkGeAefDef)
+        Me.Controls.Add(Me.chkGeAefDef)
         Me.frameGeAefDef.Controls.Add(Me.edtAsAef)
         Me.frameGeAefDef.Controls.Add(Me.edtAef)
         Me.frameGeAefDef.Controls.Add(Me.edtDef)

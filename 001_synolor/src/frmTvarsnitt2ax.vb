@@ -85,6 +85,6 @@ Public Class frmTvarsnitt2ax
         t.DiagramId = enumGraphics.eTvarsnittDiagram ' Skriver ut snittkrafter etc.
         ' Clears only the local reference, not the shared object.
         t = Nothing
-        caePrintPreviewDialog.PreViewGraphics(Me, 10)
+        synolorPrintPreviewDialog.PreViewGraphics(Me, 10)
     End Sub
 End Class

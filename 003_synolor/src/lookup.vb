@@ -22,13 +22,6 @@ Public Enum enumDXF_Layers
     eDXF_Layer_9
     eDXF_Layer_10
 End Enum
-''' <summary>
-''' min is 0, the default for an unassigned variable of this type.
-''' </summary>
-Public Enum enumEnvelope
-    min
-    max
-End Enum
 
 Public Enum enumForceRowReduction
     rb8
@@ -204,11 +197,6 @@ Public Enum enumDiagramTyp
     emax
     emin
     ez
-End Enum
-Public Enum enumAsvFmStatusCode
-    OK
-    VrdcOK
-    LTB
 End Enum
 ''' <summary>
 ''' eStd is 0, so an unassigned variable of this type means eStd.

@@ -174,9 +174,9 @@ Public Module basBetongMaterial
             FCT = SPCBTG(3)
             FBTG(eecu1) = SPCBTG(4)
         End If
-        Dim GammaKls As Single
-        ' National-annex factor on design strengths: 0.85 for Norway, 1 for the other listed
-        ' annexes. It scales eFct and eFcc, never eEcc.
+        Dim GammaKls As Single = 1
+        ' National-annex factor on design strengths: 0.85 for Norway, 1 for the other annexes.
+        ' It scales eFct and eFcc, never eEcc.
         Select Case clsEcNad.Nad
             Case enumEcNad.eStd
                 GammaKls = 1

@@ -18,12 +18,12 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
             Return enumRebarStatusCode.Ok
         End If
 
-        ' For eBottom the bottom bars become the compression layer. en is mirrored so that en
+        ' For eTop the bottom bars become the compression layer. en is mirrored so that en
         ' and the new value sum to -h: h = 0.5 and en = -0.1 give -0.4. MEd is made positive.
         eSectionTension = TensionSide(NEd, MEd, h, en)
 
         Select Case eSectionTension
-            Case enumSectionTensionSide.eBottom
+            Case enumSectionTensionSide.eTop
                 Asc = AsBottom
                 Ast = AsTop
                 en = -(h + en)

@@ -63,7 +63,7 @@ Public Class clsInputSectionForcesList
             {"Snittkrafter................................................@", _
              "       Brottstadie........   Bruksstadie........", _
              "Snitt     NEd        MEd       NEd         MEd     Höjd  Nexc", _
-             " nr        kN        kMm        kN         kNm      mm    m"}
+             " nr        kN        kNm        kN         kNm      mm   mm"}
 
         cyraDex.Doc.BeginTable(5)
         Dim n As Integer = 1

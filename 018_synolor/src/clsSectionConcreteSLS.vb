@@ -104,7 +104,8 @@ Public Class clsSectionConcreteSLS
         SetSectionTensionSide(eSectionTension)
         Asc.Area = 0 : Ast.Area = 0
         ' Both areas are already zero here, so StdI holds the properties of the concrete alone.
-        CalcStiffnesStdI(h)
+        ' CalcIyid, unlike CalcStiffnesStdI, keeps Asc and Ast as the tension side set them.
+        CalcIyid(h, StdI)
 
         StdII.Mdcracked = CalcMdcracked(NEd, h, en)
 

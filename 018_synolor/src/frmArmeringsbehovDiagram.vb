@@ -70,7 +70,7 @@ Public Class frmArmeringsbehovDiagram
 
             Case "buttonCopy"
 
-                Call cyraDex.frm.CopyToClipboard(Me.Picture1, 2)
+                Call cyraDex.frm.CopyToClipboard(Me.Picture1, enumGraphics.eArmeringsbehov)
 
             Case "buttonPrint"
 

@@ -190,8 +190,8 @@ Public Class frmMain
                     status = dlgSection.Status
 
                 Case 3
-                    cyraDex.frm.ShowDlgModal(Me, dlgRebarArrange)
-                    status = dlgRebarArrange.Status
+                    cyraDex.frm.ShowDlgModal(Me, dlgAntalJarnPerLager)
+                    status = dlgAntalJarnPerLager.Status
 
                 Case 4
                     cyraDex.frm.ShowDlgModal(Me, dlgParam)
@@ -298,7 +298,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuIndata_AntalJarnPerLager_Click(sender As Object, e As EventArgs) Handles mnuIndata_AntalJarnPerLager.Click
-        cyraDex.frm.ShowDlgModal(Me, dlgRebarArrange)
+        cyraDex.frm.ShowDlgModal(Me, dlgAntalJarnPerLager)
         Call Modifierad()
     End Sub
 

@@ -3,6 +3,8 @@ Imports System.Windows.Forms
 Public Class clsEc102
 
     Public Lasteffekt As New clsLasteffekt
+    ' Its constructor fills the shared list of load types (clsLoadType_Base.Lista).
+    Public LoadType As New clsLoadType
 
     Public Rapport As New clsRapport
     Public Graphics As New clsGraphics
@@ -10,6 +12,8 @@ Public Class clsEc102
     Sub New()
 
         Lasteffekt.LastKomb.Comb.DefaultInput()
+        ' The SLS pass (CalcSLS) combines with its own factors, which otherwise stay 0.
+        Lasteffekt.LastKombSLS.Comb.DefaultInput()
 
     End Sub
 
@@ -68,7 +72,7 @@ Public Class clsEc102
         Lasteffekt.Snittkrafter.PlusHojdCalc = CSng(Lasteffekt.Snittkrafter.Lager.PlusHojd.num - 0.02)
         Lasteffekt.Snittkrafter.InitLagerFriktion()
         Lasteffekt.LastKomb.Kombinera(Lasteffekt.Snittkrafter)
-        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
             Lasteffekt.LastKomb.GetResult(e, MaxV)
             SkevMy0(e) = MaxV(4)
         Next
@@ -96,7 +100,7 @@ Public Class clsEc102
         Lasteffekt.Snittkrafter.PlusHojdCalc = CSng(Lasteffekt.Snittkrafter.Lager.PlusHojd.num - 0.02)
         Lasteffekt.Snittkrafter.InitLagerFriktion()
         Lasteffekt.LastKombSLS.Kombinera(Lasteffekt.Snittkrafter)
-        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
             Lasteffekt.LastKombSLS.GetResult(e, MaxV)
             SkevMy0(e) = MaxV(4)
         Next
@@ -137,7 +141,7 @@ Public Class clsEc102
         Dim MyCc As Single
         Dim My As Single
         Dim e As enumSnittkraftTyp
-        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
 
             Lasteffekt.LastKomb.GetResult(e, EdULS)
             Lasteffekt.LastKombSLS.GetResult(e, EdSLS)
@@ -165,7 +169,7 @@ Public Class clsEc102
 
         Dim Text As String = ""
         Dim e As enumSnittkraft
-        For e = enumSnittkraft.eSnittKraft_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For e = enumSnittkraft.eSnittKraft_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
 
             Lasteffekt.LastKomb.GetResult(e, MaxV)
 
@@ -191,24 +195,23 @@ Public Class clsEc102
         Dim Grans As String = Nothing
 
         Select Case Lasteffekt.LastKomb.Comb.Lista.Index
-            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_DA1A,
-                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_DA1B,
-                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_DA2,
-                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_DA3
+            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_EQU,
+                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_Ba,
+                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_Bb_da2,
+                    clsLoadCombBridge.enumLastKombLista.eLastKombLista_ULS_Bb_da3
 
                 Grans = "Brottstadie"
-            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_SLS_Char,
+            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_SLS_K,
+                        clsLoadCombBridge.enumLastKombLista.eLastKombLista_SLS_F,
                         clsLoadCombBridge.enumLastKombLista.eLastKombLista_SLS_QP
                 Grans = "Bruksgräns"
-            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_NonSeismicDesign
-                Grans = "Sättning"
             ' Accident combinations share the ultimate-state label.
-            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_Olycka
+            Case clsLoadCombBridge.enumLastKombLista.eLastKombLista_Olycks
                 Grans = "Brottstadie"
 
         End Select
 
-        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For e = enumSnittkraftTyp.eSnittKraftTyp_Max_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
 
             Lasteffekt.LastKomb.GetResult(e, MaxV)
 

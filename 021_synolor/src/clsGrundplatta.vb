@@ -178,7 +178,7 @@ Public Class clsGrundplatta
         Dim e As enumSnitt
 
 
-        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_ex_h
+        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_end
             Laster(0).CurrentSnitt = e
             xKRD(e) = Laster(0).Krd
             h(e) = t_bpl.num
@@ -187,7 +187,7 @@ Public Class clsGrundplatta
         msz = msz & "Snitt" & vbTab & "xkrd" & vbTab &
                 "h" & vbTab & "h" & vbTab &
                 "bw" & vbTab & "nexc" & vbCrLf
-        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_ex_h
+        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_end
             msz = msz & (e + 1).ToString("#") & vbTab & xKRD(e).ToString("#.00") & vbTab &
                                             (h(e) * 1000).ToString("#") & vbTab &
                                             (h(e) * 1000).ToString("#") & vbTab &
@@ -225,7 +225,7 @@ Public Class clsGrundplatta
         ' 5 give 2.5 against 1, so it goes left.
         Dim BackFill As Boolean = (mx_left - mxv) > (mxh - mx_right)
 
-        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_ex_h
+        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_end
             mNEd_max(e) = 0.0#
             ' Sentinels so the first combination replaces both extremes.
             mMEd_max(e) = -9999999 ' Negativa max moment
@@ -236,7 +236,7 @@ Public Class clsGrundplatta
             mVEd_min(e) = 0.0#
         Next
 
-        For ne = enumSnittkraftTyp.eSnittKraftTyp_Min_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_Mz
+        For ne = enumSnittkraftTyp.eSnittKraftTyp_Min_Px To enumSnittkraftTyp.eSnittKraftTyp_Min_M_k4
 
             ' When index 4 is 1.0 or less in magnitude, mq, mbxeff and mexLeft keep the previous
             ' combination's values.
@@ -278,7 +278,7 @@ Public Class clsGrundplatta
 
             ' N and V are kept with the combination that gives the extreme moment, not enveloped
             ' on their own.
-            For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_ex_h
+            For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_end
                 NEd(e) = 0.0#
                 MEd(e) = 0.0#
                 VEd(e) = 0.0#
@@ -339,7 +339,7 @@ Public Class clsGrundplatta
                                 "VEdmin" & vbTab &
                                 "NEdmax" & vbTab & "MEdmax" & vbTab &
                                 "VEdmax" & vbCrLf
-        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_ex_h
+        For e = enumSnitt.eSnitt_bpl_beg To enumSnitt.eSnitt_bpl_end
             msz = msz & (e + 1).ToString("#") & vbTab &
                            mNEd_min(e).ToString("#.00") & vbTab &
                            mMEd_min(e).ToString("#.00") & vbTab &

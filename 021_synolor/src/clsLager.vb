@@ -34,7 +34,7 @@ Public Class clsLager
             .AddItem = "Fast"           '0
             .AddItem = "Ensidigt"       '1
             .AddItem = "Allsidigt"      '2
-            .Index = enumLagerTyp.Ensidigt
+            .Index = enumLagerTyp.eLagerTyp_Ensidigt
         End With
 
         With PlusHojd
@@ -70,7 +70,7 @@ Public Class clsLager
         If FriktionStd.Value Then
             Return CSng(0.05)
         Else
-            If Typ.Index = enumLagerTyp.Fast Then
+            If Typ.Index = enumLagerTyp.eLagerTyp_Fast Then
                 Return CSng(0.0)
             Else
 
@@ -93,7 +93,7 @@ Public Class clsLager
         If FriktionStd.Value Then
             Return CSng(0.0#)
         Else
-            If Typ.Index = enumLagerTyp.Fast Then
+            If Typ.Index = enumLagerTyp.eLagerTyp_Fast Then
                 Return CSng(0.0)
             Else
 
@@ -111,7 +111,7 @@ Public Class clsLager
         If FriktionStd.Value Then
             Return True
         Else
-            If Typ.Index = enumLagerTyp.Fast Then
+            If Typ.Index = enumLagerTyp.eLagerTyp_Fast Then
                 Return False
             Else
                 Return True

@@ -165,7 +165,7 @@ Public Class clsLasteffektGrundplatta
     ''' </summary>
     Public Sub Calc()
         Select Case meLast
-            Case enumLaster.eEgentyngd_d, enumLaster.eEgentyngd_jord, enumLaster.eEnbartvind, enumLaster.ePinstep
+            Case enumLaster.eEgentyngd_bpl, enumLaster.eEgentyngd_jord, enumLaster.eOverlast_bpl, enumLaster.eGrundtryck
             Case Else
                 Exit Sub
         End Select

@@ -59,7 +59,7 @@ Public Class dlgLastKombinationer
     End Sub
     Private Sub mnuArkiv_SkrivUt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArkiv_SkrivUt.Click
         cyraDex.Construction.ReportType = enumReportType.eLastkombinationer
-        Call caePrintPreviewDialog.PreViewReport(Me, enumCaeChapters.eLaster)
+        Call synolorPrintPreviewDialog.PreViewReport(Me, 10)
     End Sub
 
 #Region "Grid"

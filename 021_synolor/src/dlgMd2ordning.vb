@@ -16,7 +16,7 @@ Public Class dlgMd2ordning
 
 
         cmbBtgKlass.Items.Clear()
-        For i = 0 To cyraDex.Construction.Lasteffekt.Md2ordning.Betong.Desc
+        For i = 0 To cyraDex.Construction.Lasteffekt.Md2ordning.Betong.Antal - 1
             cmbBtgKlass.Items.Insert(i, cyraDex.Construction.Lasteffekt.Md2ordning.Betong.Desc(i))
         Next
 
@@ -40,9 +40,9 @@ Public Class dlgMd2ordning
     End Sub
 
     Private Sub cmbBtgKlass_Validating(sender As Object, e As CancelEventArgs) Handles cmbBtgKlass.Validating
-        ' SelectedIndex is -1 when the typed text matches no list item, and that -1 is stored as
-        ' it is.
-        cyraDex.Construction.Lasteffekt.Md2ordning.Betong.fck = cmbBtgKlass.SelectedIndex
+        ' SelectedIndex is -1 when the typed text matches no list item, and that -1 leaves the
+        ' class as it was.
+        cyraDex.Construction.Lasteffekt.Md2ordning.Betong.Index = cmbBtgKlass.SelectedIndex
 
     End Sub
 

@@ -128,3 +128,14 @@ Public Enum enumLanguage
     [En]
     [Sv]
 End Enum
+
+''' <summary>
+''' Enveloppering av en lastrad, i samma ordning som clsSnittKrafter.EnvelopTexter.
+''' </summary>
+Public Enum enumEnvelop
+    envelop_perm
+    envelop_max
+    envelop_min
+    envelop_var
+    envelop_alter
+End Enum

@@ -46,6 +46,7 @@
         Me.mnuIndata_Forutsattningar = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuIndata_Lasteffekt = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuIndata_Lastkombinationer = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuIndata_Huvudlast = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.mnuRapport = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuRapport_Indata = New System.Windows.Forms.ToolStripMenuItem()
@@ -53,6 +54,8 @@
         Me.mnuRapport_Lastkombinationer = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuRapport_Lasteffekt = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuRapport_Lasteffekte0 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuRapport_LasteffektNcrL0 = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuRapport_Lagerkrafter = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuRapport_LasteffektGrundlaggning = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuRapport_SnittkrafterBottenplatta = New System.Windows.Forms.ToolStripMenuItem()
@@ -60,6 +63,7 @@
         Me.buttonNew = New System.Windows.Forms.ToolStripButton()
         Me.buttonOpen = New System.Windows.Forms.ToolStripButton()
         Me.buttonSave = New System.Windows.Forms.ToolStripButton()
+        Me.buttonPrint = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.buttonGuiden = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
@@ -210,7 +214,7 @@
         '
         'mnuIndata
         '
-        Me.mnuIndata.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuIndata_Guiden, Me.ToolStripSeparator6, Me.mnuIndata_Forutsattningar, Me.mnuIndata_Lasteffekt, Me.mnuIndata_Lastkombinationer})
+        Me.mnuIndata.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuIndata_Guiden, Me.ToolStripSeparator6, Me.mnuIndata_Forutsattningar, Me.mnuIndata_Lasteffekt, Me.mnuIndata_Lastkombinationer, Me.mnuIndata_Huvudlast})
         Me.mnuIndata.Name = "mnuIndata"
         Me.mnuIndata.Size = New System.Drawing.Size(52, 20)
         Me.mnuIndata.Text = "&Indata"
@@ -245,6 +249,12 @@
         Me.mnuIndata_Lastkombinationer.Size = New System.Drawing.Size(182, 22)
         Me.mnuIndata_Lastkombinationer.Text = "Lastkombinationer..."
         '
+        'mnuIndata_Huvudlast
+        '
+        Me.mnuIndata_Huvudlast.Name = "mnuIndata_Huvudlast"
+        Me.mnuIndata_Huvudlast.Size = New System.Drawing.Size(182, 22)
+        Me.mnuIndata_Huvudlast.Text = "Huvudlast..."
+        '
         'MenuStrip1
         '
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuArkiv, Me.mnuIndata, Me.mnuRapport, Me.mnuHjalp})
@@ -256,7 +266,7 @@
         '
         'mnuRapport
         '
-        Me.mnuRapport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRapport_Indata, Me.mnuRapport_Lasteffekter, Me.mnuRapport_Lastkombinationer, Me.ToolStripSeparator10, Me.mnuRapport_Lasteffekt, Me.mnuRapport_Lagerkrafter, Me.mnuRapport_LasteffektGrundlaggning, Me.mnuRapport_SnittkrafterBottenplatta})
+        Me.mnuRapport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuRapport_Indata, Me.mnuRapport_Lasteffekter, Me.mnuRapport_Lastkombinationer, Me.ToolStripSeparator10, Me.mnuRapport_Lasteffekt, Me.mnuRapport_Lasteffekte0, Me.mnuRapport_LasteffektNcrL0, Me.mnuRapport_Lagerkrafter, Me.mnuRapport_LasteffektGrundlaggning, Me.mnuRapport_SnittkrafterBottenplatta})
         Me.mnuRapport.Name = "mnuRapport"
         Me.mnuRapport.Size = New System.Drawing.Size(61, 20)
         Me.mnuRapport.Text = "Rapport"
@@ -295,6 +305,20 @@
         Me.mnuRapport_Lasteffekt.Size = New System.Drawing.Size(209, 22)
         Me.mnuRapport_Lasteffekt.Text = "Dim. Lasteffekt..."
         '
+        'mnuRapport_Lasteffekte0
+        '
+        Me.mnuRapport_Lasteffekte0.Enabled = False
+        Me.mnuRapport_Lasteffekte0.Name = "mnuRapport_Lasteffekte0"
+        Me.mnuRapport_Lasteffekte0.Size = New System.Drawing.Size(209, 22)
+        Me.mnuRapport_Lasteffekte0.Text = "Dim. Lasteffekt e0..."
+        '
+        'mnuRapport_LasteffektNcrL0
+        '
+        Me.mnuRapport_LasteffektNcrL0.Enabled = False
+        Me.mnuRapport_LasteffektNcrL0.Name = "mnuRapport_LasteffektNcrL0"
+        Me.mnuRapport_LasteffektNcrL0.Size = New System.Drawing.Size(209, 22)
+        Me.mnuRapport_LasteffektNcrL0.Text = "Dim. Lasteffekt L0 NCr..."
+        '
         'mnuRapport_Lagerkrafter
         '
         Me.mnuRapport_Lagerkrafter.Enabled = False
@@ -318,7 +342,7 @@
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.buttonNew, Me.buttonOpen, Me.buttonSave, Me.ToolStripSeparator4, Me.buttonGuiden, Me.ToolStripSeparator5, Me.buttonCopyLastKomb, Me.buttonCopySnittkrafter, Me.ToolStripSeparator9, Me.buttonOverforingSkevbojning, Me.buttonOverforingRymdpalgrupp, Me.buttonOverforingPlattgrundlaggning})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.buttonNew, Me.buttonOpen, Me.buttonSave, Me.buttonPrint, Me.ToolStripSeparator4, Me.buttonGuiden, Me.ToolStripSeparator5, Me.buttonCopyLastKomb, Me.buttonCopySnittkrafter, Me.ToolStripSeparator9, Me.buttonOverforingSkevbojning, Me.buttonOverforingRymdpalgrupp, Me.buttonOverforingPlattgrundlaggning})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(703, 25)
@@ -351,6 +375,15 @@
         Me.buttonSave.Name = "buttonSave"
         Me.buttonSave.Size = New System.Drawing.Size(23, 22)
         Me.buttonSave.Text = "Spara indatafil"
+        '
+        'buttonPrint
+        '
+        Me.buttonPrint.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.buttonPrint.Image = Global.synolor.My.Resources.Resources.PrintPreviewDialogControl_699
+        Me.buttonPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.buttonPrint.Name = "buttonPrint"
+        Me.buttonPrint.Size = New System.Drawing.Size(23, 22)
+        Me.buttonPrint.Text = "Skriv ut"
         '
         'ToolStripSeparator4
         '
@@ -628,4 +661,8 @@
     Friend WithEvents mnuRapport_LasteffektGrundlaggning As ToolStripMenuItem
     Friend WithEvents mnuRapport_SnittkrafterBottenplatta As ToolStripMenuItem
     Friend WithEvents mnuArkiv_OpenRecent As ToolStripMenuItem
+    Friend WithEvents mnuIndata_Huvudlast As ToolStripMenuItem
+    Friend WithEvents mnuRapport_Lasteffekte0 As ToolStripMenuItem
+    Friend WithEvents mnuRapport_LasteffektNcrL0 As ToolStripMenuItem
+    Friend WithEvents buttonPrint As ToolStripButton
 End Class

@@ -113,6 +113,8 @@ Public Class frmMain
         aRad(13) = "Sigma min -x+y"
 
         With LastKombGrid
+            ' Without this the 14th row would be the grid's empty new row.
+            .AllowUserToAddRows = False
             .ColumnCount = 6
             .RowCount = 14
             .ReadOnly = True
@@ -172,6 +174,8 @@ Public Class frmMain
         mnuRapport_Indata.Enabled = True
         mnuRapport_Lagerkrafter.Enabled = True
         mnuRapport_Lasteffekt.Enabled = True
+        mnuRapport_Lasteffekte0.Enabled = True
+        mnuRapport_LasteffektNcrL0.Enabled = True
         mnuRapport_LasteffektGrundlaggning.Enabled = True
         mnuRapport_SnittkrafterBottenplatta.Enabled = True
         mnuRapport_Lasteffekter.Enabled = True
@@ -383,8 +387,11 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub mnuIndata_Huvudlast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuIndata_Huvudlast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Huvudlast.Click
         cyraDex.frm.ShowDlgModal(Me, dlgHuvudlast)
+
+        'Markera modellen som modifierad och vad som ska uppdaters
+        Call Modifierad()
     End Sub
 
 #End Region
@@ -420,12 +427,12 @@ Public Class frmMain
         Call PreViewReport()
     End Sub
 
-    Private Sub mnuRapport_Lasteffekte0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRapport_Lasteffekte0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRapport_Lasteffekte0.Click
         cyraDex.Construction.Rapport.Typ = enumReportType.eLastkomb_e0
         Call PreViewReport()
     End Sub
 
-    Private Sub mnuRapport_LasteffektNcrL0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRapport_LasteffektNcrL0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRapport_LasteffektNcrL0.Click
         cyraDex.Construction.Rapport.Typ = enumReportType.eLastkomb_L0_NCr
         Call PreViewReport()
     End Sub

@@ -1,0 +1,93 @@
+Imports Xunit
+Imports synolor
+
+Public Class FileTests
+
+    <Fact>
+    Public Sub LasteffekterFranCsvFil()
+        Dim path As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(path, "Last;PlusHojd;Envelop;Px;Mx;Py;My;Pz;Mz" & vbCrLf &
+                                   "Egentyngd_a;17,2;Perm;1;2;3;4;100;6" & vbCrLf &
+                                   "Trafik_LM1_TS;17,2;Max;0;0;10;0;50;0" & vbCrLf, Text.Encoding.UTF8)
+        cyraDex = New clscaeApp
+        With cyraDex.Construction.Lasteffekt
+            .LasteffektFromCsv.FilePath = path
+            .LasteffektFromCsv.Read()
+            Assert.Equal(2S, .Snittkrafter.Antal)
+            .Snittkrafter.Current = 1
+            Assert.Equal({"Trafik_LM1_TS", "Max"}, {.Snittkrafter.LastText, .Snittkrafter.EnvelopText})
+            Assert.Equal({17.2!, 10, 50}, {.Snittkrafter.PlusHojd, .Snittkrafter.Py, .Snittkrafter.Pz})
+        End With
+        IO.File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub ResultatfilFranBrigadeMedLandfaste()
+        Dim path As String = IO.Path.GetTempFileName() & ".txt"
+        IO.File.WriteAllText(path, "Bearing    1 upplag" & vbCrLf &
+                                   "   Load Case: Dead Weight - perm" & vbCrLf &
+                                   "    Value   1.0  2.0  -100.0  3.0  4.0  5.0" & vbCrLf &
+                                   "Bearing    2 upplag" & vbCrLf &
+                                   "   Load Case: Dead Weight - perm" & vbCrLf &
+                                   "    Value   9.0  9.0  -900.0  9.0  9.0  9.0" & vbCrLf)
+        cyraDex = New clscaeApp
+        With cyraDex.Construction.Lasteffekt
+            .Brigade.FilePath = path
+            .Brigade.ReadBearing()
+            Assert.Equal({1, 2}, .Brigade.Bearing.Keys)
+            ' dlgLasteffektOppna: OK reads the chosen bearing, then adds the abutment loads.
+            .Brigade.ReadFile(1)
+            Assert.Equal(1S, .Snittkrafter.Antal)
+            .Snittkrafter.Current = 0
+            Assert.Equal(clsLoadType.enumStandard.eDeadweight, .Snittkrafter.Last)
+            ' Px and My keep the report's sign, the others are turned.
+            Assert.Equal({1, -3, -2, 4, 100, -5}, {.Snittkrafter.Px, .Snittkrafter.Mx, .Snittkrafter.Py, .Snittkrafter.My_, .Snittkrafter.Pz, .Snittkrafter.Mz})
+            Assert.True(IO.File.Exists(Left(path, Len(path) - 3) & "csv"))
+            .Landfaste(0)
+            Assert.Equal(6S, .Snittkrafter.Antal)
+        End With
+        IO.File.Delete(path) : IO.File.Delete(Left(path, Len(path) - 3) & "csv")
+    End Sub
+
+    <Fact>
+    Public Sub LastkombinationsfaktorerSparasOchKopplas()
+        Dim path As String = IO.Path.GetTempFileName()
+        cyraDex = New clscaeApp
+        Dim comb As clsLoadCombBridge = cyraDex.Construction.Lasteffekt.LastKomb.Comb
+        comb.FilePath = path
+        comb.SetValuesToCsvFile()
+        Assert.StartsWith("Text;EQU_Max;EQU_Min;ULS_Ba_Max;", IO.File.ReadAllLines(path)(0))
+        comb.Current = 0
+        comb.Last_Faktor_ULS_Ba_Max = 9
+        comb.GetValuesFromCsvFile()
+        comb.Current = 0
+        Assert.Equal(1.35!, comb.Last_Faktor_ULS_Ba_Max)
+        Assert.Equal(path, cyraDex.InputParam.GetIndataParamText(enumInPar.eLastKomb_File_Name))
+        IO.File.Delete(path)
+    End Sub
+
+    <Fact>
+    Public Sub SparaOchOppnaIndatafil()
+        Dim path As String = IO.Path.GetTempFileName()
+        Dim c As clsEc102 = CalcTests.NyModell("Egentyngd_a", 10, 5, 100)
+        c.Lasteffekt.Snittkrafter.AktuellPlusHojd.num = 14.4!
+        c.Lasteffekt.Snittkrafter.Lager.Typ.Index = enumLagerTyp.eLagerTyp_Allsidigt
+        c.Lasteffekt.Md2ordning.Betong.Index = 6
+        c.Lasteffekt.BX.num = 5.5!
+        c.Modifierad()
+        Dim Fore As Single() = CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)
+        cyraDex.InputParam.SetIndataFileName(path)
+        Assert.True(cyraDex.SaveInputfile())
+
+        cyraDex = New clscaeApp
+        cyraDex.GetInputDataStd(path)
+        c = cyraDex.Construction
+        Assert.Equal(14.4!, c.Lasteffekt.Snittkrafter.AktuellPlusHojd.num)
+        Assert.Equal(enumLagerTyp.eLagerTyp_Allsidigt, CType(c.Lasteffekt.Snittkrafter.Lager.Typ.Index, enumLagerTyp))
+        Assert.Equal("C40/50", c.Lasteffekt.Md2ordning.Betong.Desc)
+        Assert.Equal(5.5!, c.Lasteffekt.BX.num)
+        c.Modifierad()
+        Assert.Equal(Fore, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz))
+        IO.File.Delete(path)
+    End Sub
+End Class
