@@ -283,7 +283,7 @@ LBLIter:
                 u0 = CType(u0_cirkular_kant_pelare(bx, d), Single)
                 u1 = CType(u1_cirkular_kant_pelare(bx, d), Single)
                 If Pkant = "X" Then
-                    beta = Beta_cirkular_kant_pelare(ey, u1, by, d)
+                    beta = Beta_cirkular_kant_pelare(ey, u1, bx, d)
                 Else
                     beta = Beta_cirkular_kant_pelare(ex, u1, bx, d)
                 End If

@@ -93,8 +93,10 @@ Public Class clsEc230
         With BetongMaterial
             ' Asx is built from the top reinforcement and Asy from the bottom reinforcement.
             Asx.Init(enumSectionSide.eTop, Punching.Plattjocklek.num, .ArmeringOk.diam.num, .CmOk.num, .ArmeringByg.diam.num, .Dmax.num)
+            Asx.eSectionTension = enumSectionTensionSide.eTop      'd = h - c - fi/2
             Asx.Desc = .ArmeringOk.Lista.text
             Asy.Init(enumSectionSide.eBottom, Punching.Plattjocklek.num, .ArmeringUk.diam.num, .CmUk.num, .ArmeringByg.diam.num, .Dmax.num)
+            Asy.eSectionTension = enumSectionTensionSide.eBottom   'd = h - c - fi/2
             Asy.Desc = .ArmeringUk.Lista.text
             Stirrup.Init(.ArmeringByg.diam.num)
             Stirrup.Desc = .ArmeringByg.Lista.text
