@@ -379,11 +379,11 @@ Public Class clsConcreteMaterial
     Public Sub ReportConcreteSLS()
 
         Dim szen1() As String = {"Material properties SLS .....................................@", _
-                                 "Concrete..........  fcm        fctk0,05     Ecm  @", _
+                                 "Concrete..........  fctm       fctk0,05     Ecm  @", _
                                  "                    MPa          MPa        GPa "}
 
         Dim szsv1() As String = {"Materialparametrar bruksstadie...............................@", _
-                                 "Betong ...........  fcm        fctk0,05     Ecm @", _
+                                 "Betong ...........  fctm       fctk0,05     Ecm @", _
                                  "                    MPa          MPa        GPa"}
         Dim sz() As String
         If clsfrm.CurrentLanguage = enumLanguage.En Then

@@ -76,6 +76,8 @@ With SectionAnalyzeConcrete
 .Section.GenSection()
 .Concrete = BetongMaterial.Betong
 .Zeta = Parametrar.ZetaUk.num
+' CrackControl takes Zeta from the edge in tension, so both edges get the entered value.
+.Zetatop = .Zeta : .Zetabottom = .Zeta
 .fiEff = Parametrar.FIeff.num
 ' ecs and ep are entered in ‰ and passed on as strain. Es is entered in GPa and passed on as MPa.
 .ecs = Parametrar.ecs.num / 1000
@@ -189,8 +191,11 @@ Do : I2 = I2 - 2 : Loop Until IID > 10 ^ I2
 If eStatusCode = enumSLSStatusCode.I Then
     cyraDex.Doc.AddWrite({"A", "T54", "F7.2", "A"}, New Object() {aStd(8), SCT, " MPa"})
 End If
-    If AsTop.areamm2 > 1 Then cyraDex.Doc.AddWrite({"A", "T54", "F7.1", "A"}, New Object() {aStd(9), SSC, " MPa"})
-    If AsBottom.areamm2 > 1 Then cyraDex.Doc.AddWrite({"A", "T54", "F7.1", "A"}, New Object() {aStd(10), SST, " MPa"})
+    ' SSC belongs to the bars at the compressed edge and SST to those at the tensioned edge, which are the top bars when the top is in tension.
+    Dim AsC As Object = AsTop, AsT As Object = AsBottom
+    If SectionAnalyzeConcrete.TensionSide(NEdSLS / 1000, MEdSLS / 1000, Tvarsnitt.h.num, SnittKrafter.en.num) = enumSectionTensionSide.eTop Then AsC = AsBottom : AsT = AsTop
+    If AsC.areamm2 > 1 Then cyraDex.Doc.AddWrite({"A", "T54", "F7.1", "A"}, New Object() {aStd(9), SSC, " MPa"})
+    If AsT.areamm2 > 1 Then cyraDex.Doc.AddWrite({"A", "T54", "F7.1", "A"}, New Object() {aStd(10), SST, " MPa"})
 End Sub
 
 
