@@ -4,6 +4,11 @@ Imports System.Windows.Forms
 Public Class clsGraphics : Inherits clsGraphics_bas
 
 
+    ''' <summary>
+    ''' Draw-object id of the wall outline.
+    ''' </summary>
+    Private Const eBox As Integer = 0
+
     Private xstart As Single = 10.0
 
     Private zstart As Single

@@ -93,7 +93,7 @@ Public Class clsLasteffektStodMur
         Get
 
             Select Case mCurrentSnitt
-                Case enumSnitt.eSnitt_mur_0, enumSnitt.eSnitt_mur_50, enumSnitt.eSnitt_mur_100, enumSnitt.eSnitt_mur_150, enumSnitt.eSnitt_mur_200
+                Case enumSnitt.eSnitt_mur_0, enumSnitt.eSnitt_mur_25, enumSnitt.eSnitt_mur_50, enumSnitt.eSnitt_mur_75, enumSnitt.eSnitt_mur_100
                     Krd = mz(mCurrentSnitt)
                 Case Else
                     Krd = mx(mCurrentSnitt)
