@@ -9,7 +9,10 @@ Public Class clsConcrete
     Inherits clsBetong
 
     ''' <summary>Resultant [MN] of the stress block of the last Block call.</summary>
-    Public Fc As Double
+    Private m_Fc As Double
+    Public Function Fc() As Double
+        Return m_Fc
+    End Function
     ''' <summary>Depth of that resultant from the compressed edge, as a part of x.</summary>
     Public beta As Single
 
@@ -80,6 +83,24 @@ Public Class clsConcrete
         End Get
     End Property
 
+    ''' <summary>Coefficient CRd,c of the shear capacity without shear reinforcement, Ec2 6.2.2 (1): 0.18/γc.</summary>
+    Public Function Crdc() As Single
+        Return 0.18 / gammac
+    End Function
+
+    ''' <summary>
+    ''' Node stress limit [MPa] of Ec2 6.5.4 (6.60): ν'·fcd with ν' = 1 − fck/250 (k1 = 1.0, no
+    ''' tie anchored in the node).
+    ''' </summary>
+    Public Function SigmaRdMax() As Single
+        Return (1 - fckEff / 250) * fcd
+    End Function
+
+    ''' <summary>Node stress limit [MPa] of Ec2 6.5.4 (5), triaxial compression: k4·ν'·fcd, k4 = 3.0.</summary>
+    Public Function SigmaRdMax_k4() As Single
+        Return 3.0! * SigmaRdMax()
+    End Function
+
     ''' <summary>
     ''' The rectangular stress block of Ec2 3.1.7 (3) for the compression depth x [m] of Section:
     ''' height λx, stress η·fcd, over the width getbw(z) at the depth z from the compressed edge.
@@ -101,7 +122,7 @@ Public Class clsConcrete
             A += b * dz
             Az += b * dz * z
         Next
-        Fc = eta * fcd * A
+        m_Fc = eta * fcd * A
         If A > 0 And x > 0 Then beta = CSng(Az / A / x) Else beta = lambda / 2
     End Sub
 

@@ -26,6 +26,8 @@ Public Class clsRebar
 
     Private meSectionTension As enumSectionTensionSide
     Private Arrange As clsRebarArrange
+    ''' <summary>Design tensile strength [MPa] of the concrete round the bars, set by the caller (clsConcrete.fctd).</summary>
+    Public fctd As Single
     Public Sub New()
     End Sub
 
@@ -237,6 +239,19 @@ Public Class clsRebar
     End Function
 
     ''' <summary>
+    ''' Basic required anchorage length [m] of one bar at the design stress sigmasd [MPa], Ec2 8.4.3:
+    ''' lb,rqd = fi/4 · sigmasd/fbd, fbd = 2.25·η1·η2·fctd (8.4.2). η1 = 0.7 for top bars of a
+    ''' section over 250 mm (poor bond), else 1.0; η2 = (132 − fi[mm])/100 for fi over 32 mm.
+    ''' </summary>
+    Public Function lb(ByVal sigmasd As Single) As Single
+        Dim eta1 As Single = 1.0!
+        Dim eta2 As Single = 1.0!
+        If meSectionSide = enumSectionSide.eTop And h > 0.25 Then eta1 = 0.7!
+        If fi > 0.032 Then eta2 = (132 - fi * 1000) / 100
+        Return fi / 4 * sigmasd / (2.25! * eta1 * eta2 * fctd)
+    End Function
+
+    ''' <summary>
     ''' Mean steel stress over all bars, from a linear strain profile with ecu at the edge and the
     ''' neutral axis at depth z. Each layer is capped at fyd, and z must be nonzero. Also overwrites
     ''' d with the bar-weighted mean depth. With no bars it returns fyd and leaves d unchanged.
@@ -310,6 +325,53 @@ Public Class clsRebar
         For Each Rebar As Single In Rebars
             Area += Rebar * System.Math.PI * (fi ^ 2) / 4
             NoOfBars += Rebar
+        Next
+    End Sub
+
+    ''' <summary>The key the layer input is saved under, row i for layer i; set before initialize.</summary>
+    Public eInPar As enumInPar
+    ''' <summary>Input per layer (index 0 = layer 1): bars in the layer for a beam, spacing in mm for a slab; 0 is no bars.</summary>
+    Public Jarn(9) As clsHelTal
+
+    Public Sub initialize()
+        For i As Integer = 0 To 9
+            Jarn(i) = New clsHelTal(0, 999, 0)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Rebars from Jarn up to the last layer given: the count for a beam, 1000/spacing bars per
+    ''' metre for a slab (the inverse of LayerText). Then Area, NoOfBars and d follow.
+    ''' </summary>
+    Public Sub SetCalcRebars()
+        Rebars.Clear()
+        For i As Integer = 0 To 9
+            If Jarn(i).num > 0 Then
+                While Rebars.Count < i
+                    Rebars.Add(0)
+                End While
+                Rebars.Add(If(clsSecType.beam, Jarn(i).num, 1000.0! / Jarn(i).num))
+            End If
+        Next
+        SetAreaNoOfBars()
+        calcd()
+    End Sub
+
+    Public Function Modifierad() As Boolean
+        For i As Integer = 0 To 9
+            Modifierad = Jarn(i).Modifierad() Or Modifierad
+        Next
+    End Function
+
+    Public Sub SetIndataParam()
+        For i As Integer = 0 To 9
+            cyraDex.InputParam.SetIndataParamSingle(eInPar, Jarn(i).num, i)
+        Next
+    End Sub
+
+    Public Sub GetIndataParam()
+        For i As Integer = 0 To 9
+            Jarn(i).num = cyraDex.InputParam.GetIndataParamSingle(eInPar, i)
         Next
     End Sub
 

@@ -172,6 +172,7 @@ Public Class clsEc241
             Call AsBottom.InitSlab(enumSectionSide.eBottom, d, .ArmeringUk.diam.num, .CmUk.num,
                             0, .Dmax.num)
             AsBottom.Desc = .ArmeringUk.Lista.text
+            AsBottom.fctd = .Betong.fctd
             ' Set through the class name, so the diameter is shared by Res_x, Res_y and every
             ' other clsPlintResult.
             clsPlintResult.diam = .ArmeringUk.diam.num
@@ -394,12 +395,12 @@ Public Class clsEc241
 
     Public Function Teta_test(Teta As Single) As String
         Dim Cfgtol As Single
-        Cfgtol = synolorMath.radians(1)
+        Cfgtol = caeMath.radians(1)
         ' Flags angles more than 1 degree below 45 or more than 1 degree above 70. Nothing means
         ' the angle is within the limits.
-        If Teta + Cfgtol < synolorMath.radians(45) Then
+        If Teta + Cfgtol < caeMath.radians(45) Then
             Return ">45"
-        ElseIf Teta - Cfgtol > synolorMath.radians(70) Then
+        ElseIf Teta - Cfgtol > caeMath.radians(70) Then
             Return "<70"
         Else
             Return Nothing
@@ -582,11 +583,11 @@ Public Class clsEc241
                         "Resultat bruksstadiet x-riktning." & ChrW(&H40S),
                         "Armeringsmängd...................................... ----- mm2/dragband",
                         "Armeringspåkänning..........................Sigma,st ---.- MPa",
-                        "Sprickbredd.......................................wk --.-- m",
+                        "Sprickbredd.......................................wk --.-- mm",
                         "Resultat bruksstadiet y-riktning." & ChrW(&H40S),
                         "Armeringsmängd...................................... ----- mm2/dragband",
                         "Armeringspåkänning..........................Sigma,st ---.- MPa",
-                        "Sprickbredd.......................................wk --.-- m",
+                        "Sprickbredd.......................................wk --.-- mm",
                         "Summa armering brottgräns." & ChrW(&H40S),
                         "Armeringsmängd x-riktning........................... ----- mm2  --- st",
                         "Armeringsmängd y-riktning........................... ----- mm2  --- st",
