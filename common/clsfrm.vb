@@ -60,6 +60,8 @@ Partial Public Class clsfrm
         ' cannot own the dialog.
         If owner IsNot Nothing AndAlso owner.Visible Then
             dlg.ShowDialog(owner)
+            ' Under Mono a dialog that ends by hiding itself leaves its owner disabled.
+            owner.Enabled = True
         Else
             If dlg.StartPosition = FormStartPosition.CenterParent Then dlg.StartPosition = FormStartPosition.CenterScreen
             dlg.ShowDialog()

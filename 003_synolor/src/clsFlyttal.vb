@@ -39,18 +39,18 @@ Public Class clsFlyttal
             Call SetLanguage()
         End If
     End Sub
-    Public Sub New(ByVal minTal As Single, ByVal maxTal As Single, ByVal format As String)
+    Public Sub New(ByVal minTal As Single, ByVal maxTal As Single, ByVal FormatTal As String)
         Me.New()
         m_fMinTal = minTal
         m_fMaxTal = maxTal
-        m_szFormat = format
+        m_szFormat = FormatTal
     End Sub
-    Public Sub New(ByVal minTal As Single, ByVal maxTal As Single, ByVal format As String, ByVal Tal As Single)
+    Public Sub New(ByVal minTal As Single, ByVal maxTal As Single, ByVal FormatTal As String, ByVal iDefault As Single)
         Me.New()
         m_fMinTal = minTal
         m_fMaxTal = maxTal
-        m_szFormat = format
-        m_fTal = Tal
+        m_szFormat = FormatTal
+        m_fTal = iDefault
     End Sub
     ''' <summary>
     ''' Whichever of "." and "," is not the culture's separator gets replaced by it. With a ","

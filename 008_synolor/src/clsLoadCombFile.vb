@@ -81,9 +81,11 @@ Public Class clsLoadCombFile
                         dict.Add(iCol, New clsCombFakt(basCyraDex.cyraDex.InputParam.GetIndataParamSingle(enumInPar.eLastkomb_rad_Kol_Fakt, iRow, iCol)))
                     End If
                 Next
-                ' The stored count must not exceed InitList.Count, because every row takes its
-                ' type and name from InitList.
-                list.Add(New clsLoadComb(InitList(iRow).e, InitList(iRow).desc, dict))
+                ' A row takes its type from InitList (ULS past its end) and keeps the name it was
+                ' saved with.
+                Dim e As clsLoadComb.enumType = If(iRow < InitList.Count, InitList(iRow).e, clsLoadComb.enumType.ULS)
+                Dim desc As String = basCyraDex.cyraDex.InputParam.GetIndataParamText(enumInPar.eLastkomb_rad_Text, iRow, 0)
+                list.Add(New clsLoadComb(e, If(desc = "", If(iRow < InitList.Count, InitList(iRow).desc, ""), desc), dict))
             Next
         Else
             'use Initial list

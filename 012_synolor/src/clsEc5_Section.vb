@@ -101,7 +101,15 @@ Public Class clsEc5_Section
         Next sftKr
     End Sub
 
+    ''' <summary>
+    ''' The section to clsMaterial as section 1: grade, E0,mean and Gmean (kN/m²), height and width
+    ''' (m) for the statics and the report.
+    ''' </summary>
     Public Sub Data2For()
+        Dim tvrMatt(8) As Single
+        tvrMatt(1) = Height.num
+        tvrMatt(2) = Bredd.num
+        clsMaterial.DataAccess(1, Material.text, enumMaterialType.eTraProfil, TraDataLista.Item(Material.Index).E0mean * 10 ^ 6, TraDataLista.Item(Material.Index).Gmean * 10 ^ 6, tvrMatt, "SAVE")
     End Sub
     ''' <summary>
     ''' This reads fields that only Calc sets, so Calc must run first.

@@ -499,4 +499,35 @@ Public Enum enumInPar
     eTvarsnitt_Tra_rad_SamvMedSpanskiva
     eTvarsnitt_Tra_rad_StyvhetVinkelrat
     eSnittkraft_rad_h
+    eLast_Stang_Kraft_Antal
+    eLast_Stang_Kraft_rad_Lastnr
+    eLast_Stang_Kraft_rad_Typ
+    eLast_Stang_Kraft_rad_Riktn
+    eLast_Stang_Kraft_rad_Vanster
+    eLast_Stang_Kraft_rad_Hoger
+    eLast_Stang_Kraft_rad_Start
+    eLast_Stang_Kraft_rad_Utbredning
+    eLast_Stang_Kraft_rad_Stanger
+    eBalk_Delning_Bjalklag
+    eLast_Egenvikt_Vikt_Bjalklag
+    eLast_Nyttig_Bjalklag
+    eLast_Installation
+    eLast_Installation_Punktlast
+    eTak_Typ
+    eLast_Tak_Snoficka_Finns
+    eLast_Tak_Snoficka_Hojd
+    eLast_Tak_Snoficka_Start
+    eLast_Tak_Snoficka_Mothall
+    eLast_Tak_Snoficka_Utbredd
+    eHogBalk_z
+    eHogBalk_L1
+    eHogBalk_Nod_rad_a1
+    eHogBalk_Nod_rad_a2
+    eHogBalk_Nod_rad_a3
+    eHogBalk_Nod_rad_u
+    eHogBalk_Nod_rad_Last
+    eHogBalk_Nod_rad_Berakna
+    eBalk_Lasttyp
+    eLast_Egenvikt_Balk_Bjalklag
+    eLast_Nyttig_Bunden_Bjalklag
 End Enum

@@ -5,4 +5,5 @@ Public Enum enumReportType
     eRapport = 0
     eStatikRapport = 1
     eStalRapport = 2
+    eTraRapport = 3
 End Enum

@@ -13,6 +13,15 @@ Public Class clsBeam
 
     Public visaDef As Boolean = True
 
+    ''' <summary>The design section forces of each span (fack) that Section.Calc checks.</summary>
+    Public SectionForce As New clsSectionForceList
+
+    Public ReadOnly Property AntalSnitt() As Integer
+        Get
+            Return SectionForce.Antal
+        End Get
+    End Property
+
     Sub New(eSectionType As enumSectionType)
         MyBase.New(eSectionType)
     End Sub

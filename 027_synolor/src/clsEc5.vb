@@ -1003,6 +1003,7 @@ Public MustInherit Class clsEc5
         ' back with the same pairing, so both routines must change together.
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eTvarsnitt_rad_Lkx, Lky.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eTvarsnitt_rad_Lky, Lkz.num, 0, 0)
+        SviktStyvhet.SetIndataParam()
     End Sub
     Public Sub GetIndataParam()
         Klimatklass.Index = cyraDex.InputParam.GetIndataParamInteger(enumInPar.eTvarsnitt_Tra_rad_Klimatklass, 0, 0)
@@ -1013,6 +1014,7 @@ Public MustInherit Class clsEc5
         Lvuk.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eTvarsnitt_rad_lv_Uk, 0, 0)
         Lky.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eTvarsnitt_rad_Lkx, 0, 0)
         Lkz.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eTvarsnitt_rad_Lky, 0, 0)
+        SviktStyvhet.GetIndataParam()
         ' Modifierad is called after every field is loaded, and its result is ignored here.
         Modifierad()
     End Sub
@@ -1035,6 +1037,7 @@ Public MustInherit Class clsEc5
         Bredd.Modifierad() Or
         Lvok.Modifierad() Or
         Lvuk.Modifierad() Or
+        Lky.Modifierad() Or Lkz.Modifierad() Or Exponerad.Modifierad() Or StagadVeka.Modifierad() Or SviktStyvhet.Modifierad() Or
         SkjuvDef.Modifierad
     End Function
 

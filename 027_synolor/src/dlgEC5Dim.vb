@@ -237,7 +237,7 @@ Public Class dlgEc5Dim
 
     Private Sub SkrivTab()
         ' Example with all seven rows visible: 18+10 for the header, plus 7×18, plus 4×5 spacers,
-        ' gives 174. That exceeds the designer height of 156, so the grid is not resized.
+        ' gives 174, more than the designer height of 156.
         Static CellHeigth As Integer = 18
         Dim tabrow As Short
 
@@ -269,10 +269,9 @@ Public Class dlgEc5Dim
         Next Id
         gridResultat.RowHeadersWidth = 115
 
-        ' The grid only ever shrinks. Scrollbars are off, so any rows beyond the designer height
-        ' would be cut off. With deflection and vibration hidden: 28+5×18+2×5 = 128, so the grid
-        ' becomes 128 × 395.
-        If m_Height < m_HeightStart Then
+        ' The grid takes the height of its rows (scrollbars are off). With deflection and vibration
+        ' hidden: 28+5×18+2×5 = 128, so the grid becomes 128 × 395; with all seven rows 174.
+        If m_Height <> m_HeightStart Then
             gridResultat.Height = m_Height
             gridResultat.Width = m_Width + 120
         End If
