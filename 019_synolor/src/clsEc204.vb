@@ -101,6 +101,8 @@ Public Class clsEc204
 
     Public Function calc() As Boolean
         'Bestämma minsta area
+        ' GenSection sets clsSecType, which decides whether SetCalcRebars reads bars or spacings.
+        Tvarsnitt.GenSection()
         With BetongMaterial
             ' Init must come before SetCalcRebars. The bar positions depend on the section height,
             ' bar diameters, cover, stirrup diameter and Dmax.
@@ -128,8 +130,12 @@ Public Class clsEc204
 
             .Concrete = BetongMaterial.Betong
             .Zeta = Parametrar.ZetaUk.num
+            ' CalcCrackWidth takes Zeta from the edge in tension, so both edges get the entered value.
+            .Zetatop = .Zeta : .Zetabottom = .Zeta
             .kt = Parametrar.kt.num
             .fiEff = Parametrar.FIeff.num
+            ' Es is entered in GPa and passed on as MPa, ep in ‰ as strain; ecs is only reported, in ‰.
+            .Es = Parametrar.Es.num * 1000 : .Ep = Parametrar.ep.num / 1000 : .ecs = Parametrar.ecs.num
             .wkmaxtop = Parametrar.wkmaxOk.num
             .wkmaxbottom = Parametrar.wkmaxUk.num
 

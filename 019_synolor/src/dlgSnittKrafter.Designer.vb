@@ -210,7 +210,7 @@ Partial Class dlgSnittKrafter
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(29, 13)
         Me.Label16.TabIndex = 25
-        Me.Label16.Text = "MPa"
+        Me.Label16.Text = "GPa"
         '
         'Label15
         '
