@@ -525,14 +525,14 @@ Public Class clsSectionConcreteULS
 		If ShearDesign = enumAsvFmStatusCode.OK Then
 			ShearData.raawmin = CSng(0.08 * Concrete.fck ^ CSng(1 / 3) / Stirrup.fyk)
 
-			d1 = CSng(0.75 * Ast.d * (1 + synolorMath.COTdeg(Alpha)))
+			d1 = CSng(0.75 * Ast.d * (1 + caeMath.COTdeg(Alpha)))
 			' Stirrup.Area is area per unit length. For example, two legs of fi = 0.01 (7.85e-5
 			' each) at 1e-3 give space = 0.157.
 			Stirrup.space = (Stirrup.SkarPerBygel * (Math.PI * Stirrup.fi ^ 2 / 4 / Stirrup.Area))
 			Stirrup.space = Math.Min(Stirrup.space, Math.Min(1.5 * Ast.d, d1))
 
-			Stirrup.Area = Math.Max(Stirrup.Area, ShearData.raawmin * bw * Math.Sin(synolorMath.Grd2rad(Alpha)))
-			Stirrup.space = (Stirrup.SkarPerBygel * (Math.PI * Stirrup.fi ^ 2 / 4 / Stirrup.Area))
+			Stirrup.Area = Math.Max(Stirrup.Area, ShearData.raawmin * bw * Math.Sin(caeMath.Grd2rad(Alpha)))
+			Stirrup.space = Math.Min(Stirrup.SkarPerBygel * (Math.PI * Stirrup.fi ^ 2 / 4 / Stirrup.Area), Math.Min(1.5 * Ast.d, d1))
 		Else
 			ShearData.Vrds = 0
 			Stirrup.space = 0
@@ -617,11 +617,11 @@ Public Class clsSectionConcreteULS
 			ShearData.alphacw = CSng(2.5 * (1 - ShearData.Sigmacn_fcc))
 		End If
 
-		CotAlpha = synolorMath.COTdeg(Alpha)
+		CotAlpha = caeMath.COTdeg(Alpha)
 
 		' bTetaGiven defaults to -1, so the given angle is used unless the flag is set to 0.
 		If ShearData.bTetaGiven <> 0 Then
-			Beta = synolorMath.COTdeg(TetaDeg)
+			Beta = caeMath.COTdeg(TetaDeg)
 
 			ShearData.Vrdmax = CSng(ShearData.alphacw * Nu * bw * d * Concrete.fcd * (Beta + CotAlpha) / (1 + Beta ^ 2))
 		Else
@@ -639,7 +639,7 @@ Public Class clsSectionConcreteULS
 				ShearData.Vrdmax = CSng(ShearData.alphacw * Nu * bw * d * Concrete.fcd * (Beta + CotAlpha) / (1 + Beta ^ 2))
 			Loop Until ShearData.Vrdmax > VEd - ShearData.Vi Or Beta <= 1
 			' TetaDeg is ByVal, so the found angle does not reach the caller.
-			TetaDeg = synolorMath.ACOTdeg(Beta)
+			TetaDeg = caeMath.ACOTdeg(Beta)
 		End If
 
 		If ShearData.Vrdmax > VEd - ShearData.Vi Then
@@ -647,7 +647,7 @@ Public Class clsSectionConcreteULS
 			RetCode = enumAsvFmStatusCode.OK
 			' Asv is only written on this path. On the other return codes the caller's
 			' Stirrup.Area keeps its value.
-			Asv = CSng(ShearData.Vrds / (Stirrup.fywd * d * (Beta + CotAlpha) * Math.Sin(synolorMath.Grd2rad(Alpha))))
+			Asv = CSng(ShearData.Vrds / (Stirrup.fywd * d * (Beta + CotAlpha) * Math.Sin(caeMath.Grd2rad(Alpha))))
 		Else
 			RetCode = enumAsvFmStatusCode.LTB
 		End If
@@ -667,12 +667,12 @@ Public Class clsSectionConcreteULS
 		' Uses the same lever arm 0.9*d as ShearDesignSub, so this returns the capacity of a given
 		' asv.
 		Dim d1 As Double = 0.9 * d
-		Return CSng(asv * (Stirrup.fywd * d1 * (synolorMath.COTdeg(TetaDeg) + synolorMath.COTdeg(alpha)) * System.Math.Sin(synolorMath.Grd2rad(alpha))))
+		Return CSng(asv * (Stirrup.fywd * d1 * (caeMath.COTdeg(TetaDeg) + caeMath.COTdeg(alpha)) * System.Math.Sin(caeMath.Grd2rad(alpha))))
 	End Function
 
 	Public Function al(ByRef alpha As Single, ByRef TetaDeg As Single, ByRef d As Single) As Single
 		' Capped at 1.2*d.
-		al = CSng(System.Math.Min(0.9 * d * (synolorMath.COTdeg(TetaDeg) - synolorMath.COTdeg(alpha)), 1.2 * d))
+		al = CSng(System.Math.Min(0.9 * d * (caeMath.COTdeg(TetaDeg) - caeMath.COTdeg(alpha)), 1.2 * d))
 	End Function
 
 	Public Sub calcVi(ByVal ki As Single, ByVal MEd As Single, ByVal d As Single)

@@ -99,6 +99,8 @@ Public Class clsEc207
             AsBottom.Area = .As0.num
             fAlpha = .alpha.num
             AsBottom.d = .D.num
+            ' The first bottom layer is placed at d, since the design call recomputes d from it.
+            AsBottom.cm.ztp(0) = .D.num
             VEd = .Svd.num
             MEd = .Smd.num
             NEd = .Snd.num
@@ -121,7 +123,7 @@ Public Class clsEc207
             .Section.GenSection()
             .ShearData.bTetaGiven = -1.0
             .Concrete = BetongMaterial.Betong
-            .calcVi(KI, MEd, .AsBottom.d)
+            .calcVi(KI, MEd / 1000, .AsBottom.d)
             ' Forces are divided by 1000, from kN to MN, e.g. VEd 100 becomes 0.1. The report
             ' multiplies the results by 1000 to print them.
             .ShearDesign(NEd / 1000, MEd / 1000, VEd / 1000, Tvarsnitt.h.num, Tvarsnitt.bw.num, NEXC, fAlpha, fTeta)
@@ -137,6 +139,10 @@ Public Class clsEc207
             For Each barTop As TypeBar In .AsTop.GetListOfBars(.Section)
                 DrawReinforcment.bars.Add(barTop)
             Next
+            ' The given area is laid out in bars for the drawing only: d stays as entered and the
+            ' next design call reads it again from the first layer.
+            .AsBottom.GenerateBars(.Section)
+            .AsBottom.NoOfBars = 0 : .AsBottom.d = Indata.D.num
             For Each barBottom As TypeBar In .AsBottom.GetListOfBars(.Section)
                 DrawReinforcment.bars.Add(barBottom)
             Next
@@ -161,7 +167,7 @@ Public Class clsEc207
                                     "Bygellutningen, alpha...............................   --.- gr",
                                     "Trycksträvornas lutningen, teta.....................   --.- gr",
                                     "Dragarmeringsarea, Aso.............................. ------ mm²",
-                                    "Effektiv höjd, d....................................   -.-- m"}
+                                    "Effektiv höjd, d....................................   -.-- mm"}
         cyraDex.Doc.AddRows(2)
         cyraDex.Doc.AddWrite({"A"}, RubText1(0))
         cyraDex.Doc.AddRows(1)
@@ -169,7 +175,7 @@ Public Class clsEc207
         cyraDex.Doc.AddWrite({"A", "T52", "F8.1"}, RubText1(2), MEd)
         cyraDex.Doc.AddWrite({"A", "T52", "F8.1"}, RubText1(3), NEd)
         cyraDex.Doc.AddWrite({"A", "T53", "F7.3"}, RubText1(4), KI)
-        cyraDex.Doc.AddWrite({"A", "T53", "F7.2"}, RubText1(5), KFVR)
+        cyraDex.Doc.AddWrite({"A", "T53", "F7.2"}, RubText1(5), Beta)
         cyraDex.Doc.AddWrite({"A", "T53", "F7.1"}, RubText1(6), fAlpha)
         cyraDex.Doc.AddWrite({"A", "T53", "F7.1"}, RubText1(7), fTeta)
         cyraDex.Doc.AddWrite({"A", "T53", "F7.0"}, RubText1(8), AsBottom.Areamm2)
@@ -184,7 +190,7 @@ Public Class clsEc207
                                     "Bygelarea, Asv.....................................  ------ mm²/m",
                                     "Minsta avstånd för byglar..........................  ------ mm",
                                     "Dragkraftskurvans förskjutning................................@",
-                                    "al.................................................  ------ m"
+                                    "al.................................................  ------ mm"
                                     }
         With SectionDimConcrete
             cyraDex.Doc.AddRows(2)

@@ -40,6 +40,7 @@ Public Class clsGraphics
                     xstart = 0.5 * xwindow
                     zstart = 0.5 * zwindow - .Tvarsnitt.zmitt
                     .Tvarsnitt.Graphics(CInt(xstart), CInt(zstart), drawObjects)
+                    .DrawReinforcment.DrawBars(CInt(xstart), CInt(zstart), .Tvarsnitt.xyscale, drawObjects)
 
                 End With
 
