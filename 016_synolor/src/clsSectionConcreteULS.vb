@@ -52,7 +52,7 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
         eSectionTension = TensionSide(NEd, MEd, h, en)
 
         Select Case eSectionTension
-            Case enumSectionTensionSide.eBottom
+            Case enumSectionTensionSide.eTop
                 Asc = AsBottom
                 Ast = AsTop
                 en = -(h + en)
@@ -124,7 +124,7 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
         Dim ErrCode As enumRebarStatusCode
         eSectionTension = TensionSide(NEd, MEd, h, en)
         Select Case eSectionTension
-            Case enumSectionTensionSide.eBottom
+            Case enumSectionTensionSide.eTop
                 Asc = AsBottom
                 Ast = AsTop
                 en = -(h + en)
@@ -172,7 +172,7 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
 
         eSectionTension = TensionSide(NEd, MEd, h, en)
         Select Case eSectionTension
-            Case enumSectionTensionSide.eBottom
+            Case enumSectionTensionSide.eTop
                 Asc = AsBottom
                 Ast = AsTop
                 en = -(h + en)
@@ -444,25 +444,25 @@ ByVal h As Single, ByVal en As Single, _
         Dim count As Integer = 0
         Dim Asold As Single
 
+        ' The tension side is found once, before the rounds: for tension at the top en and MEd
+        ' are mirrored here, so a round must not mirror them again.
+        eSectionTension = TensionSide(NEd, MEd, h, en)
+        Select Case eSectionTension
+            Case enumSectionTensionSide.eTop
+                Asc = AsBottom
+                Ast = AsTop
+                en = -(h + en)
+                MEd = Math.Abs(MEd)
+            Case Else
+                Asc = AsTop
+                Ast = AsBottom
+        End Select
         ' Second-order moment depends on the steel stiffness, and that depends on Ast.Area.
         ' The loop stops when the area changes by no more than 0.00001, on an error code, or
         ' after 20 rounds.
         Do
             count += 1
             Asold = Ast.Area
-            ' Each round re-evaluates the tension side using en and MEd as left by the
-            ' previous round.
-            eSectionTension = TensionSide(NEd, MEd, h, en)
-            Select Case eSectionTension
-                Case enumSectionTensionSide.eBottom
-                    Asc = AsBottom
-                    Ast = AsTop
-                    en = -(h + en)
-                    MEd = Math.Abs(MEd)
-                Case Else
-                    Asc = AsTop
-                    Ast = AsBottom
-            End Select
             Call SetSectionTensionSide(eSectionTension)
 
             Asc.Area = Math.PI * Asc.fi ^ 2 / 4 * NoOfBars
@@ -480,8 +480,8 @@ ByVal h As Single, ByVal en As Single, _
             Dim MEdkrp As Single = Pelare.MEd_SLS.num - Pelare.NEd_SLS.num * (h / 2 + en)
 
             MEdII = 0
-            CompressionBarsGiven = Pelare.MII(MEdb, NEd, MEdkrp, Concrete.fck, Concrete.Ecd, MEdII)
-            CompressionBarsGiven = Me.DoublyReinforcedSub(h, MEdII, NEd, en)
+            CompressionBarsGiven = Pelare.MII(MEdb, NEd, MEdkrp / 1000, Concrete.fck, Concrete.Ecd, MEdII)
+            If CompressionBarsGiven = enumRebarStatusCode.Ok Then CompressionBarsGiven = Me.DoublyReinforcedSub(h, MEdII, NEd, en)
             Call Me.SetSectionTensionSide(enumSectionTensionSide.eBottom)
         Loop Until CompressionBarsGiven <> enumRebarStatusCode.Ok Or count >= 20 Or Math.Abs(Asold - Ast.Area) <= 0.00001
 
@@ -492,7 +492,7 @@ ByVal h As Single, ByVal en As Single, _
         eSectionTension = TensionSide(NEd, MEd, h, en)
         Dim ErrCode As enumRebarStatusCode
         Select Case eSectionTension
-            Case enumSectionTensionSide.eBottom
+            Case enumSectionTensionSide.eTop
                 Asc = AsBottom
                 Ast = AsTop
                 en = -(h + en)
