@@ -611,6 +611,8 @@ Public Class clsDrawObject
                                 End Using
                             End If
                             g.DrawPolygon(pen, p)
+                        ElseIf p.Length = 2 Then
+                            g.DrawLines(pen, p)
                         End If
                     Case enumElement.eCirkel
                         Dim p As PointF = Papper(el.Punkter(0))

@@ -30,6 +30,7 @@ Public Class clsGridViewEdit
     Private m_CurrentCol As Integer
     Private m_RowHeight As Integer = 22
     Private m_AutoAddRows As Boolean
+    Private m_RowLabels As Boolean
     Private m_ColumnHeaderLines As enumColumnHeaderLines = enumColumnHeaderLines.e1lineoftext
 
 #Region "Rows and columns"
@@ -377,12 +378,18 @@ Public Class clsGridViewEdit
     End Sub
 
     ''' <summary>
-    ''' Numbers the rows 1, 2, 3, ... in their headers.
+    ''' Numbers the rows 1, 2, 3, ... in their headers, also the rows added afterwards.
     ''' </summary>
     Public Sub SetRowLabels()
+        m_RowLabels = True
         For rad As Integer = 0 To NumberOfRows - 1
             Rows(rad).HeaderCell.Value = CStr(rad + 1)
         Next
+    End Sub
+
+    Protected Overrides Sub OnRowsAdded(ByVal e As DataGridViewRowsAddedEventArgs)
+        MyBase.OnRowsAdded(e)
+        If m_RowLabels Then SetRowLabels()
     End Sub
 
     ''' <summary>

@@ -89,7 +89,7 @@ Public Class clscaeDocument
 
     Private Sub AddRad(ByVal sText As String, ByVal eTyp As enumRadTyp)
         If RaderKvar() <= 0 Then MakeNewPage()
-        AktuellSida.Add(New clsRad(sText, eTyp))
+        AktuellSida.Add(New clsRad(If(sText, ""), eTyp))
     End Sub
 #End Region
 
@@ -101,7 +101,7 @@ Public Class clscaeDocument
 
     ''' <summary>Adds a main heading line.</summary>
     Public Sub AddRub(ByVal sText As String)
-        AddRad(sText, enumRadTyp.eRubrik)
+        AddRad(If(sText, "").TrimEnd("@"c), enumRadTyp.eRubrik)
     End Sub
 
     ''' <summary>Adds nRader empty lines; none at the top of a page.</summary>

@@ -89,6 +89,14 @@ Public Class clsConcrete
     End Function
 
     ''' <summary>
+    ''' Fatigue design compressive strength [MPa], Ec2 6.8.7 (6.76): fcd,fat = k1·βcc(t0)·fcd·(1 − fck/250),
+    ''' k1 = 0.85, βcc(t0) = 1 (first load at 28 days or later).
+    ''' </summary>
+    Public Function fcdfat() As Single
+        Return 0.85! * fcd * (1 - fckEff / 250)
+    End Function
+
+    ''' <summary>
     ''' Node stress limit [MPa] of Ec2 6.5.4 (6.60): ν'·fcd with ν' = 1 − fck/250 (k1 = 1.0, no
     ''' tie anchored in the node).
     ''' </summary>

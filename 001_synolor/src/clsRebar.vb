@@ -28,6 +28,11 @@ Public Class clsRebar
     Private Arrange As clsRebarArrange
     ''' <summary>Design tensile strength [MPa] of the concrete round the bars, set by the caller (clsConcrete.fctd).</summary>
     Public fctd As Single
+    ''' <summary>
+    ''' True (default): the design anchorage length lbd is lb,rqd itself (tension across the bar).
+    ''' False: lbd = α2·lb,rqd, Ec2 8.4.4 (set by 003 from BetongMaterial.islbrqd).
+    ''' </summary>
+    Public islbrqd As Boolean = True
     Public Sub New()
     End Sub
 
@@ -248,7 +253,13 @@ Public Class clsRebar
         Dim eta2 As Single = 1.0!
         If meSectionSide = enumSectionSide.eTop And h > 0.25 Then eta1 = 0.7!
         If fi > 0.032 Then eta2 = (132 - fi * 1000) / 100
-        Return fi / 4 * sigmasd / (2.25! * eta1 * eta2 * fctd)
+        Dim lbrqd As Single = fi / 4 * sigmasd / (2.25! * eta1 * eta2 * fctd)
+        If islbrqd Then Return lbrqd
+        ' Straight bar, 8.4.4: α2 = 1 − 0.15(cd − fi)/fi within 0.7..1.0, cd = min(a/2, c1, c);
+        ' lbd ≥ lb,min = max(0.3·lb,rqd, 10fi, 100 mm).
+        Dim cd As Single = Math.Min(cm.horizontel / 2, Math.Min(cm.side, cm.cnom))
+        Dim alfa2 As Single = Math.Max(0.7!, Math.Min(1.0!, 1 - 0.15! * (cd - fi) / fi))
+        Return Math.Max(alfa2 * lbrqd, Math.Max(0.3! * lbrqd, Math.Max(10 * fi, 0.1!)))
     End Function
 
     ''' <summary>

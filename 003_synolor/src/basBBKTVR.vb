@@ -74,7 +74,7 @@ Module basBBKTVR
 
         ' The strip count is the type's minimum from ANDZ, or one strip per mm of H, capped at
         ' 1000. For example, type 1 with H = 0.45 gives 450 strips, and H = 2 gives 1000.
-        NDZ = CInt(Min(Max(ANDZ(TVRTYP), MATT(1) / 0.001), 1000))
+        NDZ = CInt(Min(Max(ANDZ(TVRTYP), MATT(1) / 0.001!), 1000))
 
         ' MATT is changed in place. Zeroed flange sizes make the flange branches below
         ' unreachable, so every strip gets the web width MATT(2).

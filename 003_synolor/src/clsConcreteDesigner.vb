@@ -184,6 +184,15 @@ Public Class clsConcreteDesigner
 #Region "Läsa beräkningsfilen"
 
     Public Overrides Sub GetIndataParam(Optional ByVal szFilePath As String = Nothing)
+        ' With a result file (dropped onto the input file) the base reads its forces and geometry,
+        ' then the stored groups.
+        If szFilePath <> Nothing Then
+            MyBase.GetIndataParam(szFilePath)
+            Length.num = Geometry.path.maxscrd(0)
+            NoOfSections.num = Geometry.path.Count(0)
+            OldAntalsnitt = NoOfSections.num
+            Return
+        End If
         Clear()
         Geometry.Clear()
         GetIndataParamStd()

@@ -93,7 +93,7 @@ Public MustInherit Class clsConcreteDesigner_bas
 
         omKrafteriArmeringsriktn.Value = True
 
-        If CurrentLanguage = enumLanguage.En Then
+        If clsfrm.CurrentLanguage = enumLanguage.En Then
             mToolTipMsg = "Use the button read section forces"
         Else
             mToolTipMsg = ""
@@ -161,6 +161,10 @@ Public MustInherit Class clsConcreteDesigner_bas
         End Set
     End Property
 
+    ''' <summary>Writes every input group into cyraDex.InputParam before the input file is saved.</summary>
+    Public Sub SetIndataParam()
+        CheckModifierad(True)
+    End Sub
     Public Sub Report()
         Reportstd.UtResConDes(CurrentReinforcment.Lines, CurrentReinforcment.NoOfSections, BetongMaterial, DimConcreteULS, DimConcreteSLS)
     End Sub
@@ -393,7 +397,7 @@ Public MustInherit Class clsConcreteDesigner_bas
 
                     CurrentReinforcment.AsBending.BendingList.Load(drawObjects(i).Id)
 
-                    If CurrentLanguage = enumLanguage.En Then
+                    If clsfrm.CurrentLanguage = enumLanguage.En Then
                         ToolTipMsg = "Press right mouse button to change reinforcement placement"
                     Else
                         ToolTipMsg = "Tryck på höger mus knapp för att ändra läge för armeringen"
@@ -402,7 +406,7 @@ Public MustInherit Class clsConcreteDesigner_bas
                 ElseIf drawObjects(i).bBygel Then
 
                     CurrentReinforcment.AsShear.Data.Load(drawObjects(i).Id)
-                    If CurrentLanguage = enumLanguage.En Then
+                    If clsfrm.CurrentLanguage = enumLanguage.En Then
                         ToolTipMsg = "Press right mouse button to change stirrups placement"
                     Else
                         ToolTipMsg = "Tryck på höger mus knapp för att ändra byglarnas läge"
@@ -413,7 +417,7 @@ Public MustInherit Class clsConcreteDesigner_bas
 
                     Dim sSx As String
 
-                    If CurrentLanguage = enumLanguage.En Then
+                    If clsfrm.CurrentLanguage = enumLanguage.En Then
                         ToolTipMsg = "Press right mouse button to show section with reinforcement"
                         sSx = "Show section " & Pixel2x(xb).ToString("0.0") & " m"
                     Else
@@ -448,7 +452,7 @@ Public MustInherit Class clsConcreteDesigner_bas
 
                         End Select
                     Next
-                    If CurrentLanguage = enumLanguage.En Then
+                    If clsfrm.CurrentLanguage = enumLanguage.En Then
                         ToolTipMsg = "Fatigue don't satisfy requirements " & message
                         Return "Fatigue " & message
                     Else
@@ -460,7 +464,7 @@ Public MustInherit Class clsConcreteDesigner_bas
         Next
         ' index is bounded by MessagesEn.Count but also used for MessagesSv, so both lists must
         ' have the same number of entries.
-        If CurrentLanguage = enumLanguage.En Then
+        If clsfrm.CurrentLanguage = enumLanguage.En Then
             ToolTipMsg = MessagesEn(index)
         Else
             ToolTipMsg = MessagesSv(index)

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class clsGeometry
     '2.2.6.0
-    Public path As New clsPathGeometry
+    Public path As New clsPathGeometry_bas
 
     Public NodeCoupling As New Dictionary(Of String, structNodeCoupling)
     Public CornerNodes As New Dictionary(Of String, StructNodeDirection)

@@ -1281,7 +1281,7 @@ Public Class clsGraphics
             drawObject.AlignHorizontalText = enumAlignHorizontalText.eCenter
             drawObject.AlignVerticalText = enumAlignVerticalText.eBottom
 
-            AsvTxt = cyraDex.Construction.CurrentReinforcment.AsShear.Data.Item(i)
+            AsvTxt = cyraDex.Construction.CurrentReinforcment.AsShear.Data(i)
             drawObject.Bygel(xyscalegeom, cyraDex.Construction.CurrentReinforcment.AsShear.Data.xEnd.num - cyraDex.Construction.CurrentReinforcment.AsShear.Data.xBeg.num, AsvTxt)
 
             drawObject.Id = CShort(i)

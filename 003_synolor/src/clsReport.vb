@@ -40,7 +40,16 @@ Public Class clsReport
         '
         If basCyraDex.cyraDex.Construction.Classification.Calc.Value Then
             If (clsfrm.CurrentLanguage = enumLanguage.Sv) Then
+                basCyraDex.cyraDex.Construction.ULSBending_Ref.force.RubReport = "Klassning referenskrafter för böjdimensionering.@"
+                basCyraDex.cyraDex.Construction.ULSBending.force.RubReport = "Klassning uppskalade krafter för böjdimensionering.@"
+                basCyraDex.cyraDex.Construction.ULSShear_Ref.RubReport = "Klassning referenskrafter för tvärkraftsdimensionering.@"
+                basCyraDex.cyraDex.Construction.ULSShear.RubReport = "Klassning uppskalade krafter för tvärkraftsdimensionering.@"
 
+                basCyraDex.cyraDex.Construction.ULSBending_Ref.AsCalc.RubResult = "Klassning referenskrafter, böjarmering.@"
+                basCyraDex.cyraDex.Construction.ULSBending.AsCalc.RubResult = "Klassning uppskalade krafter, böjarmering.@"
+                basCyraDex.cyraDex.Construction.ULSShear_Ref.RubResult = "Klassning referenskrafter, tvärkraftsarmering.@"
+                basCyraDex.cyraDex.Construction.ULSShear.RubResult = "Klassning uppskalade krafter, tvärkraftsarmering.@"
+                basCyraDex.cyraDex.Construction.SLSCrackWidth.AsCalc.RubResult = "BKT böjarmering.@"
             Else
 
                 basCyraDex.cyraDex.Construction.ULSBending_Ref.force.RubReport = "Classification Ref forces for bending desígn.@"
@@ -56,7 +65,12 @@ Public Class clsReport
             End If
         Else
             If (clsfrm.CurrentLanguage = enumLanguage.Sv) Then
+                basCyraDex.cyraDex.Construction.ULSBending.force.RubReport = "BGT snittkrafter för böjdimensionering.@"
+                basCyraDex.cyraDex.Construction.ULSShear.RubReport = "BGT snittkrafter för tvärkraftsdimensionering.@"
 
+                basCyraDex.cyraDex.Construction.ULSBending.AsCalc.RubResult = "BGT böjarmering.@"
+                basCyraDex.cyraDex.Construction.ULSShear.RubResult = "BGT tvärkraftsarmering.@"
+                basCyraDex.cyraDex.Construction.SLSCrackWidth.AsCalc.RubResult = "BKT böjarmering.@"
             Else
 
                 basCyraDex.cyraDex.Construction.ULSBending.force.RubReport = "ULS Applied forces for bending desígn.@"

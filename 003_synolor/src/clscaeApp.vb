@@ -1,6 +1,24 @@
 Public Class clscaeApp
     Inherits clscaeApp_bas
     Public Construction As New clsConcreteDesigner
+
+    ''' <summary>Öppna: the program's file dialog dlgLasSnittkrafter (input files and result files).</summary>
+    Public Shadows Function OpenInputfile() As Boolean
+        basCyraDex.frm.ReadFile()
+        Return True
+    End Function
+
+    ''' <summary>Spara: the result file first (only while save result file is on), then the input file.</summary>
+    Public Shadows Function SaveInputfile() As Boolean
+        Construction.SaveBrigadeFile(False)
+        Return MyBase.SaveInputfile()
+    End Function
+
+    ''' <summary>Spara som: the result file as a new numbered copy (name_#NN.xml), then the input file.</summary>
+    Public Shadows Function SaveAsInputfile(Optional ByVal sFilePath As String = Nothing) As Boolean
+        Construction.SaveBrigadeFile(True)
+        Return MyBase.SaveAsInputfile(sFilePath)
+    End Function
     ''' <summary>
     ''' Returns one about-text row per index r. Indices 0 to 8 are defined, so rows can be fetched
     ''' with increasing r until False is returned. bRubrik marks heading rows.

@@ -25,6 +25,10 @@ Public Class dlgInstAsvKlassning
             listVisaLinjer.Items.Insert(i, clsLines.desc(i))
             listVisaLinjer.SetSelected(i, True)
         Next i
+        chkSkjuvKurvaLinjer.Checked = cyraDex.Construction.Graphics.ifULS_Shear_Curves.Value
+        chkSkjuvTackKurva.Checked = cyraDex.Construction.Graphics.isULS_Asw_CoverCurve.Value
+        chkSkjuvKurvaMedel.Checked = cyraDex.Construction.CurrentReinforcment.ifBendingAverage.Value
+        chkSkjuvKurvaMax.Checked = Not chkSkjuvKurvaMedel.Checked
     End Sub
 
     ''' <summary>
@@ -60,8 +64,11 @@ Public Class dlgInstAsvKlassning
 
     End Sub
 
+    ''' <summary>The curve boxes set the shear-diagram flags; Medel chooses the mean envelope.</summary>
     Private Sub GetGuiData()
-
+        cyraDex.Construction.Graphics.ifULS_Shear_Curves.Value = chkSkjuvKurvaLinjer.Checked
+        If Not bAsvVdVcDiagram Then cyraDex.Construction.Graphics.isULS_Asw_CoverCurve.Value = chkSkjuvTackKurva.Checked
+        cyraDex.Construction.CurrentReinforcment.ifBendingAverage.Value = chkSkjuvKurvaMedel.Checked
     End Sub
 
 End Class

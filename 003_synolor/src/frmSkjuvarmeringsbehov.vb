@@ -18,7 +18,7 @@ Public Class frmSkjuvarmeringsbehov
     ''' <summary>
     ''' Selects which diagram is drawn, copied and printed.
     ''' </summary>
-    Public eGraphics As enumGraphics
+    Public eGraphics As enumGraphics = enumGraphics.eShearReinforcement
 
     Public Sub New()
         InitializeComponent()
@@ -69,8 +69,8 @@ Public Class frmSkjuvarmeringsbehov
     End Sub
 
     Private Sub btnSettings_Click(sender As Object, e As EventArgs) Handles btnSettings.Click
-        dlgInstAsvDiagram.SetAsvDiagram()
-        basCyraDex.cyraDex.Frm.ShowDlgModal(Me, dlgInstAsvDiagram)
+        dlgInstAsvKlassning.SetAsvDiagram()
+        basCyraDex.cyraDex.Frm.ShowDlgModal(Me, dlgInstAsvKlassning)
 
         ' Repaint so the diagram reflects the settings just changed.
         Me.Picture1.Invalidate()
@@ -89,7 +89,7 @@ Public Class frmSkjuvarmeringsbehov
             .Diagram = enumGraphics.ePrinter
             .SetOneDiagram(eGraphics)
         End With
-        My.Forms.caePrintPreviewDialog.PreViewGraphics(Me, CInt(10))
+        My.Forms.synolorPrintPreviewDialog.PreViewGraphics(Me, CInt(10))
     End Sub
 
     Private Sub frmBojArmeringsSpec_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

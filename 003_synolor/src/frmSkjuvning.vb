@@ -65,8 +65,8 @@ Public Class frmSkjuvning
     End Sub
 
     Private Sub btnSettings_Click(sender As Object, e As EventArgs) Handles btnSettings.Click
-        dlgInstAsvDiagram.SetAsvVdVcDiagram()
-        cyraDex.frm.ShowDlgModal(Me, dlgInstAsvDiagram)
+        dlgInstAsvKlassning.SetAsvVdVcDiagram()
+        cyraDex.frm.ShowDlgModal(Me, dlgInstAsvKlassning)
         ' Redraws so changed diagram settings show at once.
         Picture1.Invalidate()
     End Sub

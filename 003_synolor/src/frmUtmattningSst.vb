@@ -89,7 +89,7 @@ Public Class frmUtmattningSst
 
         sgraf = Nothing
 
-        My.Forms.caePrintPreviewDialog.PreViewGraphics(Me, 10)
+        My.Forms.synolorPrintPreviewDialog.PreViewGraphics(Me, 10)
 
     End Sub
 

@@ -50,6 +50,7 @@ Public Enum enumGraphics
     eUtnyttjandegrad
     eCurtailmentDiagram
     ePrintCurtailment
+    eTraSection
 End Enum
 
 

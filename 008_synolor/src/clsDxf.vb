@@ -577,7 +577,7 @@ Public Class clsDxf
         Dim sTecken As String = Nothing
         Dim sStukTecken As String
         bInom = False
-        synolorMath.Skar(x1, y1, x2, y2, xwmin, ywmin, xwmax, ywmax, xRet, yRet, sTecken)
+        caeMath.Skar(x1, y1, x2, y2, xwmin, ywmin, xwmax, ywmax, xRet, yRet, sTecken)
         If sTecken = "Y" Then
             If (x1 - xRet) * (xRet - x2) > -0.001 And (y1 - yRet) * (yRet - y2) > -0.001 Then
                 If (xwmin - xRet) * (xRet - xwmax) > -0.001 And (ywmin - yRet) * (yRet - ywmax) > -0.001 Then
@@ -800,9 +800,9 @@ Public Class clsDxf
 
                 SetLayer()
                 .AdRow("40")
-                .AdRow(Text.GetSize.ToString("0.0"))
+                .AdRow(Text.GetSize.ToString("0.0", Globalization.CultureInfo.InvariantCulture))
                 ' Width factor 41 is written only when it differs from 100%.
-                If Text.mWidthFactor <> enumTextWidth.eDxf_100 Then
+                If Text.mWidthFactor <> enumTextWidth.eDxf_none Then
                     .AdRow("41")
                     Select Case Text.mWidthFactor
                         Case enumTextWidth.eDxf_80
@@ -878,7 +878,7 @@ Public Class clsDxf
                 End Select
                 SetLayer()
                 .AdRow("40")
-                .AdRow(Text.GetSize.ToString("0.0"))
+                .AdRow(Text.GetSize.ToString("0.0", Globalization.CultureInfo.InvariantCulture))
                 .AdRow("50")   'Start Angle
                 .AdRow(Text.Angle.ToString("0"))
                 .AdRow("72")   'Align Horizontal
@@ -1129,7 +1129,7 @@ Public Class clsDxf
         dxfFil.AdRow("70")
         dxfFil.AdRow("64")
         dxfFil.AdRow("40")
-        dxfFil.AdRow((Text.mSize2mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize2mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("41")
         dxfFil.AdRow("0.7")
         dxfFil.AdRow("50")
@@ -1137,7 +1137,7 @@ Public Class clsDxf
         dxfFil.AdRow("71")
         dxfFil.AdRow("0")
         dxfFil.AdRow("42")
-        dxfFil.AdRow((Text.mSize2mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize2mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("3")
         dxfFil.AdRow("isoch.shx")
 
@@ -1148,7 +1148,7 @@ Public Class clsDxf
         dxfFil.AdRow("70")
         dxfFil.AdRow("64")
         dxfFil.AdRow("40")
-        dxfFil.AdRow((Text.mSize3mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize3mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("41")
         dxfFil.AdRow("0.7")
         dxfFil.AdRow("50")
@@ -1156,7 +1156,7 @@ Public Class clsDxf
         dxfFil.AdRow("71")
         dxfFil.AdRow("0")
         dxfFil.AdRow("42")
-        dxfFil.AdRow((Text.mSize3mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize3mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("3")
         dxfFil.AdRow("monotxt.shx")
 
@@ -1167,7 +1167,7 @@ Public Class clsDxf
         dxfFil.AdRow("70")
         dxfFil.AdRow("64")
         dxfFil.AdRow("40")
-        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("41")
         dxfFil.AdRow("0.7")
         dxfFil.AdRow("50")
@@ -1175,7 +1175,7 @@ Public Class clsDxf
         dxfFil.AdRow("71")
         dxfFil.AdRow("0")
         dxfFil.AdRow("42")
-        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("3")
         dxfFil.AdRow("isoch.shx")
 
@@ -1186,7 +1186,7 @@ Public Class clsDxf
         dxfFil.AdRow("70")
         dxfFil.AdRow("64")
         dxfFil.AdRow("40")
-        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("41")
         dxfFil.AdRow("0.7")
         dxfFil.AdRow("50")
@@ -1194,7 +1194,7 @@ Public Class clsDxf
         dxfFil.AdRow("71")
         dxfFil.AdRow("0")
         dxfFil.AdRow("42")
-        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize5mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("3")
         dxfFil.AdRow("bold.shx")
 
@@ -1205,7 +1205,7 @@ Public Class clsDxf
         dxfFil.AdRow("70")
         dxfFil.AdRow("64")
         dxfFil.AdRow("40")
-        dxfFil.AdRow((Text.mSize6mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize6mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("41")
         dxfFil.AdRow("0.7")
         dxfFil.AdRow("50")
@@ -1213,7 +1213,7 @@ Public Class clsDxf
         dxfFil.AdRow("71")
         dxfFil.AdRow("0")
         dxfFil.AdRow("42")
-        dxfFil.AdRow((Text.mSize6mm * mModellSkala).ToString("0.0"))
+        dxfFil.AdRow((Text.mSize6mm * mModellSkala).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
         dxfFil.AdRow("3")
         dxfFil.AdRow("bold.shx")
 

@@ -1311,7 +1311,7 @@ Public Class clsEc701
         Dim PalResMax As New clsPalRes
         Dim sz As String
         Dim szRubrik() As String = {"Utskrift lastkombinationer...................................@", "             Kraft...................  Moment.........................", " Lkb   Påle     Vx    Vy   Vmax    N      Mx    My  Minsp Mmax     z      T ", "  nr    nr      kN    kN    kN     kN     kNm   kNm   kNm   kNm    m      kN  "}
-        Dim iLkb As Integer
+        Dim iLkb, iLast As Integer
         Dim bFirst As Boolean
         Dim iPale As Integer
         Dim PalTypData As clsPalTypData
@@ -1325,7 +1325,6 @@ Public Class clsEc701
                 If LoadComb.NonZero() Then
                     bFirst = True
                     For iPale = 1 To NPALE
-                        PalTypData = GetPalTypData(iPale, iLkb)
                         Lengd = GetPalLength(iPale)
                         If cyraDex.Doc.PrintHeading(1) Then
                             cyraDex.Doc.AddRows(2)
@@ -1341,16 +1340,17 @@ Public Class clsEc701
                         ' LoadFaktor.Key is zero-based, so +1 gives the load number PalKrafter
                         ' expects.
                         For Each LoadFaktor As KeyValuePair(Of clsLoadType.enumStandard, clsCombFakt) In LoadComb.LoadFaktors
-                            iLkb = LoadFaktor.Key + 1
-                            PalKrafter.Load(iPale, iLkb, Krafter)
+                            iLast = LoadFaktor.Key + 1
+                            PalTypData = GetPalTypData(iPale, iLast)
+                            PalKrafter.Load(iPale, iLast, Krafter)
                             PalRes.SetLengd(PalTypData, Lengd)
                             PalRes.calcmaxmin(PalTypData, Krafter)
                             PalResSum.Add(PalRes, LoadFaktor.Value.num)
                         Next
                         ' The first pile sets min and max; later piles widen them.
                         If bFirst Then
-                            PalResMin.Add(PalResSum, 1)
-                            PalResMax.Add(PalResSum, 1)
+                            PalResMin.AddInit(PalResSum, 1)
+                            PalResMax.AddInit(PalResSum, 1)
                             bFirst = False
                         Else
                             PalResMin.SetMin(PalResSum)

@@ -47,7 +47,7 @@ Public Class clsGraphics
     Public Overrides Sub Create(xwindow As Integer, zwindow As Integer, DrawObjects As List(Of clsDrawObject), Optional ByVal clipboard As Boolean = False)
         Create(xwindow, zwindow, 0, 0, DrawObjects, clipboard)
     End Sub
-    Public Sub Create(xwindow As Integer, zwindow As Integer, xstart As Integer, zstart As Integer, DrawObjects As List(Of clsDrawObject), Optional ByVal clipboard As Boolean = False)
+    Public Overloads Sub Create(xwindow As Integer, zwindow As Integer, xstart As Integer, zstart As Integer, DrawObjects As List(Of clsDrawObject), Optional ByVal clipboard As Boolean = False)
         ' An invalid window size returns before the list is cleared, so earlier objects stay in
         ' it.
         If Not Valid(xwindow, zwindow) Then

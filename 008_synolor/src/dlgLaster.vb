@@ -8,7 +8,7 @@ Public Class dlgLaster
         Dim N As Short
         Dim S() As String
         If cyraDex.Construction.Plan.Value Then
-            N = 2
+            N = 1
             ReDim S(0)
             S(0) = "PEdz [kN]"
         Else

@@ -28,6 +28,7 @@ Partial Class dlgMaxMinPalkrafter
         Me.OKButton = New System.Windows.Forms.Button()
         Me.gridResultat = New System.Windows.Forms.DataGridView()
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
+        Me.mnuPalkrafter2Excel = New System.Windows.Forms.MenuItem()
         CType(Me.gridResultat, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -49,6 +50,15 @@ Partial Class dlgMaxMinPalkrafter
         Me.gridResultat.Name = "gridResultat"
         Me.gridResultat.Size = New System.Drawing.Size(228, 252)
         Me.gridResultat.TabIndex = 1
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuPalkrafter2Excel})
+        '
+        'mnuPalkrafter2Excel
+        '
+        Me.mnuPalkrafter2Excel.Index = 0
+        Me.mnuPalkrafter2Excel.Text = "&Pålkrafter till Excel"
         '
         'dlgMaxMinPalkrafter
         '
@@ -74,4 +84,5 @@ Partial Class dlgMaxMinPalkrafter
     End Sub
     Friend WithEvents gridResultat As System.Windows.Forms.DataGridView
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents mnuPalkrafter2Excel As System.Windows.Forms.MenuItem
 End Class

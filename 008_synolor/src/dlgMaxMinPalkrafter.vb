@@ -7,7 +7,7 @@ Public Class dlgMaxMinPalkrafter
         SkrivTab()
     End Sub
 
-    Private Sub mnuPalkrafter2Excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPalkrafter2Excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPalkrafter2Excel.Click
 
         'create string with data
         'with column labels
@@ -42,6 +42,7 @@ Public Class dlgMaxMinPalkrafter
         With gridResultat
             .TopLeftHeaderCell.Value = "Påle"
 
+            .AllowUserToAddRows = False
             .RowCount = nrows
             .ColumnCount = 2
 

@@ -101,7 +101,7 @@ Public Class frmPalPlan
             .Diagram = enumGraphics.ePrinterDiagram
             .DiagramId = enumGraphics.ePalPlanDiagram
         End With
-        caePrintPreviewDialog.PreViewGraphics(Me, 10)
+        synolorPrintPreviewDialog.PreViewGraphics(Me, 10)
     End Sub
 
     Private Sub Pictgrafik_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pictgrafik.MouseDown

@@ -89,7 +89,7 @@ Public Class clsEc501
 	''' This always returns True. It pushes the input parameters into the objects and recalculates
 	''' first.
 	''' </summary>
-	Public Function CheckModifierad() As Boolean
+	Public Function CheckModifierad(Optional ByVal bCalc As Boolean = False) As Boolean
 		Dim bSkrivInfotext As Boolean = True
 
 		SetIndataParam()

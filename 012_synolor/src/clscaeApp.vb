@@ -4,6 +4,7 @@ Public Class clscaeApp
 	' Contains the class with public fields, methods and properties
 
 	Public Construction As New clsEc501
+	Public RecentFiles As New clsRecentFiles
 
 	''' <summary>
 	''' Rows 0 to 8 exist; any other r returns False and leaves szRad and bRubrik unchanged. bRubrik

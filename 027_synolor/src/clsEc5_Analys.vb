@@ -226,9 +226,9 @@ Partial Public MustInherit Class clsEc5
             Dim idrkfc0d As Single = kmod * kcrit * kh * ft0k / m2
             Dim n1 As Single = Math.Abs(NEd) / A0
             utng2 = Math.Abs(n1 / idrkfc0d + n2 / idrkfmyRd + m1 * n5 / idrkfmzRd)
-            Call Ec5_Log_M(fc0d * A0, 1, mred1, m1, mzrd1, utng2, "6.17", "SMAX")
+            Call Ec5_Log_M(idrkfc0d * A0, 1, mred1, m1, mzrd1, utng2, "6.17", "SMAX")
             utng2 = Math.Abs(n1 / idrkfc0d + m1 * n2 / idrkfmyRd + n5 / idrkfmzRd)
-            Call Ec5_Log_M(fc0d * A0, 1, mred1, m1, mzrd1, utng2, "6.18", "SMAX")
+            Call Ec5_Log_M(idrkfc0d * A0, 1, mred1, m1, mzrd1, utng2, "6.18", "SMAX")
             utng2 = (n2 / fmyrd1) ^ 2
             Call Ec5_Log_M(0, 1, mred1, 2, 0, utng2, "6.35", "SMAX")
         ElseIf Math.Abs(NEd) < 0.001 Then

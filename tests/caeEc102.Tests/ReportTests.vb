@@ -40,7 +40,7 @@ Public Class ReportTests
     Public Sub OverforingarTillUrklipp()
         Dim s As New List(Of String)
         Dim fel As Exception = Nothing
-        Dim t As New Threading.Thread(
+        Urklipp.Kor(
             Sub()
                 Try
                     Dim c As clsEc102 = CalcTests.NyModell("Egentyngd_a", 0, 0, 100)
@@ -58,8 +58,6 @@ Public Class ReportTests
                     fel = ex
                 End Try
             End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start() : t.Join()
         Assert.Null(fel)
         Assert.StartsWith("Brottstadie" & vbTab & "10,8" & vbTab & ",0" & vbTab & "135,0", s(0))
         ' -Pz, My (with e0 in ULS), Mx for ULS_Ba, then for the quasi-permanent SLS pass.

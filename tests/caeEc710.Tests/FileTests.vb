@@ -55,12 +55,10 @@ Public Class FileTests
         CalcTests.NyModell()
         Dim sText As String = Nothing
         ' The clipboard needs a single-threaded apartment, as in the program.
-        Dim t As New Threading.Thread(Sub()
-                                          cyraDex.Construction.Lasteffekt.Stodmur.ConcreteDesigner()
-                                          sText = Windows.Forms.Clipboard.GetText()
-                                      End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start() : t.Join()
+        Urklipp.Kor(Sub()
+                        cyraDex.Construction.Lasteffekt.Stodmur.ConcreteDesigner()
+                        sText = Windows.Forms.Clipboard.GetText()
+                    End Sub)
         Dim rader As String() = sText.Split({vbCrLf}, StringSplitOptions.None)
         Assert.Equal({"Mått", "Snitt" & vbTab & "xkrd" & vbTab & "h" & vbTab & "h" & vbTab & "bw" & vbTab & "nexc"}, rader.Take(2))
         ' Wall sections lie along the 5.8 m wall: 3/4 mur at 1.45 m from the top, 493 mm thick.

@@ -48,7 +48,7 @@ Public Class dlgKrafterSkjuvVB
             .SetRowLabels()
             .SetRowHeight(18)
             .Adjust(20)
-            .SetFrmSize(Me, OKButton, 12)
+            .SetFrmSize(Me, btnBacka, OKButton, 12)
         End With
     End Sub 'Grid_init
 
