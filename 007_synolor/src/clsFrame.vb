@@ -216,7 +216,7 @@ Public Class clsFrame
         'Kontroll av nod-punkter
         For i = 1 To NSTANG
             STDFIL(i, TEXT, STJ, STK, RV, "LOAD")
-            Call synolor.clsMaterial.CalcIyArea(RV, Em, Gm, Iy, AREA)
+            If Not synolor.clsMaterial.CalcIyArea(RV, Em, Gm, Iy, AREA) Then Return enumFrameStatusCode.ErrorMaterialProperties
             clsKnutFile.KNTFIL(STJ, KNJX, KNJZ, TID, "LOAD")
             clsKnutFile.KNTFIL(STK, KNKX, KNKZ, TID, "LOAD")
 
@@ -990,7 +990,7 @@ Public Class clsFrame
             PZQ = ((PZV * C * (A + C / 2) + ((PZH - PZV) * C / 2 * (A + C * 2 / 3)) + (PMK - PMJ)) / L)
             PZN = ((PZV + PZH) / 2 * C - PZQ)
             PMJ = -PMJ
-            PXQ = ((PXV * C * (A + C / 2) + ((PXH - PXV) * C / 2 * (A + C * 2 / 3)) + (PMK - PMJ)) / L)
+            PXQ = ((PXV * C * (A + C / 2) + ((PXH - PXV) * C / 2 * (A + C * 2 / 3))) / L)
             PXN = ((PXV + PXH) / 2 * C - PXQ)
 
         End If
@@ -1694,7 +1694,7 @@ Public Class clsFrame
             NodeForceFile.Report()
         End If
         clsLoadCombFile.ReportDesc()
-        clsLoadCombFile.Report()
+        basCyraDex.cyraDex.Construction.Load.Comblist.Report()
     End Sub
 
     Public Sub RESDEF(ByRef NKNUT As Integer, ByRef lNoLkb As Integer)

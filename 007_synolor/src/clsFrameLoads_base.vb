@@ -113,25 +113,25 @@ Public Class clsFrameLoads_base
 
         ' Roof self-weight is saved for both sides without checking the member count, so each side
         ' always takes one load number.
-        jLast = clsLoadType.enumStandard.eEgenTyngd
+        jLast = clsLoadType.enumStandard.eDeadweight
         GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, fRoofEgentyngd, fRoofEgentyngd, 0, 0, lstTks1)
-        jLast = clsLoadType.enumStandard.eEgenTyngd 'Egentyngd
+        jLast = clsLoadType.enumStandard.eDeadweight 'Egentyngd
         GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, fRoofEgentyngd, fRoofEgentyngd, 0, 0, lstTks2)
         ' The 0.001 threshold keeps near-zero floor self-weight from creating a load record.
         If fFloorEgentyngd > 0.001 Then
-            jLast = clsLoadType.enumStandard.eEgenTyngd
+            jLast = clsLoadType.enumStandard.eDeadweight
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, fFloorEgentyngd, fFloorEgentyngd, 0, 0, lstBjlk)
         End If
 
         If bSnowLoad Then
             '3 Vänster
             If lstTks1.Count > 0 Then
-                jLast = clsLoadType.enumStandard.eSno1
+                jLast = clsLoadType.enumStandard.eSnowLoadLeft
                 GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, fSnowqLeft, fSnowqLeft, 0, 0, lstTks1)
             End If
             '4 Höger
             If lstTks2.Count > 0 Then
-                jLast = clsLoadType.enumStandard.eSno2
+                jLast = clsLoadType.enumStandard.eSnowLoadRight
                 GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, fSnowqRight, fSnowqRight, 0, 0, lstTks2)
             End If
         End If
@@ -142,12 +142,12 @@ Public Class clsFrameLoads_base
             ' 0 up to fSnow_Fig53.
             xarea = Getxkrd_j(lstTks1.Item(0))
             xik = Getxkrd_k(lstTks1.Item(lstTks1.Count - 1))
-            jLast = clsLoadType.enumStandard.eSno3
+            jLast = clsLoadType.enumStandard.eSnowLoadLocal
             GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnow_Fig53, 0, xarea, xik, lstTks1)
 
             xarea = Getxkrd_j(lstTks2.Item(0))
             xik = Getxkrd_k(lstTks2.Item(lstTks2.Count - 1))
-            jLast = clsLoadType.enumStandard.eSno3
+            jLast = clsLoadType.enumStandard.eSnowLoadLocal
             GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, 0, fSnow_Fig53, xarea, xik, lstTks2)
         End If
         '6 Besvärlig last
@@ -160,9 +160,9 @@ Public Class clsFrameLoads_base
                 ' 0.5 to 2.5.
                 xarea = Getxkrd_j(lstTks1.Item(0)) + fSnowLocalStart
                 xik = xarea + fSnowLocalUtbr
-                jLast = clsLoadType.enumStandard.eSno3
+                jLast = clsLoadType.enumStandard.eSnowLoadLocal
                 GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalLeft, fSnowLocalRight, xarea, xik, lstTks1)
-                jLast = clsLoadType.enumStandard.eSno3
+                jLast = clsLoadType.enumStandard.eSnowLoadLocal
                 ' The same x range is used on the right side. Only right members with an end
                 ' inside that range receive a load, and an empty list adds nothing.
                 GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalLeft, fSnowLocalRight, xarea, xik, lstTks2)
@@ -174,38 +174,38 @@ Public Class clsFrameLoads_base
                         ' xik = 9.5 and xarea = 7.5.
                         xik = Getxkrd_k(lstTks1.Item(lstTks1.Count - 1)) - fSnowLocalStart
                         xarea = xik - fSnowLocalUtbr
-                        jLast = clsLoadType.enumStandard.eSno1
+                        jLast = clsLoadType.enumStandard.eSnowLoadLeft
                         GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalRight, fSnowLocalLeft, xarea, xik, lstTks1)
                     Else
                         xik = Getxkrd_k(lstTks2.Item(lstTks2.Count - 1)) - fSnowLocalStart
                         xarea = xik - fSnowLocalUtbr
-                        jLast = clsLoadType.enumStandard.eSno3
+                        jLast = clsLoadType.enumStandard.eSnowLoadLocal
                         GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalRight, fSnowLocalLeft, xarea, xik, lstTks1)
-                        jLast = clsLoadType.enumStandard.eSno3
+                        jLast = clsLoadType.enumStandard.eSnowLoadLocal
                         GenKraftTrpts(iLast, jLast, clsForce_bas.enumForceType.Trapets, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalRight, fSnowLocalLeft, xarea, xik, lstTks2)
                     End If
                 End If
             End If
             '6B
             If fSnowLocalUtbredd > 0 Then
-                jLast = clsLoadType.enumStandard.eSno3
+                jLast = clsLoadType.enumStandard.eSnowLoadLocal
                 GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalUtbredd, fSnowLocalUtbredd, 0, 0, lstTks1)
-                jLast = clsLoadType.enumStandard.eSno3
+                jLast = clsLoadType.enumStandard.eSnowLoadLocal
                 GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, fSnowLocalUtbredd, fSnowLocalUtbredd, 0, 0, lstTks2)
             End If
         End If
         '7 
         If Me.fFloorq > 0 Then
-            jLast = clsLoadType.enumStandard.eNytta
+            jLast = clsLoadType.enumStandard.eFloorLoad
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, fFloorq, fFloorq, 0, 0, lstBjlk)
         End If
 
         '8
         If fInstOram > 0 Then
             d = fInstOram
-            jLast = clsLoadType.enumStandard.eInstallation
+            jLast = clsLoadType.enumStandard.eInstallations
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, d, d, 0, 0, lstTks1)
-            jLast = clsLoadType.enumStandard.eInstallation
+            jLast = clsLoadType.enumStandard.eInstallations
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, d, d, 0, 0, lstTks2)
 
         End If
@@ -214,23 +214,23 @@ Public Class clsFrameLoads_base
             ' same simply supported midspan moment (PL/4 = qL²/8). For example, P = 3 kN and L = 6
             ' m give q = 1 kN/m. At least one floor member is needed, otherwise lstBjlk(0) throws.
             d = 2 * fInstPunktLast / (Getxkrd_k(lstBjlk(lstBjlk.Count - 1)) - Getxkrd_j(lstBjlk(0)))
-            jLast = clsLoadType.enumStandard.eInstallation
+            jLast = clsLoadType.enumStandard.eInstallations
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, d, d, 0, 0, lstBjlk)
         End If
         ' Wind uses Math.Abs, so negative values are applied as well. Snow, floor and installation
         ' loads need a value above zero.
         If Math.Abs(fWindqLeft) > 0 Then 'wind
-            jLast = clsLoadType.enumStandard.eVin1
+            jLast = clsLoadType.enumStandard.eWindLoadLeft
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eVinkelratRiktn, fWindqLeft, fWindqLeft, 0, 0, lstTks1)
         End If
         If Math.Abs(fWindqRight) > 0 Then 'wind
-            jLast = clsLoadType.enumStandard.eVin2
+            jLast = clsLoadType.enumStandard.eWindLoadRight
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eVinkelratRiktn, fWindqRight, fWindqRight, 0, 0, lstTks2)
         End If
         If Math.Abs(fWindLiftq) > 0 Then 'wind lift
-            jLast = clsLoadType.enumStandard.eVin3
+            jLast = clsLoadType.enumStandard.eWindLoadLift
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eVinkelratRiktn, fWindLiftq, fWindLiftq, 0, 0, lstTks1)
-            jLast = clsLoadType.enumStandard.eVin3
+            jLast = clsLoadType.enumStandard.eWindLoadLift
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eVinkelratRiktn, fWindLiftq, fWindLiftq, 0, 0, lstTks2)
         End If
     End Sub
@@ -445,8 +445,8 @@ Public Class clsFrameLoads_base
             Call STDFIL(lstTaksida.Item(lstTaksida.Count - 1), KODES, iKnrTr, iKnrKv, iStang, "LOAD")
             Call clsKnutFile.KNTFIL(iKnrKv, xhTr, xhmTr, KODER, "LOAD")
 
-            alphaTr = synolorMath.Vinkel(xvTr, xhTr, xvmTr, xhmTr)
-            alphaKv = synolorMath.VinkelMax90(alphaTr)
+            alphaTr = caeMath.VINKEL(xvTr, xhTr, xvmTr, xhmTr)
+            alphaKv = caeMath.VinkelMax90(alphaTr)
         Else
             alphaKv = 0
         End If

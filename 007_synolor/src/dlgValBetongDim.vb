@@ -98,6 +98,7 @@ Public Class dlgValBetongDim
         ' Info.Path is joined without a separator, so it must end with one.
         ec01x = basCyraDex.cyraDex.Info.Path & "transfer.xml"
 
+        oTransferSectionForces.CreateResultNodeLineXml()
         oTransferSectionForces.EndWrite(ec01x)
         oTransferSectionForces = Nothing
 

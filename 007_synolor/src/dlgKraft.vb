@@ -1,0 +1,117 @@
+''' <summary>
+''' One bar load: load type, force type, direction, the values at the start and end, where it
+''' starts and how far it spreads, and the bars it is on. Every field is written straight into
+''' Force; Ta bort (when DeleteButton_Visible) tells the caller to remove the load.
+''' </summary>
+Public Class dlgKraft
+    Private m_bDelete As Boolean
+
+    Public Property Force As clsForce
+
+    Public WriteOnly Property DeleteButton_Visible As Boolean
+        Set(ByVal Value As Boolean)
+            btnDelete.Visible = Value
+        End Set
+    End Property
+
+    ''' <summary>True when the dialog was closed with Ta bort.</summary>
+    Public Function Delete() As Boolean
+        Return m_bDelete
+    End Function
+
+    Private Sub dlgKraft_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        cmbLastTyp.Items.Clear()
+        For n As Integer = 0 To clsLoadType_Base.Lista.Count - 1
+            cmbLastTyp.Items.Add(clsLoadType_Base.Lista.Item(n).Desc)
+        Next
+        cmbTyp.Items.Clear()
+        For n As Integer = 0 To Force.Typer.Antal - 1
+            cmbTyp.Items.Add(Force.Typer(n))
+        Next
+        cmbRiktning.Items.Clear()
+        For n As Integer = 0 To Force.Riktn.Antal - 1
+            cmbRiktning.Items.Add(Force.Riktn(n))
+        Next
+        OKButton.Text = cyraDex.frm.OKButtonCaptionStang
+    End Sub
+
+    Private Sub dlgKraft_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        ' Reset on every show so a reused dialog does not report a delete from an earlier one.
+        m_bDelete = False
+        Skriv()
+    End Sub
+
+    Private Sub cmbLastTyp_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbLastTyp.SelectedIndexChanged
+        If cmbLastTyp.SelectedIndex >= 0 Then Force.LoadType.Typ = cmbLastTyp.SelectedIndex
+    End Sub
+    Private Sub cmbTyp_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbTyp.SelectedIndexChanged
+        If cmbTyp.SelectedIndex >= 0 Then Force.Typ = cmbTyp.SelectedIndex
+        VisaFalt()
+    End Sub
+    Private Sub cmbRiktning_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbRiktning.SelectedIndexChanged
+        If cmbRiktning.SelectedIndex >= 0 Then Force.Riktn.Index = cmbRiktning.SelectedIndex
+    End Sub
+
+    Private Sub edtVanster_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtVanster.Validating
+        edtVanster.Text = Force.Vanster.Validate(edtVanster.Text, e.Cancel)
+    End Sub
+    Private Sub edtHoger_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtHoger.Validating
+        edtHoger.Text = Force.Hoger.Validate(edtHoger.Text, e.Cancel)
+    End Sub
+    Private Sub edtStart_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtStart.Validating
+        edtStart.Text = Force.Start.Validate(edtStart.Text, e.Cancel)
+    End Sub
+    Private Sub edtUtbredning_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtUtbredning.Validating
+        edtUtbredning.Text = Force.Utbredning.Validate(edtUtbredning.Text, e.Cancel)
+    End Sub
+    ''' <summary>The bars as their numbers from 1, separated by ";" or ","; an unknown bar is refused.</summary>
+    Private Sub edtStanger_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtStanger.Validating
+        Dim lista As New List(Of Integer)
+        For Each sz As String In edtStanger.Text.Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
+            If Not IsNumeric(sz) OrElse CInt(sz) < 1 OrElse CInt(sz) > clsStangFile.Lista.Count Then
+                e.Cancel = True
+                If clsfrm.bWindowsform Then MsgBox("Stång " & sz & " finns inte", MsgBoxStyle.OkOnly, "Indata fel")
+                Exit Sub
+            End If
+            lista.Add(CInt(sz) - 1)
+        Next
+        For Each iStang As Integer In New List(Of Integer)(Force.StangList)
+            If Not lista.Contains(iStang) Then Force.RemoveStang(iStang)
+        Next
+        Force.AddStangRange(lista)
+        edtStanger.Text = StangText()
+    End Sub
+
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
+        m_bDelete = True
+        Me.Hide()
+    End Sub
+    Private Sub OKButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OKButton.Click
+        Me.Hide()
+    End Sub
+
+    Private Function StangText() As String
+        Return String.Join(";", Force.StangList.ConvertAll(Function(i) (i + 1).ToString))
+    End Function
+
+    ''' <summary>The end value is for a trapezoidal load, the spread for a partial one, the start for all but a uniform load.</summary>
+    Private Sub VisaFalt()
+        Dim typ As clsForce_bas.enumForceType = Force.Typ
+        edtHoger.Enabled = (typ = clsForce_bas.enumForceType.Trapets)
+        edtUtbredning.Enabled = (typ = clsForce_bas.enumForceType.Trapets)
+        edtStart.Enabled = (typ <> clsForce_bas.enumForceType.Jamtutbredd)
+        cmbRiktning.Enabled = (typ <> clsForce_bas.enumForceType.Punktmoment)
+    End Sub
+
+    Private Sub Skriv()
+        cmbLastTyp.SelectedIndex = Force.LoadType.Typ
+        cmbTyp.SelectedIndex = Force.Typ
+        cmbRiktning.SelectedIndex = Force.Riktn.Index
+        edtVanster.Text = Force.Vanster.txt
+        edtHoger.Text = Force.Hoger.txt
+        edtStart.Text = Force.Start.txt
+        edtUtbredning.Text = Force.Utbredning.txt
+        edtStanger.Text = StangText()
+        VisaFalt()
+    End Sub
+End Class
