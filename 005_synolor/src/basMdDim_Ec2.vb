@@ -109,7 +109,7 @@ Module basMdDim_Ec2
         ' Returns Object, which callers convert to Single.
         FNJIL = A
     End Function
-    Public Sub INLAS(ByRef BALK As Boolean, ByRef K As Integer, ByRef ZTP() As Single, ByRef FI As Single, ByRef CM() As Single, ByRef ArmArea As Single, ByRef NJ As Single, ByRef NL As Integer, ByRef JIL() As Single, ByRef eRebarStatusCode As enumRebarStatusCode)
+    Public Sub INLAS(ByRef BALK As Boolean, ByRef K As Integer, ByRef ZTP() As Single, ByRef FI As Single, ByRef CM() As Single, ByRef ArmArea As Single, ByRef NJ As Single, ByRef NL As Integer, ByRef JIL() As Single, ByRef eRebarStatusCode As enumRebarStatusCode_ec225)
         '===============================================================================
         'Determines number of (new) layers JIL(I), given number of rebars NJ.
         ' FI          Bar diameter
@@ -172,7 +172,7 @@ Module basMdDim_Ec2
                 ' At most 10 layers, and the callers index JIL up to 10. Reaching the limit sets
                 ' GT_10Layers, the only status written here, and leaves bars unplaced.
                 If NL >= 10 Then
-                    eRebarStatusCode = enumRebarStatusCode.GT_10Layers
+                    eRebarStatusCode = enumRebarStatusCode_ec225.GT_10Layers
                     Exit While
                 End If
                 If Not (NJR > 0.005) Then Exit While
@@ -184,7 +184,7 @@ Module basMdDim_Ec2
             End While
         End If
     End Sub
-    Public Sub InlaggArm(ByRef BALK As Boolean, ByRef K As Integer, ByRef ZTP() As Single, ByRef FI1 As Single, ByRef FI2 As Single, ByRef CM() As Single, ByRef ArmArea As Single, ByRef NJ As Single, ByRef NL As Integer, ByRef JIL() As Single, ByRef eRebarStatusCode As enumRebarStatusCode)
+    Public Sub InlaggArm(ByRef BALK As Boolean, ByRef K As Integer, ByRef ZTP() As Single, ByRef FI1 As Single, ByRef FI2 As Single, ByRef CM() As Single, ByRef ArmArea As Single, ByRef NJ As Single, ByRef NL As Integer, ByRef JIL() As Single, ByRef eRebarStatusCode As enumRebarStatusCode_ec225)
         '===============================================================================
         'Determines no. or rows in layers JIL(I), and number active
         'rows NJ. Note that, for 'gaccha' wis different diameters may ocuur
@@ -238,7 +238,7 @@ Module basMdDim_Ec2
         Else
             While True
                 If NL >= 10 Then
-                    eRebarStatusCode = enumRebarStatusCode.GT_10Layers
+                    eRebarStatusCode = enumRebarStatusCode_ec225.GT_10Layers
                     Exit While
                 End If
                 If Not (NJR > 0.005) Then Exit While
@@ -248,7 +248,7 @@ Module basMdDim_Ec2
             End While
         End If
     End Sub
-    Public Sub DimAsBP(ByRef BALK As Boolean, ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef Z As Single, ByRef ASTK As Single, ByRef NJTK As Integer, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Integer, ByRef ASDK As Single, ByRef NJDK As Integer, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Integer, ByRef eStatusCode As enumRebarStatusCode)
+    Public Sub DimAsBP(ByRef BALK As Boolean, ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef Z As Single, ByRef ASTK As Single, ByRef NJTK As Integer, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Integer, ByRef ASDK As Single, ByRef NJDK As Integer, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Integer, ByRef eStatusCode As enumRebarStatusCode_ec225)
         Dim NJT, NJD, ZINRE As Single
         Dim JILT(10), JILD(10) As Single
         Dim I As Integer
@@ -267,7 +267,7 @@ Module basMdDim_Ec2
         NJTK = NJT
         NJDK = NJD
     End Sub
-    Public Sub DIMASB(ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef ASTK As Single, ByRef NJTK As Integer, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Integer, ByRef ASDK As Single, ByRef NJDK As Integer, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Integer, ByRef eStatusCode As enumRebarStatusCode)
+    Public Sub DIMASB(ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef ASTK As Single, ByRef NJTK As Integer, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Integer, ByRef ASDK As Single, ByRef NJDK As Integer, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Integer, ByRef eStatusCode As enumRebarStatusCode_ec225)
         '===============================================================================
         'Programmet benger MODIM = 1000*M  [knm], NDIM = 1000*N [kN]
         '===============================================================================
@@ -286,8 +286,8 @@ Module basMdDim_Ec2
         NJTK = NJT
         NJDK = NJD
     End Sub
-    Public Sub CALASB(ByRef BALK As Boolean, ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef Z As Single, ByRef ZINRE As Single, ByRef ASTK As Single, ByRef NJTK As Single, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Single, ByRef ASDK As Single, ByRef NJDK As Single, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Single, ByRef eStatusCode As enumRebarStatusCode)
-        Dim esc As enumRebarStatusCode
+    Public Sub CALASB(ByRef BALK As Boolean, ByRef K As Integer, ByRef szComnd As String, ByRef MDIM As Single, ByRef NDIM As Single, ByRef NEXC As Single, ByRef FBTG() As Single, ByRef H As Single, ByRef BREDD() As Single, ByRef DZ As Single, ByRef CMTK() As Single, ByRef NFSTK As Integer, ByRef FSTK(,) As Single, ByRef FITK As Single, ByRef CMDK() As Single, ByRef NFSDK As Integer, ByRef FSDK(,) As Single, ByRef FIDK As Single, ByRef Z As Single, ByRef ZINRE As Single, ByRef ASTK As Single, ByRef NJTK As Single, ByRef DTK As Single, ByRef NLTK As Integer, ByRef JILTK() As Single, ByRef ASDK As Single, ByRef NJDK As Single, ByRef DDK As Single, ByRef NLDK As Integer, ByRef JILDK() As Single, ByRef eStatusCode As enumRebarStatusCode_ec225)
+        Dim esc As enumRebarStatusCode_ec225
         Dim I As Integer
         Dim FCT, MOMENT, MOLD, MY, Z1, MINRE, BTG, NBTG, ECC, ECT, FCC, NRE, KCK, TAKOLD, SIGTD As Single
         Dim SIGZ(4), STeg, TAK, SUMN, VLAST, ZMAX As Single
@@ -325,7 +325,7 @@ Module basMdDim_Ec2
 
         ETLAG = False
 
-        eStatusCode = enumRebarStatusCode.Ok
+        eStatusCode = enumRebarStatusCode_ec225.Ok
 
         SAMMA = False           'Trying to incr ef area to keep strain < 0.9d
 
@@ -345,7 +345,7 @@ Module basMdDim_Ec2
             ' "G" takes NJTK as a given bar count and turns it into an area before the layout.
             ASTK = NJTK * Math.Pow(FITK, 2) * Math.PI / 4
             Call INLAS(BALK, NJTAX, Z2, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, esc)
-            If eStatusCode = enumRebarStatusCode.GT_10Layers Then Exit Sub
+            If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
             Call DEFF(H, ECT, ECC, Z2, NJTK, JILTK, NLTK, NFSTK, FSTK, DTK, FST)
             ETLAG = True          'Tension arms calculated
         Else
@@ -411,10 +411,10 @@ Module basMdDim_Ec2
             ' area takes whatever axial force the tension steel leaves.
             If ASTK > Math.Pow(FITK, 2) * Math.PI / 4 Then
                 Call INLAS(BALK, NJTAX, Z2, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, esc)
-                If esc = enumRebarStatusCode.GT_10Layers Then Exit Sub
+                If esc = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
                 ASDK = (NDIM - ASTK * FSTK(4, NFSTK)) / FSDK(4, NFSDK)
                 Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, esc)
-                If esc = enumRebarStatusCode.GT_10Layers Then Exit Sub
+                If esc = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
             Else
                 'Tensile area < Ø16 --> Continue with ordinary dimensioning
                 ASTK = 0
@@ -500,7 +500,7 @@ Module basMdDim_Ec2
                     ' eSectionError.
                     If Z > ZMAX And szComnd <> "D" Then
                         'Force local exit from routine
-                        eStatusCode = enumRebarStatusCode.eSectionError
+                        eStatusCode = enumRebarStatusCode_ec225.eSectionError
                         Exit Sub
                     End If
                 Else
@@ -564,7 +564,7 @@ SOKNING:
                         ' Try to find maximum cross section area needed
                         ASTK = Math.Max(-(NRE + (DDK - BTG * Z) * NBTG) / ((DDK - DTK) * FST), 0)
                         Call INLAS(BALK, NJTAX, Z2, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, esc)
-                        If esc = enumRebarStatusCode.GT_10Layers Then Exit Sub
+                        If esc = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
                         Call DEFF(H, ECT, ECC, Z2, NJTK, JILTK, NLTK, NFSTK, FSTK, DTK, FST)
                     Loop Until Math.Abs(TAK - DTK) < H * 0.001 Or KCK > 10
                     'Find total tension in arm
@@ -624,7 +624,7 @@ SOKNING:
                         ASDK = Math.Max((-NBTG - FCT + NDIM) / FCC, 0)
                     End If
                     Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, esc)
-                    If eStatusCode = enumRebarStatusCode.GT_10Layers Then
+                    If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then
                         ' Force exit from routine
                         Exit Sub
                     End If
@@ -686,13 +686,13 @@ SOKNING:
         MOMENT = -NBTG * (TAKOLD - BTG * Z) - FCT * (TAKOLD - DTK)
         VLAST = -NBTG - FCT + NDIM - FCC * ASDK
         If SAMMA Then    'When checking Swe Arm this is ok!
-            eStatusCode = enumRebarStatusCode.Ok
+            eStatusCode = enumRebarStatusCode_ec225.Ok
         ElseIf MOMENT > NRE And Math.Abs(VLAST) < Math.Abs(NBTG * 0.15) Then
-            eStatusCode = enumRebarStatusCode.Ok
+            eStatusCode = enumRebarStatusCode_ec225.Ok
         ElseIf Math.Abs(NRE - MOMENT) < Math.Abs(NRE) * 0.05 And Math.Abs(VLAST) < Math.Abs(NBTG * 0.15) Then
-            eStatusCode = enumRebarStatusCode.Ok
+            eStatusCode = enumRebarStatusCode_ec225.Ok
         ElseIf NDIM < 0 And MOMENT > NRE Then
-            eStatusCode = enumRebarStatusCode.Ok
+            eStatusCode = enumRebarStatusCode_ec225.Ok
             'Minsta tryckarmeringsmängd
             ASDK = -(NDIM - NBTG) / FSDK(4, NFSDK)
             Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, esc)

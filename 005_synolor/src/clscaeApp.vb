@@ -25,9 +25,6 @@ Public Class clscaeApp
                 bRubrik = False
                 szRad = "Programmet dimensionerar höga balkar. Beräkningen omfattar ett balkfack " & _
                     "som kan påverkas av jämntfördelade krafter, punktkrafter och inspänningsmoment. " & _
-                    "Resultatet omfattar erfoderlig horisontal- och vertikalarmering som redovisas med en skiss." & _
-                "Programmet dimensionerar höga balkar. Beräkningen omfattar ett balkfack " & _
-                    "som kan påverkas av jämntfördelade krafter, punktkrafter och inspänningsmoment. " & _
                     "Resultatet omfattar erfoderlig horisontal- och vertikalarmering som redovisas med en skiss."
             Case 1
                 bRubrik = True

@@ -48,10 +48,10 @@ Public Class dlgCCCNod
 
         ' Disabled boxes cannot take focus, so a2 and a3 are not validated while they are
         ' calculated.
-        edta2.Enabled = Not node.Calca.Value
-        edta3.Enabled = Not node.Calca.Value
+        edta2.Enabled = Not chka2a3Cal.Checked
+        edta3.Enabled = Not chka2a3Cal.Checked
         edta1.Text = node.lupplag.txtmm
-        If node.Calca.Value = True Then
+        If chka2a3Cal.Checked = True Then
             edta2.Text = ""
             edta3.Text = ""
         Else

@@ -5,8 +5,8 @@ Public Class dlgGeometri
 
     Private Sub dlgGeometri_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         OKButton.Text = cyraDex.frm.OKButtonCaptionStang()
-        ' The upper limit for L1 is L minus one, read once when the dialog is shown (L = 3000
-        ' gives at most 2999). Editing L later in this dialog does not update it.
+        ' The upper limit for L1 is L minus one, read once when the dialog is shown (num is in
+        ' m, so L = 3 m gives at most 2 m). Editing L later in this dialog does not update it.
         geometry.l1.MaxTal = geometry.b.num - 1
         edtL1.Enabled = cyraDex.Construction.HighBeamFileInfo.CurrentHighBeam.GetCCCMiddle(geometry.l1.num)
         ' This is the same call that OKButton_Click uses to decide whether L1 is passed on, and
