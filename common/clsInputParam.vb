@@ -692,7 +692,17 @@ Partial Public Class clsInputParam
             New typeInParDef(enumInPar.eHogBalk_Nod_rad_Berakna, enumDataTyper.estrang, "HogBalk_Nod_Rad##_Berakna"),
             New typeInParDef(enumInPar.eBalk_Lasttyp, enumDataTyper.eheltal, "Balk_Lasttyp"),
             New typeInParDef(enumInPar.eLast_Egenvikt_Balk_Bjalklag, enumDataTyper.eflyttal, "Last_Egenvikt_Balk_Bjalklag"),
-            New typeInParDef(enumInPar.eLast_Nyttig_Bunden_Bjalklag, enumDataTyper.eflyttal, "Last_Nyttig_Bunden_Bjalklag")}
+            New typeInParDef(enumInPar.eLast_Nyttig_Bunden_Bjalklag, enumDataTyper.eflyttal, "Last_Nyttig_Bunden_Bjalklag"),
+            New typeInParDef(enumInPar.ePelare_Langd, enumDataTyper.eflyttal, "Pelare_Langd"),
+            New typeInParDef(enumInPar.ePelare_Langd_Langsida, enumDataTyper.eflyttal, "Pelare_Langd_Langsida"),
+            New typeInParDef(enumInPar.ePelare_Delning_x, enumDataTyper.eflyttal, "Pelare_Delning_x"),
+            New typeInParDef(enumInPar.ePelare_Delning_y, enumDataTyper.eflyttal, "Pelare_Delning_y"),
+            New typeInParDef(enumInPar.ePelare_Halltyp, enumDataTyper.estrang, "Pelare_Halltyp"),
+            New typeInParDef(enumInPar.ePelare_Taklutning, enumDataTyper.eheltal, "Pelare_Taklutning"),
+            New typeInParDef(enumInPar.ePelare_Stagn_Tak_bx, enumDataTyper.eflyttal, "Pelare_Stagn_Tak_bx"),
+            New typeInParDef(enumInPar.ePelare_Stagn_Tak_by, enumDataTyper.eflyttal, "Pelare_Stagn_Tak_by"),
+            New typeInParDef(enumInPar.ePelare_Bjalklagslaster, enumDataTyper.estrang, "Pelare_Bjalklagslaster"),
+            New typeInParDef(enumInPar.eLast_Projektunik_rad_Kol, enumDataTyper.eflyttal, "Last_Projektunik_Rad##_Kol##")}
     End Function
 #End Region
 

@@ -530,4 +530,14 @@ Public Enum enumInPar
     eBalk_Lasttyp
     eLast_Egenvikt_Balk_Bjalklag
     eLast_Nyttig_Bunden_Bjalklag
+    ePelare_Langd
+    ePelare_Langd_Langsida
+    ePelare_Delning_x
+    ePelare_Delning_y
+    ePelare_Halltyp
+    ePelare_Taklutning
+    ePelare_Stagn_Tak_bx
+    ePelare_Stagn_Tak_by
+    ePelare_Bjalklagslaster
+    eLast_Projektunik_rad_Kol
 End Enum

@@ -46,7 +46,7 @@ Public Class clsEc502
     ''' Always returns True. Columns are regenerated only when dimensions changed, but the section
     ''' is always recalculated.
     ''' </summary>
-    Public Function CheckModifierad() As Boolean
+    Public Function CheckModifierad(Optional ByVal bCalc As Boolean = False) As Boolean
 
         Dim bEndring As Boolean
 

@@ -1,6 +1,7 @@
 Public Class clscaeApp
     Inherits clscaeApp_bas
     Public Construction As New clsEc502
+    Public RecentFiles As New clsRecentFiles
 
     ''' <summary>
     ''' Row 0 is plain text and row 1 a heading. Any other row returns False and leaves szRad and
