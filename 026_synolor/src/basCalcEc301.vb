@@ -82,7 +82,7 @@ Module basCalcEc301
             cyraDex.Construction.log.Ec_Log_M(l, sefo.NEd.num, NED_RET, MY_RET, sefo.MyEd.num, MZ_RET, VY_RET, sefo.MzEd.num, VZ_RET, WPLNY, LS_PROG, "SAVE")
 
             cyraDex.Construction.ec3.Ec3_Log_V(VDEL_FU, WPLNY, LS_PROG, "LOAD")
-            cyraDex.Construction.log.Ec_Log_V(l, VRD_FU, VDEL_FU, WPLNY, LS_PROG, "SAVE")
+            cyraDex.Construction.log.Ec_Log_V(l, sefo.VEd.num, VDEL_FU, WPLNY, LS_PROG, "SAVE")
 
             cyraDex.Construction.log.Ec_Log_Lcr(l, LY, LZ, "SAVE")
             l += 1

@@ -350,7 +350,7 @@ Public Class clsFireTabel
 
             GetMinMaxRow(min, max, Tetaa)
 
-            Return synolorMath.Interpolering(min.Teta, min.ky_teta, max.Teta, max.ky_teta, Tetaa)
+            Return caeMath.Interpolering(min.Teta, min.ky_teta, max.Teta, max.ky_teta, Tetaa)
 
         Else
             Return m_Tabel31(idx).ky_teta
@@ -365,7 +365,7 @@ Public Class clsFireTabel
 
             GetMinMaxRow(min, max, Tetaa)
 
-            Return synolorMath.Interpolering(min.Teta, min.kp_teta, max.Teta, max.kp_teta, Tetaa)
+            Return caeMath.Interpolering(min.Teta, min.kp_teta, max.Teta, max.kp_teta, Tetaa)
 
         Else
             Return m_Tabel31(idx).kp_teta
@@ -380,7 +380,7 @@ Public Class clsFireTabel
 
             GetMinMaxRow(min, max, Tetaa)
 
-            Return synolorMath.Interpolering(min.Teta, min.kE_teta, max.Teta, max.kE_teta, Tetaa)
+            Return caeMath.Interpolering(min.Teta, min.kE_teta, max.Teta, max.kE_teta, Tetaa)
 
         Else
             Return m_Tabel31(idx).kE_teta

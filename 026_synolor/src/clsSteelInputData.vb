@@ -101,7 +101,7 @@ Public Class clsSteelInputData
                     MomentfordelningLista = Nothing
                     MomentfordelningLista = New synolor.clsAlternativLista
 
-                    MomentfordelningLista.MaxAntal = 7
+                    MomentfordelningLista.MaxAntal = 8
                     MomentfordelningLista.AddItem = "Ändmoment"
                     MomentfordelningLista.AddItem = "Fritt upplagd, q-last"
                     MomentfordelningLista.AddItem = "Fritt upplagd, punktlast"

@@ -13,8 +13,8 @@ Public Class clsSteelProfileList
     ''' not in the file.
     ''' </summary>
     Private Shared m_current_recnr As Integer = 1000
-    Private Const idxpath As String = "\caestaldb.idx"
-    Private Const datpath As String = "\caestaldb.dat"
+    Private Const idxpath As String = "caestaldb.idx"
+    Private Const datpath As String = "caestaldb.dat"
 
     Private Structure strucRecnr
         Dim From As Integer
@@ -49,8 +49,8 @@ Public Class clsSteelProfileList
         Dim fp As clsFileXMLBuffert
 
         fp = New clsFileXMLBuffert
-        fp.FilePath = Application.StartupPath & idxpath
-        Dim sDatabase As String = Application.StartupPath & datpath
+        fp.FilePath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, idxpath)
+        Dim sDatabase As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, datpath)
 
         Dim sLastType As String = AllProfiles 'Attirbute används till att annotera typens startrecnr
 

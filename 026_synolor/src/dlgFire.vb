@@ -176,7 +176,7 @@ Public Class dlgFire
             .Graphics.Diagram = enumGraphics.eFireDiagram
         End With
 
-        caePrintPreviewDialog.PreViewGraphics(Me, 10)
+        synolorPrintPreviewDialog.PreViewGraphics(Me, 10)
 
     End Sub
     Private Sub CopyToClipboard()
