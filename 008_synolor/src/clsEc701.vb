@@ -123,7 +123,7 @@ Public Class clsEc701
         Calc(bInitKraft)
     End Function
 
-    Public Sub SetIndataParam()
+    Public Overridable Sub SetIndataParam()
         cyraDex.InputParam.SetIndataParamText(enumInPar.ePale_param_plan, Plan.ValueJN)
         cyraDex.InputParam.SetIndataParamText(enumInPar.ePale_param_differentStiffnes, DifferentStiffnes.ValueJN)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.ePale_platta_xvanster, x_vanster.num)
@@ -141,7 +141,7 @@ Public Class clsEc701
         Lasterfile.SetIndataParam()
     End Sub
 
-    Public Sub GetIndataParam()
+    Public Overridable Sub GetIndataParam()
         Plan.ValueJN = cyraDex.InputParam.GetIndataParamText(enumInPar.ePale_param_plan)
         DifferentStiffnes.ValueJN = cyraDex.InputParam.GetIndataParamText(enumInPar.ePale_param_differentStiffnes)
         x_vanster.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.ePale_platta_xvanster)
@@ -302,7 +302,7 @@ Public Class clsEc701
 
     End Sub
 
-    Public Sub Report()
+    Public Overridable Sub Report()
         Dim Antal As Integer
         Select Case mReportType
             Case enumReportType.eRapport

@@ -23,12 +23,12 @@ Public Class clsEc702
         ' Resets the load combination input to its defaults after the base initialisation.
         Lasteffekt.LastKomb.Comb.DefaultInput()
     End Sub
-    Public Overloads Sub SetIndataParam()
+    Public Overrides Sub SetIndataParam()
         MyBase.SetIndataParam()
 
         Lasteffekt.SetIndataParam()
     End Sub
-    Public Overloads Sub GetIndataParam()
+    Public Overrides Sub GetIndataParam()
         MyBase.GetIndataParam()
         Lasteffekt.GetIndataParam()
     End Sub
@@ -287,7 +287,7 @@ Public Class clsEc702
                 Clipboard.SetText(xmlOut.text)
         End Select
     End Sub
-    Public Overloads Sub Report()
+    Public Overrides Sub Report()
 
         Select Case mReportType
             Case enumReportType.ePalkrafter_Kombinerade

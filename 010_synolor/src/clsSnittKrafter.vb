@@ -372,8 +372,11 @@ Public Class clsSnittKrafter
     Public Sub CalcPalLaster()
         Dim MehrVekt As New clsLast
         Dim v(5) As Single
+        ' Rad 0..Antal-1 i lastlistan är lasteffekterna, enhetslastfallen läggs efter dem.
+        clsLasterFile.List.Clear()
         For i = 0 To m_Antal - 1
             Current = i
+            MehrVekt = New clsLast
             ' v holds six components, indexes 0..5, as GetSnittKraftsVektorPalgrupp writes them.
             GetSnittKraftsVektorPalgrupp(True, v)
 
@@ -383,9 +386,9 @@ Public Class clsSnittKrafter
             MehrVekt.MEdx.num = v(1)
             MehrVekt.MEdy.num = v(3)
             MehrVekt.MEdz.num = v(5)
+            clsLasterFile.List.Add(MehrVekt)
         Next i
 
-        clsLasterFile.List.Add(MehrVekt)
         '-----------------------------------------------------------------------------------
         'lagerfriktion
         m_AntalPalkrafter = Antal

@@ -59,8 +59,10 @@ Partial Class frmMain
         Me.mnuResultat_KraftPerPaleOchLast = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuResultat_Kombinerade_Palkrafter = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuResultat_Kombinerade_Palkrafter_detalj = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuResultat_Lastkombinering = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuOverfor = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuOverfor_PalplanTillAutocad = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuOverfor_PalkrafterTillSkv = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.buttonNew = New System.Windows.Forms.ToolStripButton()
         Me.buttonOpen = New System.Windows.Forms.ToolStripButton()
@@ -290,7 +292,7 @@ Partial Class frmMain
         '
         'mnuResultat
         '
-        Me.mnuResultat.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuResultat_Rapport, Me.mnuResultat_KraftPerLastOchPale, Me.mnuResultat_KraftPerPaleOchLast, Me.mnuResultat_Kombinerade_Palkrafter, Me.mnuResultat_Kombinerade_Palkrafter_detalj})
+        Me.mnuResultat.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuResultat_Rapport, Me.mnuResultat_KraftPerLastOchPale, Me.mnuResultat_KraftPerPaleOchLast, Me.mnuResultat_Kombinerade_Palkrafter, Me.mnuResultat_Kombinerade_Palkrafter_detalj, Me.mnuResultat_Lastkombinering})
         Me.mnuResultat.Name = "mnuResultat"
         Me.mnuResultat.Size = New System.Drawing.Size(61, 20)
         Me.mnuResultat.Text = "Resultat"
@@ -326,9 +328,15 @@ Partial Class frmMain
         Me.mnuResultat_Kombinerade_Palkrafter_detalj.Size = New System.Drawing.Size(239, 22)
         Me.mnuResultat_Kombinerade_Palkrafter_detalj.Text = "Kombinerade pålkrafter detaj...."
         '
+        'mnuResultat_Lastkombinering
+        '
+        Me.mnuResultat_Lastkombinering.Name = "mnuResultat_Lastkombinering"
+        Me.mnuResultat_Lastkombinering.Size = New System.Drawing.Size(239, 22)
+        Me.mnuResultat_Lastkombinering.Text = "Lastkombinationer..."
+        '
         'mnuOverfor
         '
-        Me.mnuOverfor.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuOverfor_PalplanTillAutocad})
+        Me.mnuOverfor.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuOverfor_PalplanTillAutocad, Me.mnuOverfor_PalkrafterTillSkv})
         Me.mnuOverfor.Name = "mnuOverfor"
         Me.mnuOverfor.Size = New System.Drawing.Size(59, 20)
         Me.mnuOverfor.Text = "Överför"
@@ -338,6 +346,12 @@ Partial Class frmMain
         Me.mnuOverfor_PalplanTillAutocad.Name = "mnuOverfor_PalplanTillAutocad"
         Me.mnuOverfor_PalplanTillAutocad.Size = New System.Drawing.Size(184, 22)
         Me.mnuOverfor_PalplanTillAutocad.Text = "Pålplan till autocad..."
+        '
+        'mnuOverfor_PalkrafterTillSkv
+        '
+        Me.mnuOverfor_PalkrafterTillSkv.Name = "mnuOverfor_PalkrafterTillSkv"
+        Me.mnuOverfor_PalkrafterTillSkv.Size = New System.Drawing.Size(184, 22)
+        Me.mnuOverfor_PalkrafterTillSkv.Text = "Pålkrafter till skv..."
         '
         'ToolStrip1
         '
@@ -578,5 +592,7 @@ Partial Class frmMain
     Friend WithEvents mnuResultat_Kombinerade_Palkrafter_detalj As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuArkiv_OpenRecent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PictureBoxHolderPanel As System.Windows.Forms.Panel
+    Friend WithEvents mnuResultat_Lastkombinering As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOverfor_PalkrafterTillSkv As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -51,6 +51,7 @@ Public Class frmMain
         zoom = New clsZoomPictureBox(pictGrafik, PictureBoxHolderPanel, 1.0F, 0.07F)
 
         Call zoom.InitializeMouseHandlers()
+        EnableMenus()
     End Sub
     ''' <summary>
     ''' Handles Resize, so it runs on every size change and not only at the end of a drag. With a
@@ -67,13 +68,14 @@ Public Class frmMain
         synolor.cyraDex.frm.SetCaptionAndStatusBar(Me, StatusStrip1, Nothing)
     End Sub
     ''' <summary>
-    ''' Menus and the drawing are refreshed only when Modifierad(True) reports a change.
+    ''' The drawing is refreshed only when Modifierad(True) reports a change; the menus follow
+    ''' Calculated after every step.
     ''' </summary>
     Private Sub Modifierad()
         If cyraDex.Construction.Modifierad(True) Then
-            EnableMenus()
             pictGrafik.Invalidate()
         End If
+        EnableMenus()
     End Sub
     Private Sub DrawGraphics()
 
@@ -99,6 +101,7 @@ Public Class frmMain
         mnuResultat_Kombinerade_Palkrafter_detalj.Enabled = cyraDex.Construction.Calculated
         buttonMaxMinLista.Enabled = cyraDex.Construction.Calculated
         buttonExcel.Enabled = cyraDex.Construction.Calculated
+        buttonPrint.Enabled = cyraDex.Construction.Calculated
 
     End Sub
 
@@ -248,7 +251,7 @@ Public Class frmMain
         cyraDex.Construction.ReportType = enumReportType.ePalkrafter_2
         PreViewReport()
     End Sub
-    Private Sub mnuResultat_Lastkombinering_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuResultat_Lastkombinering_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuResultat_Lastkombinering.Click
         cyraDex.Construction.ReportType = enumReportType.eLastkombinationer
         PreViewReport()
     End Sub
@@ -274,7 +277,7 @@ Public Class frmMain
         cyraDex.Construction.Calc(True)
         synolor.cyraDex.frm.ShowDiagram(Me, frmDiagram)
     End Sub
-    Private Sub mnuOverfor_PalkrafterTillSkv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOverfor_PalkrafterTillSkv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOverfor_PalkrafterTillSkv.Click
         Dim sFil As String = Nothing
         sFil = cyraDex.GetFileNameForSave("Spara", "Alla filer (*.skv)|*.skv")
         ' A Nothing string compares equal to an empty string, so a cancelled dialog with either

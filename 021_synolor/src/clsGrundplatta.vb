@@ -240,10 +240,12 @@ Public Class clsGrundplatta
 
             ' When index 4 is 1.0 or less in magnitude, mq, mbxeff and mexLeft keep the previous
             ' combination's values.
-            cyraDex.Construction.Lasteffekt.LastKomb.GetResult(ne, NEdULS)
+            ' Sent bunden: LastKomb är clsLastKombStd i caeEc102 men en annan klass i caeEc702.
+            Dim LastKomb As Object = cyraDex.Construction.Lasteffekt.LastKomb
+            LastKomb.GetResult(ne, NEdULS)
 
-            mLastFaktor = cyraDex.Construction.Lasteffekt.LastKomb.LastFaktor_Egentyngd_d(ne)
-            mLastFaktor_Lastpabank = cyraDex.Construction.Lasteffekt.LastKomb.LastFaktor_Lastpabank(ne)                        'last från b?tg
+            mLastFaktor = LastKomb.LastFaktor_Egentyngd_d(ne)
+            mLastFaktor_Lastpabank = LastKomb.LastFaktor_Lastpabank(ne)                        'last från b?tg
 
             ' Ber?kna geom bima betongplatta
 

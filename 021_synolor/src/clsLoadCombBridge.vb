@@ -33,6 +33,8 @@ Public Class clsLoadCombBridge
         eHuvudLast_Temperaturandring
         eHuvudLast_Is_stromtryck
         eHuvudLast_Olyckslast
+        ' Sista huvudlasten i pålgruppens kombinering (caeEc702), som grp_1a..grp_2 i clsLastKombStd.
+        eHuvudLast_grp_1c = eHuvudLast_grp_2
     End Enum
 
     Public Enum enumGrupp As Integer
@@ -45,7 +47,7 @@ Public Class clsLoadCombBridge
         eGrupp_grp_Typfordon_1
         eGrupp_grp_Typfordon_2
         eGrupp_var
-
+        eGrupp_okand
     End Enum
 
     ''' <summary>

@@ -27,25 +27,6 @@ Public Enum enumMetod
     eMetod_Enligt_Ec_2_ekv_528
 End Enum
 
-Public Enum enumVersionValidity
-    eLocalNewer
-    eLatestInstalled
-    eServerNewer
-    eError
-End Enum
-Public Enum enumLicensDownloadStatus
-    eLicenseDownloadOk
-    eLicenseDownloadIncorrectData
-    eLicenseDownloadNoConnection
-End Enum
-
-Public Enum enumLicensStatus
-    eLicenseOk
-    eLicenseExpiresSoon
-    eLicenseExpired
-    eLicenseNotForThisApplication
-End Enum
-
 
 ''' <summary>
 ''' Snittkrafter.
@@ -81,6 +62,12 @@ Public Enum enumSnittkraftTyp
     eSnittKraftTyp_Min_M_k2
     eSnittKraftTyp_Min_M_k3
     eSnittKraftTyp_Min_M_k4
+    ' Pålkrafter (caeEc702): Pz max/min, positiv/negativ riktning, 0..3 i rapportens kolumnordning.
+    eSnittKraftTyp_Max_Pz_pos = 0
+    eSnittKraftTyp_Max_Pz_neg = 1
+    eSnittKraftTyp_Min_Pz_pos = 2
+    eSnittKraftTyp_Min_Pz_neg = 3
+    eSnittKraftTyp_Max_Mx_neg = 3
 End Enum
 
 Public Enum enumSnitt
@@ -94,39 +81,6 @@ Public Enum enumSnitt
     eSnitt_bpl_7
     eSnitt_bpl_8
     eSnitt_bpl_end
-End Enum
-
-Public Enum enumReportType
-    eLastkomb
-    eLastkomb_e0
-    eLastkomb_L0_NCr
-    eLastkomb2ec712
-    eGrundplatta
-    eBottenplattaSnittkrafter
-    eLagerkrafter
-    eLastGrundPlatta
-    eLastLager
-    eLastkomb2ec225
-    eLastkomb2ec701
-    eIndata
-    eLogfil
-    eLasteffekter
-    eLastkombinationer
-End Enum
-
-''' <summary>
-''' The explicit values 1, 3 and 5 leave no member at 0, so a variable of this type that is never
-''' assigned holds a value outside the defined members.
-''' </summary>
-Public Enum enumLinjeTjocklek
-    efin = 1
-    etjock = 3
-    egrov = 5
-End Enum
-
-Public Enum enumLanguage
-    [En]
-    [Sv]
 End Enum
 
 ''' <summary>
