@@ -190,7 +190,7 @@ Public Class clsNyttigLastRad
             m_FloorKategori(eId) = clsFloorLoad.enumKategori.eX_Ovrigt
         Next eId
 
-        Lista.MaxAntal = 33
+        Lista.MaxAntal = 34
         Lista.AddItem = "Snözon 1,0"
         Lista.AddItem = "Snözon 1,5"
         Lista.AddItem = "Snözon 2,0"
