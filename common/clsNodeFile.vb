@@ -15,6 +15,34 @@ Public Class clsNode
         m_Typ = Typ
     End Sub
 
+    ''' <summary>
+    ''' caeEc231's node: New(), then its place xkrd (m), its support as eTyp or cTyp, and the
+    ''' stiffness of a rotational spring (eRotationsfjäder, kNm/rad); clsNodeFile.UpdateLists
+    ''' takes x from xkrd.
+    ''' </summary>
+    Public xkrd As New clsFlyttal
+    Public Styvhet As New clsFlyttal(0, 1.0E+12, "0")
+    Public Sub New()
+        m_Typ = enumNodeType.eStod
+    End Sub
+    Public Property eTyp() As enumNodeType
+        Get
+            Return Typ
+        End Get
+        Set(ByVal value As enumNodeType)
+            Typ = value
+        End Set
+    End Property
+    ''' <summary>The support as a letter: "I" fixed, "F" free end, "S" (any other) a support.</summary>
+    Public Property cTyp() As String
+        Get
+            Return If(m_Typ = enumNodeType.eFastinspänd, "I", If(m_Typ = enumNodeType.eFriande, "F", "S"))
+        End Get
+        Set(ByVal value As String)
+            Typ = If(value = "I", enumNodeType.eFastinspänd, If(value = "F", enumNodeType.eFriande, enumNodeType.eStod))
+        End Set
+    End Property
+
     Public Property Typ() As enumNodeType
         Get
             Return m_Typ
@@ -60,6 +88,12 @@ Public Class clsNode
             Return m_Typ <> enumNodeType.eFriande
         End Get
     End Property
+    ''' <summary>The node has a support (every type but a free end).</summary>
+    Public ReadOnly Property Upplag() As Boolean
+        Get
+            Return LasVertikalt
+        End Get
+    End Property
     ''' <summary>The rotation is held (fixed end).</summary>
     Public ReadOnly Property LasRotation() As Boolean
         Get
@@ -75,6 +109,19 @@ End Class
 Public Class clsNodeFile
     Public Shared List As New List(Of clsNode)
     Private m_Modifierad As Boolean
+
+    ''' <summary>Empties the list (caeEc231 builds it anew for each strip).</summary>
+    Public Sub Init()
+        List.Clear()
+    End Sub
+
+    ''' <summary>Orders caeEc231's nodes by xkrd and sets x from it.</summary>
+    Public Sub UpdateLists()
+        List.Sort(Function(a, b) a.xkrd.num.CompareTo(b.xkrd.num))
+        For Each n As clsNode In List
+            n.x = n.xkrd.num
+        Next
+    End Sub
 
     ''' <summary>A beam of one span of 4 m on two supports when there is none.</summary>
     Public Sub Initialize()

@@ -155,27 +155,6 @@ Public Enum enumLinjeTjocklek
     etjock = 3
     egrov = 5
 End Enum
-Public Enum enumStangTypLista
-    eTaksidaa
-    eTaksidab
-    eBjalklag
-    eVaggsidaa
-    eVaggsidab
-    ePelarea
-    ePelareb
-    ePelarec
-    ePelared
-    ePelaree
-    eStanga
-    eStangb
-    eStangc
-    eStangd
-    eStange
-    eStangf
-    eStangg
-    eStangh
-    eStangi
-End Enum
 Public Enum enumMaterialType
     ''' <summary>
     ''' Values 1 to 10 have the same names and numbers as enumTvarSnittsTyper. Adding types only at

@@ -1,15 +1,4 @@
 ''' <summary>
-''' The values are set explicitly, so they stay fixed even if the members are reordered. Keep them
-''' unchanged wherever they are stored or compared as numbers.
-''' </summary>
-Public Enum enumElement
-    eStatikElement = 0
-    eTraElement = 1
-    eStalElement = 2
-    eBetongElement = 3
-    eTakpltElement = 4
-End Enum
-''' <summary>
 ''' Each member takes its value from its position, starting at 0, so inserting one shifts the value
 ''' of every member after it.
 ''' </summary>
@@ -180,18 +169,6 @@ Public Enum enumFarg
     eLightYellow
 End Enum
 
-''' <summary>
-''' Ok is 0 and every failure has its own nonzero code, so a check against zero separates success
-''' from error.
-''' </summary>
-Public Enum enumFrameStatusCode
-    Ok = 0
-    ErrorMaterialProperties = 1
-    ErrorNodePoints = 2
-    Error2ManyElements = 3
-    Error2ManyEquations = 4
-    ErrorInSolution = 5
-End Enum
 
 Public Enum enumEncoding
     eUTF8

@@ -245,7 +245,8 @@ Partial Public Class clsElementSectionForces
     ''' a MOMEXT column: the moment where the shear changes sign between XSTART and the k end, the
     ''' bar's own loads taken with its free cases when bFri. bMFALT tells whether there is such a
     ''' point; MEdf is the moment there (the one of largest size when there are several), XMF its
-    ''' place from j and IPOS the section after it.
+    ''' place from j. The moment curve from j to k is stored as curve 1 (load, find) in IPOS
+    ''' segments.
     ''' </summary>
     Public Sub MFALT(ByVal ISTANG As Integer, ByRef IPOS As Integer, ByVal bFri As Boolean, ByVal ILKB As Integer, ByVal XSTART As Single,
                      ByVal VJ As Single, ByVal MJ As Single, ByRef bMFALT As Boolean, ByRef MEdf As Single, ByRef XMF As Single)
@@ -271,7 +272,8 @@ Partial Public Class clsElementSectionForces
         bMFALT = False
         MEdf = 0
         XMF = 0
-        IPOS = 0
+        SparaKurva(1, x, V, M)
+        IPOS = AntalDelar
         For i As Integer = 1 To AntalDelar
             If x(i) <= XSTART Or x(i) >= s.L Then Continue For
             If (V(i - 1) > 0 And V(i) <= 0) Or (V(i - 1) < 0 And V(i) >= 0) Then
@@ -283,7 +285,6 @@ Partial Public Class clsElementSectionForces
                     bMFALT = True
                     MEdf = mm
                     XMF = xm
-                    IPOS = i
                 End If
             End If
         Next
@@ -391,6 +392,84 @@ Partial Public Class clsElementSectionForces
                 N2(k) = Min(0) : V2(k) = Min(1) : M2(k) = Min(2)
             End If
         Next
+    End Sub
+#End Region
+#Region "Kurvor"
+    ''' <summary>
+    ''' The segments of each curve (key the curve number), in order: start MITT and length KAPPA
+    ''' (m), slope DY0 and value Y0 at the start, the curvature terms Q1 and Q2 at the start and
+    ''' the end (value Y0 + DY0 x - Q1 x²/2 - (Q2 - Q1) x³/(6 KAPPA), x from the start) and the
+    ''' step YKONTR of the value at the end.
+    ''' </summary>
+    Private Shared Kurvor As New Dictionary(Of Integer, List(Of Single()))
+
+    ''' <summary>
+    ''' Stores the curve given by values M and slopes V at the sections x as curve KURVA, one
+    ''' segment between each two sections (Q1 and Q2 fitted to the values and slopes at both
+    ''' ends), with each segment's least and greatest value in clsExtremMaxMin.
+    ''' </summary>
+    Private Shared Sub SparaKurva(ByVal KURVA As Integer, ByVal x() As Single, ByVal V() As Single, ByVal M() As Single)
+        Dim segment As New List(Of Single())
+        For i As Integer = 1 To x.Length - 1
+            Dim h As Single = x(i) - x(i - 1)
+            Dim Q1, Q2 As Single
+            If h > 0 Then
+                Dim summa As Single = 2 * (V(i - 1) - V(i)) / h
+                Q1 = -6 * (M(i) - M(i - 1) - V(i - 1) * h) / (h * h) - summa
+                Q2 = summa - Q1
+            End If
+            segment.Add(New Single() {x(i - 1), h, V(i - 1), M(i - 1), Q1, Q2, 0})
+            ' The extremes are at the ends or where the slope V(0) - Q1 t - (Q2 - Q1) t²/(2h) is 0.
+            Dim tt As New List(Of Single)({0, h})
+            Dim a As Double = -(Q2 - Q1) / (2 * h), b As Double = -Q1, c As Double = V(i - 1)
+            If h > 0 And Math.Abs(a) > 0.0000001 Then
+                Dim disk As Double = b * b - 4 * a * c
+                If disk >= 0 Then
+                    tt.Add(CSng((-b + Math.Sqrt(disk)) / (2 * a)))
+                    tt.Add(CSng((-b - Math.Sqrt(disk)) / (2 * a)))
+                End If
+            ElseIf h > 0 And Math.Abs(b) > 0.0000001 Then
+                tt.Add(CSng(-c / b))
+            End If
+            Dim ymin As Single = Single.MaxValue, ymax As Single = Single.MinValue
+            For Each t As Single In tt
+                If t < 0 Or t > h Then Continue For
+                Dim y As Single = M(i - 1) + V(i - 1) * t - Q1 * t * t / 2 - If(h > 0, (Q2 - Q1) * t ^ 3 / (6 * h), 0)
+                ymin = Math.Min(ymin, y)
+                ymax = Math.Max(ymax, y)
+            Next
+            clsExtremMaxMin.Min_Save(KURVA, i, ymin)
+            clsExtremMaxMin.Max_Save(KURVA, i, ymax)
+        Next
+        Kurvor(KURVA) = segment
+    End Sub
+
+    ''' <summary>
+    ''' Segment ISEGM (one-based) of curve KURVA: see Kurvor. The slots D1 to D5 are not set.
+    ''' </summary>
+    Public Sub load(ByVal KURVA As Integer, ByVal ISEGM As Integer, ByRef MITT As Single, ByRef KAPPA As Single, ByRef D1 As Single,
+                    ByRef DY0 As Single, ByRef Y0 As Single, ByRef D2 As Single, ByRef D3 As Single, ByRef Q1 As Single,
+                    ByRef Q2 As Single, ByRef D4 As Single, ByRef D5 As Single, ByRef YKONTR As Single)
+        Dim seg() As Single = Kurvor(KURVA)(ISEGM - 1)
+        MITT = seg(0) : KAPPA = seg(1) : DY0 = seg(2) : Y0 = seg(3) : Q1 = seg(4) : Q2 = seg(5) : YKONTR = seg(6)
+    End Sub
+
+    ''' <summary>
+    ''' As load, for the segment of curve KURVA that holds the place MITT (the last one past the
+    ''' end); ISEGM is set to its number and MITT to its start.
+    ''' </summary>
+    Public Sub find(ByVal KURVA As Integer, ByRef ISEGM As Integer, ByRef MITT As Single, ByRef KAPPA As Single, ByRef D1 As Single,
+                    ByRef DY0 As Single, ByRef Y0 As Single, ByRef D2 As Single, ByRef D3 As Single, ByRef Q1 As Single,
+                    ByRef Q2 As Single, ByRef D4 As Single, ByRef D5 As Single, ByRef YKONTR As Single)
+        Dim segment As List(Of Single()) = Kurvor(KURVA)
+        ISEGM = segment.Count
+        For i As Integer = 1 To segment.Count
+            If MITT < segment(i - 1)(0) + segment(i - 1)(1) Then
+                ISEGM = i
+                Exit For
+            End If
+        Next
+        load(KURVA, ISEGM, MITT, KAPPA, D1, DY0, Y0, D2, D3, Q1, Q2, D4, D5, YKONTR)
     End Sub
 #End Region
 End Class

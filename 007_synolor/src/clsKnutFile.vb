@@ -205,11 +205,11 @@ Public Class clsKnutFile
                           , ByRef COMND As String)
 
         Dim Knut As clsKnut = GetKnut_base_1s(nr_base_1)
-        ' Index 0 is left untouched, so FjStyvhet needs at least 4 elements; stiffnesses go in X,
-        ' Y, Z order, unlike the X, Z, Y letter order.
+        ' Index 0 is left untouched, so FjStyvhet needs at least 4 elements; stiffnesses go in the
+        ' X, Z, Y (rotation) order of the node's degrees of freedom and support letters.
         FjStyvhet(1) = Knut.FjaderX.num
-        FjStyvhet(2) = Knut.FjaderY.num
-        FjStyvhet(3) = Knut.FjaderZ.num
+        FjStyvhet(2) = Knut.FjaderZ.num
+        FjStyvhet(3) = Knut.FjaderY.num
 
     End Sub
 

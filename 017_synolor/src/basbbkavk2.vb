@@ -90,7 +90,7 @@ Module basbbkavk2
                         ' GILTIG implies KAPPA > FSBEN >= 0, so this division never sees zero.
                         RB(4) = -(Q2 - Q1) / (6 * KAPPA)
 
-                        synolorMath.ZERPOL(RB, 3, XB, IANT)                      'POL NOLLSTÄLLEN
+                        caeMath.ZERPOL(RB, 3, XB, IANT)                      'POL NOLLSTÄLLEN
 
                         '******************************* STEG (B)  *********************************
                         '* UNDERSÖK OM NIVA BERÖRAR SLUTPUNKTEN
@@ -99,7 +99,7 @@ Module basbbkavk2
 
                         ' Setting RB(1) back to Y0 gives the unshifted curve, so YB is the curve
                         ' value at the segment end.
-                        YB = synolorMath.YPOLY(KAPPA, RB, 3)             'SLUTPUNKTSFUNKTIONENS VÄRDE I SLUTPUNKTEN
+                        YB = caeMath.YPOLY(KAPPA, RB, 3)             'SLUTPUNKTSFUNKTIONENS VÄRDE I SLUTPUNKTEN
                         ' The range from YB to YB - YKONTR is treated as a step at the end, and
                         ' any level inside it counts as a crossing at KAPPA. Min and Max make this
                         ' work for either sign of YKONTR.
@@ -273,14 +273,14 @@ REPET:
             AKT = (VSREG + HSREG) / 2
             ' A positive product requires K to be non-zero, so the divisions by K in step J never
             ' see zero.
-            If synolorMath.YPOLY(AKT, SSPOL, NYDEG - 1) * K > 0 Then
+            If caeMath.YPOLY(AKT, SSPOL, NYDEG - 1) * K > 0 Then
 
                 '****************************** STEG (G)  ********************************
                 '*   FÖRBERED FÖR BESTÄMNING AV EXTREMVÄRDEN
                 If FYKURV Then
                     ' MAXH and MINH are started once, at the first qualifying segment, and then
                     ' accumulate over all later ones.
-                    MAXH = synolorMath.YPOLY(VSREG, DCOEF, NYDEG) - K * VSREG
+                    MAXH = caeMath.YPOLY(VSREG, DCOEF, NYDEG) - K * VSREG
                     MINH = MAXH
                     FYKURV = False
                 End If
@@ -291,7 +291,7 @@ REPET:
                     ' Subtracting K makes SSPOL the derivative of DCOEF(x) - K x, so its zeros are
                     ' the candidate extremes.
                     SSPOL(1) = SSPOL(1) - K
-                    synolorMath.ZERPOL(SSPOL, NYDEG - 1, FIYKER, ANTYK)
+                    caeMath.ZERPOL(SSPOL, NYDEG - 1, FIYKER, ANTYK)
                 End If
                 ' FIYKER has upper index 4 and holds up to NYDEG - 1 stationary points plus these
                 ' two ends, so NDEGM above 3 would overrun it.
@@ -305,7 +305,7 @@ REPET:
                 For L = 1 To ANTYK
                     ' Stationary points lying more than MARG outside the region are dropped.
                     If (FIYKER(L) >= VSREG - MARG) And (FIYKER(L) <= HSREG + MARG) Then
-                        ko = synolorMath.YPOLY(FIYKER(L), DCOEF, NYDEG) - K * FIYKER(L)
+                        ko = caeMath.YPOLY(FIYKER(L), DCOEF, NYDEG) - K * FIYKER(L)
                         MAXH = System.Math.Max(MAXH, ko)
                         MINH = System.Math.Min(MINH, ko)
                     End If
@@ -317,7 +317,7 @@ REPET:
                         (System.Math.Abs(YKONTR) > EPS) Then
                     ' At the segment's own end, a non-zero jump YKONTR also offers the value after
                     ' the step as a candidate.
-                    ko = synolorMath.YPOLY(HSREG, DCOEF, NYDEG) - YKONTR - K * HSREG
+                    ko = caeMath.YPOLY(HSREG, DCOEF, NYDEG) - YKONTR - K * HSREG
                     MAXH = System.Math.Max(MAXH, ko)
                     MINH = System.Math.Min(MINH, ko)
                 End If
@@ -384,7 +384,7 @@ REPET:
         DZ = X1 - XS
         For I = 1 To NDEG + 1
             XPU = (I - 1) * DX + DZ          'Relativvärde
-            DCOEF(I) = synolorMath.YPOLY(XPU, CETA, 3)   'Ordinatan
+            DCOEF(I) = caeMath.YPOLY(XPU, CETA, 3)   'Ordinatan
             XPU = XS + XPU                   'Klotoidens absolutvärde X
             ' The moved abscissae must stay distinct; two equal ones make PRODU zero in INTPOL.
             XL(I) = XPU + (cyraDex.Construction.Arm.Alfun(XPU) + AF) * TECKEN

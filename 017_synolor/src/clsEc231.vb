@@ -183,6 +183,7 @@ Public Class clsEc231
                        .CmOk.num,
                        ArmWebb, .Dmax.num)
       AsTop_x.Desc = .ArmeringOk.Lista.text
+      AsTop_x.fctd = .Betong.fctd
       AsTop_x.eSectionTension = enumSectionTensionSide.eTop
       AsTop_y.InitSlab(enumSectionSide.eTop,
                        Plattjocklek.num,
@@ -190,6 +191,7 @@ Public Class clsEc231
                        .CmOk.num,
                        Armfläns, .Dmax.num)
       AsTop_y.Desc = .ArmeringOk.Lista.text
+      AsTop_y.fctd = .Betong.fctd
       AsTop_y.eSectionTension = enumSectionTensionSide.eTop
 
       If (Dmax.Value = "X") Then
@@ -389,12 +391,12 @@ Public Class clsEc231
     clsMaterial.MaterialReport(False)
     basCyraDex.cyraDex.Doc.AddRows(1)
 
-    Dim llLastBase As New System.Collections.Generic.List(Of Integer)({0, 1, 2})
+    Dim llLastBase As New System.Collections.Generic.List(Of Integer)({clsLoadType.enumStandard.eDeadweight, clsLoadType.enumStandard.eInstallations, clsLoadType.enumStandard.eFloorLoad})
     clsLoadType_Base.Report(llLastBase)
     basCyraDex.cyraDex.Doc.AddRows(2)
 
     basCyraDex.cyraDex.Construction.Load.ForceList.Report()
-    clsLoadCombFile.Report()
+    basCyraDex.cyraDex.Construction.Load.Comblist.Report()
 
     RESSTA(lNStang, lNBryt, NLKB)
 
@@ -731,14 +733,14 @@ Public Class clsEc231
       ' (0.15 − 0.0375)·VD = 0.1125·VD.
       MS2 = (0.15 - 3 * B / 16 / C) * VD
       LResult = DimConcreteULS.CalcAsSlab(MS2 * 0.001, 1, AsTop)
-      ASTX = AsTop.Area()
+      ASTX = AsTop.Area
     Else
       ASTX = 0.0
     End If
 
 
     LResult = DimConcreteULS.CalcAsSlab(Math.Abs(MS * 0.001), 1, AsTop)
-    ASTBOK = AsTop.Area()
+    ASTBOK = AsTop.Area
     If PPLASS = "H" Then
       ASTSID = 0
     Else

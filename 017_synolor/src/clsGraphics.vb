@@ -1,4 +1,3 @@
-Imports ec6
 
 
 Public Class clsGraphics

@@ -8,13 +8,15 @@ Public Class clsLoad
     Public YtlastList As New clsYtLastList
 
     ''' <summary>
-    ''' This clears the force list but not the combination list, so every call appends another ULS
-    ''' combination. That combination puts factor 1.0 on dead weight, installations and floor load.
+    ''' This clears the force list and the combination list (New clsLoadCombFile fills it with
+    ''' defaults), so the one ULS combination is number 1, which the statics read. That combination
+    ''' puts factor 1.0 on dead weight, installations and floor load.
     ''' </summary>
     Public Sub Initiera()
         Floor.Delning.num = 1
         Roof.Delning.num = 1
         clsForceFile_bas.List.Clear()
+        clsLoadCombFile.Clear()
 
         comb = New clsLoadComb(clsLoadComb.enumType.ULS, "Brott, Nyttiglast huvudlast)", 9)
         comb.Add(clsLoadType.enumStandard.eDeadweight, 1.0, True)

@@ -20,7 +20,7 @@ Public Class clsResultatArm
         Public LTOTS As Single
         Public LBOK As Single
     End Structure
-    Public Function DataAccess(ByRef PELNR As Int32, ByRef STRM As EC6.enumStrimleRiktning, ByRef ASBUKV As Single, ByRef ASBUKH As Single, ByRef ASBOK As Single, ByRef ASAOK As Single, ByRef ASSID As Single, ByRef LTOTH As Single, ByRef LTOTS As Single, ByRef LBOK As Single, ByRef szComnd As String)
+    Public Function DataAccess(ByRef PELNR As Int32, ByRef STRM As enumStrimleRiktning, ByRef ASBUKV As Single, ByRef ASBUKH As Single, ByRef ASBOK As Single, ByRef ASAOK As Single, ByRef ASSID As Single, ByRef LTOTH As Single, ByRef LTOTS As Single, ByRef LBOK As Single, ByRef szComnd As String)
 
         Dim key As keyResultatArm
 

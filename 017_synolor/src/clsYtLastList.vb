@@ -86,7 +86,7 @@ Public Class clsYtLastList
         ' No fixed live load. The whole live load goes to the free part with factor 1.5, so Q 2.0
         ' gives Qkf 3.0.
         s.Qkb.num = 0
-        s.Qkf.num = floor.Q * 1.5
+        s.Qkf.num = floor.Q.num * 1.5
         Items.Add(s)
     End Sub
 

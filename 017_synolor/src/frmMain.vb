@@ -182,7 +182,11 @@ Public Class frmMain
                 PreViewReport()
 
             Case "buttonYtlast"
+                dlgYtlast.pYtlast = New clsYtLast
+                dlgYtlast.DeleteButton_Visible = False
                 cyraDex.frm.ShowDlgModal(Me, dlgYtlast)
+                cyraDex.Construction.Load.YtlastList.Items.Add(dlgYtlast.pYtlast)
+                Modifierad()
         End Select
     End Sub
 
@@ -246,7 +250,10 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuIndata_LäggTillYtlast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuIndata_LäggTillYtlast.Click
+        dlgYtlast.pYtlast = New clsYtLast
+        dlgYtlast.DeleteButton_Visible = False
         cyraDex.frm.ShowDlgModal(Me, dlgYtlast)
+        cyraDex.Construction.Load.YtlastList.Items.Add(dlgYtlast.pYtlast)
         Modifierad()
     End Sub
 
