@@ -5,6 +5,8 @@
 ''' creep factor of the section, which the final deflection is combined with.
 ''' </summary>
 Public Class clsBeamLoad
+    ''' <summary>The load types the program offers in dlgGrunddata.</summary>
+    Public Shared Lasttyper() As enumBeamLoadTypes = {enumBeamLoadTypes.RoofBeam, enumBeamLoadTypes.FloorBeam}
     Public BeamLoadTypes As enumBeamLoadTypes = enumBeamLoadTypes.RoofBeam
     Public kdef As Single
     Public Roof As New clsBeamRoofLoad

@@ -28,7 +28,87 @@ Public Class clsBeam_bas
         Public q() As Single
         ''' <summary>Results in the sections (see SnittX) and at the nodes.</summary>
         Public M(), V(), w(), R(), MR() As Single
+        ''' <summary>Loads on parts of the spans besides q (a program's point and partial loads).</summary>
+        Public Laster As New List(Of clsFaltLast)
     End Class
+
+    ''' <summary>
+    ''' A load on a part of span Falt: a point force P = q1 (kN) or a point moment C = q1 (kNm,
+    ''' clockwise) at a, or a load varying linearly from q1 at a to q2 at b (kN/m); a and b in m
+    ''' from the span's left node, forces downward. Id is the load's place in the program's force
+    ''' list (drawing, right click), -1 for a generated load.
+    ''' </summary>
+    Public Class clsFaltLast
+        Public Enum enumTyp
+            ePunktkraft
+            ePunktmoment
+            eLinjelast
+        End Enum
+        Public Typ As enumTyp
+        Public Falt As Integer
+        Public a, b, q1, q2 As Single
+        Public Id As Integer = -1
+
+        Public Sub New(ByVal Typ As enumTyp, ByVal Falt As Integer, ByVal a As Single, ByVal b As Single, ByVal q1 As Single, ByVal q2 As Single, Optional ByVal Id As Integer = -1)
+            Me.Typ = Typ
+            Me.Falt = Falt
+            Me.a = a
+            Me.b = b
+            Me.q1 = q1
+            Me.q2 = q2
+            Me.Id = Id
+        End Sub
+
+        ''' <summary>
+        ''' The part of the load at or left of x, by Macaulay's method from x = 0: k = 0 the shear, 1 the
+        ''' moment (sagging positive), 2 and 3 EI times the rotation and the deflection (upward) of a
+        ''' beam clamped at x = 0.
+        ''' </summary>
+        Public Function Bidrag(ByVal x As Double, ByVal k As Integer) As Double
+            Select Case Typ
+                Case enumTyp.ePunktkraft
+                    Return -q1 * T(a, x, k)
+                Case enumTyp.ePunktmoment
+                    Return If(k = 0, 0, q1 * T(a, x, k - 1))
+                Case Else
+                    Dim s As Double = If(b > a, (q2 - q1) / (b - a), 0)
+                    Return -(q1 * T(a, x, k + 1) + s * T(a, x, k + 2) - q2 * T(b, x, k + 1) - s * T(b, x, k + 2))
+            End Select
+        End Function
+
+        ''' <summary>The Macaulay bracket over n factorial, &lt;x - c&gt;^n / n!.</summary>
+        Private Shared Function T(ByVal c As Double, ByVal x As Double, ByVal n As Integer) As Double
+            If x < c Then Return 0
+            Dim fak As Double = 1
+            For i As Integer = 2 To n
+                fak *= i
+            Next
+            Return (x - c) ^ n / fak
+        End Function
+
+        ''' <summary>"P=.. kN x=.. m", "M=.. kNm x=.. m" or "q=../.. kN/m x=..-.. m", x along the beam from x0.</summary>
+        Public Function Text(ByVal x0 As Single) As String
+            Select Case Typ
+                Case enumTyp.ePunktkraft : Return "P=" & q1.ToString("0.00") & " kN x=" & (x0 + a).ToString("0.00") & " m"
+                Case enumTyp.ePunktmoment : Return "M=" & q1.ToString("0.00") & " kNm x=" & (x0 + a).ToString("0.00") & " m"
+                Case Else : Return "q=" & q1.ToString("0.00") & "/" & q2.ToString("0.00") & " kN/m x=" & (x0 + a).ToString("0.00") & "-" & (x0 + b).ToString("0.00") & " m"
+            End Select
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The end reactions {Vj, Mj, Vk, Mk} (up, counter-clockwise) of a span of length L clamped at
+    ''' both ends under the loads laster, from EI v'(L) = 0 and EI v(L) = 0.
+    ''' </summary>
+    Private Shared Function Inspanning(ByVal laster As IEnumerable(Of clsFaltLast), ByVal L As Double) As Double()
+        Dim Lv1, Lv2, Lm, Ls As Double
+        For Each fl As clsFaltLast In laster
+            Ls += fl.Bidrag(L, 0) : Lm += fl.Bidrag(L, 1) : Lv1 += fl.Bidrag(L, 2) : Lv2 += fl.Bidrag(L, 3)
+        Next
+        Dim Vj As Double = (12 * Lv2 - 6 * L * Lv1) / L ^ 3
+        Dim Mj As Double = Vj * L / 2 + Lv1 / L
+        Return {Vj, Mj, -(Vj + Ls), -Mj + Vj * L + Lm}
+    End Function
     Public Lastfall As New List(Of clsLastfall)
 
     ''' <summary>
@@ -152,7 +232,7 @@ Public Class clsBeam_bas
     ''' span; and the combinations of EKS (SS-EN 1990 eq 6.10a/b, 6.14b) with the final deflection
     ''' of SS-EN 1995-1-1 2.2.3 (G(1 + kdef) + Q(1 + psi2 kdef)). Safety class 3 (gamma d = 1.0).
     ''' </summary>
-    Private Sub GenLaster()
+    Protected Overridable Sub GenLaster()
         Dim n As Integer = NodeList.NoOfElement()
         Lastfall.Clear()
         clsLoadCombFile.list.Clear()
@@ -186,7 +266,7 @@ Public Class clsBeam_bas
     End Sub
 
     ''' <summary>A load case of q (kN/m) on every span, or on span iFalt only (0-based).</summary>
-    Private Sub NyttLastfall(ByVal sNamn As String, ByVal bFri As Boolean, ByVal q As Single, ByVal iFalt As Integer)
+    Protected Sub NyttLastfall(ByVal sNamn As String, ByVal bFri As Boolean, ByVal q As Single, ByVal iFalt As Integer)
         Dim lf As New clsLastfall With {.Namn = sNamn, .Fri = bFri}
         ReDim lf.q(NodeList.NoOfElement() - 1)
         For i As Integer = 0 To lf.q.Length - 1
@@ -196,7 +276,7 @@ Public Class clsBeam_bas
     End Sub
 
     ''' <summary>A combination: fG times load case 0, fQ(i) times load case i + 1.</summary>
-    Private Sub NyKombination(ByVal e As clsLoadComb.enumType, ByVal sDesc As String, ByVal fG As Single, ByVal fQ() As Single)
+    Protected Sub NyKombination(ByVal e As clsLoadComb.enumType, ByVal sDesc As String, ByVal fG As Single, ByVal fQ() As Single)
         Dim comb As New clsLoadComb(e, sDesc)
         comb.Add(0, fG)
         For i As Integer = 0 To Math.Min(fQ.Length, Lastfall.Count - 1) - 1
@@ -255,8 +335,9 @@ Public Class clsBeam_bas
             Dim Flast(nFri - 1) As Double
             For f As Integer = 0 To nF - 1
                 Dim feq() As Double = Nodlast(lf.q(f), nod(f + 1).x - nod(f).x)
+                Dim Rf() As Double = Inspanning(lf.Laster.Where(Function(fl) fl.Falt = f), nod(f + 1).x - nod(f).x)
                 For a As Integer = 0 To 3
-                    If ekv(2 * f + a) >= 0 Then Flast(ekv(2 * f + a)) += feq(a)
+                    If ekv(2 * f + a) >= 0 Then Flast(ekv(2 * f + a)) += feq(a) - Rf(a)
                 Next
             Next
             Dim dFri() As Double = LULos(Kfakt, perm, Flast)
@@ -272,12 +353,14 @@ Public Class clsBeam_bas
                 ' End forces on the element: k·d minus the equivalent node loads (V up, M counter-clockwise).
                 Dim ke(,) As Double = Elementstyvhet(EI, L)
                 Dim feq() As Double = Nodlast(q, L)
+                Dim laster As List(Of clsFaltLast) = lf.Laster.FindAll(Function(fl) fl.Falt = f)
+                Dim Rf() As Double = Inspanning(laster, L)
                 Dim fe(3) As Double
                 For a As Integer = 0 To 3
                     For b As Integer = 0 To 3
                         fe(a) += ke(a, b) * de(b)
                     Next
-                    fe(a) -= feq(a)
+                    fe(a) -= feq(a) - Rf(a)
                 Next
                 lf.R(f) += CSng(fe(0)) : lf.MR(f) += CSng(fe(1))
                 lf.R(f + 1) += CSng(fe(2)) : lf.MR(f + 1) += CSng(fe(3))
@@ -292,6 +375,14 @@ Public Class clsBeam_bas
                     Dim v As Double = (1 - 3 * xi ^ 2 + 2 * xi ^ 3) * de(0) + L * (xi - 2 * xi ^ 2 + xi ^ 3) * de(1) +
                                       (3 * xi ^ 2 - 2 * xi ^ 3) * de(2) + L * (-xi ^ 2 + xi ^ 3) * de(3)
                     lf.w(idx) = CSng(-v + q * x * x * (L - x) ^ 2 / (24 * EI))
+                    ' The part loads: their moment and shear, and their deflection between clamped ends.
+                    Dim vFast As Double = -Rf(1) * x * x / 2 + Rf(0) * x ^ 3 / 6
+                    For Each fl As clsFaltLast In laster
+                        lf.M(idx) += CSng(fl.Bidrag(x, 1))
+                        lf.V(idx) += CSng(fl.Bidrag(x, 0))
+                        vFast += fl.Bidrag(x, 3)
+                    Next
+                    lf.w(idx) -= CSng(vFast / EI)
                 Next
             Next
         Next
@@ -385,6 +476,23 @@ Public Class clsBeam_bas
         Next
         Return x
     End Function
+
+    ''' <summary>The moment M and shear V of load case lf at x (m) from the left node of span iFalt.</summary>
+    Public Sub Snitt(ByVal lf As clsLastfall, ByVal iFalt As Integer, ByVal x As Double, ByRef M As Single, ByRef V As Single)
+        Dim s0 As Integer = iFalt * AntalSnittPerFalt
+        Dim q As Double = lf.q(iFalt)
+        ' The end forces of the span: the section at x = 0 less the part loads that act there.
+        Dim Mj As Double = lf.M(s0), Vj As Double = lf.V(s0)
+        Dim dM As Double = -q * x * x / 2, dV As Double = -q * x
+        For Each fl As clsFaltLast In lf.Laster
+            If fl.Falt = iFalt Then
+                Mj -= fl.Bidrag(0, 1) : Vj -= fl.Bidrag(0, 0)
+                dM += fl.Bidrag(x, 1) : dV += fl.Bidrag(x, 0)
+            End If
+        Next
+        M = CSng(Mj + Vj * x + dM)
+        V = CSng(Vj + dV)
+    End Sub
 
     ''' <summary>
     ''' The combination iLkb_base_1 of a result in each section (or node, eReaktion): the bound load
@@ -516,6 +624,9 @@ Public Class clsBeam_bas
                     .AddRows(1) : .AddText("Last                                  q") : .AddText("  nr                               kN/m")
                 End If
                 .AddWrite({"I4", "2X", "A", "T34", "F8.2"}, i + 1, Lastfall(i).Namn, Lastfall(i).q.Max())
+                For Each fl As clsFaltLast In Lastfall(i).Laster
+                    .AddText("        " & fl.Text(nod(fl.Falt).x))
+                Next
             Next
             .EndTable()
 
@@ -583,9 +694,11 @@ Public Class clsBeam_bas
         m_ToolTipMsg = ""
         For i As Integer = drawObjects.Count - 1 To 0 Step -1
             Dim obj As clsDrawObject = drawObjects(i)
-            If (obj.bBalk Or obj.bUpplag) AndAlso obj.Klickad(x - obj.lxstart, y - obj.lzstart) Then
+            If (obj.bBalk Or obj.bUpplag Or obj.bLast) AndAlso obj.Klickad(x - obj.lxstart, y - obj.lzstart) Then
                 bKlickad = True
-                If obj.bUpplag Then
+                If obj.bLast Then
+                    m_ToolTipMsg = "Last " & (obj.Id + 1) & ". Högerklicka för att ändra eller ta bort lasten."
+                ElseIf obj.bUpplag Then
                     m_ToolTipMsg = "Knut " & (obj.Id + 1) & ": " & clsNodeFile.List(obj.Id).UpplagText & ". Högerklicka för att ändra upplaget."
                 Else
                     m_ToolTipMsg = "Balk: " & String.Join(" + ", NodeList.FaltLengder.Select(Function(l) l.ToString("0.00"))) & " m. Högerklicka för att ändra fältlängderna."

@@ -14,6 +14,8 @@ Public Class clsGraphicsBeam_bas
     Public Snittkraft As New clsSkalor
     ' The offset of a zoomed and moved diagram window (frmDiagram).
     Private m_imgx, m_imgy As Integer
+    ''' <summary>The origin of a drawing that the program's Create places itself (the section sketch).</summary>
+    Protected xstart, zstart As Single
 
     Public Class clsSkalor
         Public Moment As New clsSkalan
@@ -25,6 +27,7 @@ Public Class clsGraphicsBeam_bas
     Public Class clsBalkLast
         Public Typ As String = "Jamtutbredd"
         Public Vanster As New clsFlyttal(-9999, 9999, "0.00")
+        Public Hoger As New clsFlyttal(-9999, 9999, "0.00")
     End Class
 
     Public Shadows WriteOnly Property Diagram() As enumGraphics
@@ -107,17 +110,34 @@ Public Class clsGraphicsBeam_bas
             For Each q As Single In lf.q
                 qMax = Math.Max(qMax, Math.Abs(q))
             Next
+            For Each fl As clsBeam_bas.clsFaltLast In lf.Laster
+                If fl.Typ = clsBeam_bas.clsFaltLast.enumTyp.eLinjelast Then qMax = Math.Max(qMax, Math.Max(Math.Abs(fl.q1), Math.Abs(fl.q2)))
+            Next
         Next
         Dim fscale As Single = If(qMax > 0, zwindow * 0.04! / qMax, 0)
         Dim z As Single = zb - hb / 2 - 8
         For Each lf As clsBeam_bas.clsLastfall In Beam.Lastfall
-            If lf.q.All(Function(q) q = 0) Then Continue For
+            If lf.q.All(Function(q) q = 0) And lf.Laster.Count = 0 Then Continue For
             For f As Integer = 0 To lf.q.Length - 1
                 If lf.q(f) = 0 Then Continue For
                 Dim last As New clsDrawObject(x0, z)
                 Dim kraft As New clsBalkLast
                 kraft.Vanster.num = lf.q(f)
                 last.last(f, scale, fscale, kraft, x(f), x(f + 1) - x(f))
+                ' A generated load is no load of the program's list: the right click passes it by.
+                last.bLast = False
+                drawObjects.Add(last)
+            Next
+            ' The part loads: bLast with Id = the load's place in the program's list (-1 generated).
+            For Each fl As clsBeam_bas.clsFaltLast In lf.Laster
+                Dim last As New clsDrawObject(x0, z)
+                Dim kraft As New clsBalkLast
+                kraft.Typ = If(fl.Typ = clsBeam_bas.clsFaltLast.enumTyp.ePunktkraft, "Punktkraft", If(fl.Typ = clsBeam_bas.clsFaltLast.enumTyp.ePunktmoment, "Punktmoment", "Trapets"))
+                kraft.Vanster.num = fl.q1
+                kraft.Hoger.num = fl.q2
+                ' Point loads are drawn at a fixed length (scale 0), distributed ones to the scale of q.
+                last.last(fl.Id, scale, If(kraft.Typ = "Trapets", fscale, 0), kraft, x(fl.Falt) + fl.a, fl.b - fl.a)
+                last.bLast = fl.Id >= 0
                 drawObjects.Add(last)
             Next
             Dim namn As New clsDrawObject(x0, z - lf.q.Max(Function(q) Math.Abs(q)) * fscale - 4)
@@ -156,6 +176,15 @@ Public Class clsGraphicsBeam_bas
                 EttDiagram(enumDiagramTyp.eNedbojning, Snittkraft.Nebojning, sk.x, sk.w.Select(Function(w) w * 1000).ToArray(),
                            sk.wmin.Select(Function(w) w * 1000).ToArray(), 1, "mm", xwindow, zwindow * 0.5!, zwindow * 0.6!, drawObjects)
         End Select
+    End Sub
+
+    ''' <summary>The diagram diag moved startx, starty in the window.</summary>
+    Protected Sub Diagrammen(ByVal diag As enumGraphics, ByVal xwindow As Integer, ByVal zwindow As Integer, ByVal drawObjects As List(Of clsDrawObject), ByVal startx As Integer, ByVal starty As Integer)
+        m_imgx += startx
+        m_imgy += starty
+        Diagrammen(diag, xwindow, zwindow, drawObjects)
+        m_imgx -= startx
+        m_imgy -= starty
     End Sub
 
     ''' <summary>

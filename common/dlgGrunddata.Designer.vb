@@ -19,6 +19,9 @@ Partial Class dlgGrunddata
         Me.frameBalktyp = New System.Windows.Forms.GroupBox()
         Me.rbTakbalk = New System.Windows.Forms.RadioButton()
         Me.rbBjalklag = New System.Windows.Forms.RadioButton()
+        Me.rbBro = New System.Windows.Forms.RadioButton()
+        Me.rbTravers = New System.Windows.Forms.RadioButton()
+        Me.rbSnoficka = New System.Windows.Forms.RadioButton()
         Me.OKButton = New System.Windows.Forms.Button()
         Me.btnBacka = New System.Windows.Forms.Button()
         Me.frameBalktyp.SuspendLayout()
@@ -28,6 +31,9 @@ Partial Class dlgGrunddata
         '
         Me.frameBalktyp.Controls.Add(Me.rbTakbalk)
         Me.frameBalktyp.Controls.Add(Me.rbBjalklag)
+        Me.frameBalktyp.Controls.Add(Me.rbBro)
+        Me.frameBalktyp.Controls.Add(Me.rbTravers)
+        Me.frameBalktyp.Controls.Add(Me.rbSnoficka)
         Me.frameBalktyp.Location = New System.Drawing.Point(12, 12)
         Me.frameBalktyp.Name = "frameBalktyp"
         Me.frameBalktyp.Size = New System.Drawing.Size(260, 80)
@@ -50,6 +56,30 @@ Partial Class dlgGrunddata
         Me.rbBjalklag.Name = "rbBjalklag"
         Me.rbBjalklag.TabIndex = 1
         Me.rbBjalklag.Text = "Bjälklag"
+        '
+        'rbBro
+        '
+        Me.rbBro.AutoSize = True
+        Me.rbBro.Location = New System.Drawing.Point(15, 74)
+        Me.rbBro.Name = "rbBro"
+        Me.rbBro.TabIndex = 2
+        Me.rbBro.Text = "Bro"
+        '
+        'rbTravers
+        '
+        Me.rbTravers.AutoSize = True
+        Me.rbTravers.Location = New System.Drawing.Point(15, 100)
+        Me.rbTravers.Name = "rbTravers"
+        Me.rbTravers.TabIndex = 3
+        Me.rbTravers.Text = "Travers (traversbalk)"
+        '
+        'rbSnoficka
+        '
+        Me.rbSnoficka.AutoSize = True
+        Me.rbSnoficka.Location = New System.Drawing.Point(15, 126)
+        Me.rbSnoficka.Name = "rbSnoficka"
+        Me.rbSnoficka.TabIndex = 4
+        Me.rbSnoficka.Text = "Tak med snöficka"
         '
         'OKButton
         '
@@ -88,6 +118,9 @@ Partial Class dlgGrunddata
     Friend WithEvents frameBalktyp As System.Windows.Forms.GroupBox
     Friend WithEvents rbTakbalk As System.Windows.Forms.RadioButton
     Friend WithEvents rbBjalklag As System.Windows.Forms.RadioButton
+    Friend WithEvents rbBro As System.Windows.Forms.RadioButton
+    Friend WithEvents rbTravers As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSnoficka As System.Windows.Forms.RadioButton
     Friend WithEvents OKButton As System.Windows.Forms.Button
     Friend WithEvents btnBacka As System.Windows.Forms.Button
 End Class

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Indata > Grunddata (the guide's first step): whether the continuous beam carries a roof
 ''' (takbalk) or a floor (bjälklag), Load.BeamLoadTypes; the loads, their dialog and combinations
-''' follow it. Nästa and Föregående set Status for the guide.
+''' follow it; a program may offer more types (clsBeamLoad.Lasttyper: bro, travers, snöficka).
+''' Nästa and Föregående set Status for the guide.
 ''' </summary>
 Public Class dlgGrunddata
     Private m_Status As enumDialogStatus
@@ -17,18 +18,35 @@ Public Class dlgGrunddata
 
     Private Sub dlgGrunddata_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
+        ' The types the program does not offer are hidden and the dialog shrinks to the rest.
+        Dim n As Integer = 2
+        For Each kv In Knappar()
+            kv.Value.Visible = clsBeamLoad.Lasttyper.Contains(kv.Key)
+            If kv.Value.Visible And kv.Key > enumBeamLoadTypes.FloorBeam Then n += 1
+        Next
+        frameBalktyp.Height = 28 + 26 * n
+        OKButton.Top = frameBalktyp.Bottom + 12
+        btnBacka.Top = OKButton.Top
+        ClientSize = New Size(ClientSize.Width, OKButton.Bottom + 12)
         rbBjalklag.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.FloorBeam
-        rbTakbalk.Checked = Not rbBjalklag.Checked
+        rbBro.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.Bridge
+        rbTravers.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.Travers
+        rbSnoficka.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.SnowLocal
+        rbTakbalk.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.RoofBeam
         ' Stays eBreak unless a button sets it, so closing the window reads as a break.
         m_Status = enumDialogStatus.eBreak
     End Sub
 
-    Private Sub rbTakbalk_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbTakbalk.CheckedChanged, rbBjalklag.CheckedChanged
-        If rbBjalklag.Checked Then
-            cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.FloorBeam
-        Else
-            cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.RoofBeam
-        End If
+    Private Function Knappar() As Dictionary(Of enumBeamLoadTypes, RadioButton)
+        Return New Dictionary(Of enumBeamLoadTypes, RadioButton) From {
+            {enumBeamLoadTypes.RoofBeam, rbTakbalk}, {enumBeamLoadTypes.FloorBeam, rbBjalklag},
+            {enumBeamLoadTypes.Bridge, rbBro}, {enumBeamLoadTypes.Travers, rbTravers}, {enumBeamLoadTypes.SnowLocal, rbSnoficka}}
+    End Function
+
+    Private Sub rbTakbalk_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles rbTakbalk.CheckedChanged, rbBjalklag.CheckedChanged, rbBro.CheckedChanged, rbTravers.CheckedChanged, rbSnoficka.CheckedChanged
+        For Each kv In Knappar()
+            If kv.Value.Checked Then cyraDex.Construction.Load.BeamLoadTypes = kv.Key
+        Next
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OKButton.Click

@@ -688,7 +688,7 @@ Public Class clsTvarsnittMatt
         Dim tvrMatt(8) As Single
         Dim nummer As Integer
         Dim typNamn As String
-        Dim tvarTyp As basConstants.enumMaterialType
+        Dim tvarTyp As enumMaterialType
         Dim fmodE As Single
         Dim fmodG As Single
         Dim operation As String
@@ -920,12 +920,12 @@ Public Class clsCalc
     End Sub
 
     ''' <summary>
-    ''' Only the Statik report type produces output.
+    ''' The report (eRapport, the one report type) is the statics.
     ''' </summary>
     Public Sub Report()
 
         Select Case m_ReportType
-            Case enumReportType.Statik
+            Case enumReportType.eRapport
                 cyraDex.Construction.StatikUtskrift(cyraDex.Licens.CaeLicens)
         End Select
 
@@ -935,7 +935,7 @@ End Class
 Public Class clsGraphicsBeam
     Inherits clsGraphicsBeam_bas
 
-    Public Overloads Sub Create(xwindow As Integer, zwindow As Integer, drawObjects As List(Of clsDrawObject), Optional clipboard As Boolean = False)
+    Public Overrides Sub Create(xwindow As Integer, zwindow As Integer, drawObjects As List(Of clsDrawObject), Optional clipboard As Boolean = False)
         Create(xwindow, zwindow, 0, 0, drawObjects, clipboard)
     End Sub
 

@@ -33,7 +33,7 @@ Public Class dlgValBetongDim
         If sPath = Nothing Then
             sPath = "transfer.xml"
         Else
-            sPath &= "\transfer.xml"
+            sPath = IO.Path.Combine(sPath, "transfer.xml")
         End If
 
         'Write transfer.xml-file 

@@ -471,7 +471,7 @@ Public Class frmMain
             .Diagram = enumGraphics.ePrinter
             .PageNumbers = New List(Of Integer) From {1, 2, 3}
         End With
-        caePrintPreviewDialog.PreViewReport(Me)
+        synolorPrintPreviewDialog.PreViewReport(Me)
     End Sub
 
     Private Sub mnuHjalp_Om_Click(sender As Object, e As EventArgs) Handles mnuHjalp_Om.Click
