@@ -14,13 +14,6 @@ Public Enum enumElement
     eBetongElement
     eTakpltElement
 End Enum
-Public Enum enumBeamLoadTypes
-    RoofBeam
-    FloorBeam
-    Bridge
-    Travers
-    SnowLocal
-End Enum
 
 ''' <summary>Typer som används på data i input och ifylld formulär</summary>
 Public Enum enumControlTyp

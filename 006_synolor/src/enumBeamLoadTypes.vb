@@ -1,0 +1,7 @@
+Public Enum enumBeamLoadTypes
+    RoofBeam
+    FloorBeam
+    Bridge
+    Travers
+    SnowLocal
+End Enum
