@@ -1,7 +1,9 @@
 ''' <summary>
-''' The loads of a floor beam (Load.Floor): the spacing of the beams, the floor's self-weight, the
-''' beam's weight and the imposed load, free and bound. Nästa and Föregående set Status for the
-''' guide.
+''' The floor loads (Load.Floor): the spacing, the floor's self-weight and the imposed load, and
+''' further for a beam (clsBeamFloorLoad: caeEc110, caeEc510) the bound part of the imposed load
+''' and the beam's weight, for a frame (clsFloorLoad: caeEc120, caeEc231) the installations hung
+''' from the roof and their point load. Floor is reached late-bound, since the programs' floors
+''' are different classes. Nästa and Föregående set Status for the guide.
 ''' </summary>
 Public Class dlgBjalklag
     Private m_Status As enumDialogStatus
@@ -15,19 +17,43 @@ Public Class dlgBjalklag
         End Set
     End Property
 
-    Private ReadOnly Property Floor() As clsBeamFloorLoad
+    Private ReadOnly Property Floor() As Object
         Get
             Return cyraDex.Construction.Load.Floor
         End Get
     End Property
 
+    ''' <summary>The frame's floor calls the imposed load Q, the beam's Nyttig.</summary>
+    Private ReadOnly Property Nyttig() As clsFlyttal
+        Get
+            If m_bRam Then Return Floor.Q Else Return Floor.Nyttig
+        End Get
+    End Property
+    Private m_bRam As Boolean
+
+    Private Sub dlgBjalklag_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        m_bRam = Floor.GetType().GetMember("Installation").Length > 0
+        ' The rows of the other programs' floor stand at the same place and are taken off the form.
+        For Each c As Control In If(m_bRam, New Control() {lblBeamweight, edtBeamweight, lblNyttigBunden, edtNyttigBunden},
+                                            New Control() {lblInstallation, edtInstallation, lblInstPunktLast, edtInstPunktLast})
+            Controls.Remove(c)
+        Next
+        lblDelning.Text = If(m_bRam, "Ramavstånd [m]", "Avstånd mellan balkarna, c/c [m]")
+        lblNyttig.Text = If(m_bRam, "Nyttig last [kN/m²]", "Nyttig last, fri [kN/m²]")
+    End Sub
+
     Private Sub dlgBjalklag_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
         edtDelning.Text = Floor.Delning.txt
         edtEgentyngd.Text = Floor.Egentyngd.txt
-        edtBeamweight.Text = Floor.Beamweight.txt
-        edtNyttig.Text = Floor.Nyttig.txt
-        edtNyttigBunden.Text = Floor.NyttigBunden.txt
+        edtNyttig.Text = Nyttig.txt
+        If m_bRam Then
+            edtInstallation.Text = Floor.Installation.txt
+            edtInstPunktLast.Text = Floor.InstPunktLast.txt
+        Else
+            edtBeamweight.Text = Floor.Beamweight.txt
+            edtNyttigBunden.Text = Floor.NyttigBunden.txt
+        End If
         ' Stays eBreak unless a button sets it, so closing the window reads as a break.
         m_Status = enumDialogStatus.eBreak
     End Sub
@@ -42,10 +68,16 @@ Public Class dlgBjalklag
         edtBeamweight.Text = Floor.Beamweight.Validate(edtBeamweight.Text, e.Cancel)
     End Sub
     Private Sub edtNyttig_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtNyttig.Validating
-        edtNyttig.Text = Floor.Nyttig.Validate(edtNyttig.Text, e.Cancel)
+        edtNyttig.Text = Nyttig.Validate(edtNyttig.Text, e.Cancel)
     End Sub
     Private Sub edtNyttigBunden_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtNyttigBunden.Validating
         edtNyttigBunden.Text = Floor.NyttigBunden.Validate(edtNyttigBunden.Text, e.Cancel)
+    End Sub
+    Private Sub edtInstallation_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtInstallation.Validating
+        edtInstallation.Text = Floor.Installation.Validate(edtInstallation.Text, e.Cancel)
+    End Sub
+    Private Sub edtInstPunktLast_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtInstPunktLast.Validating
+        edtInstPunktLast.Text = Floor.InstPunktLast.Validate(edtInstPunktLast.Text, e.Cancel)
     End Sub
 
     Private Sub OKButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OKButton.Click

@@ -1,4 +1,8 @@
-''' <summary>The descriptions of the load combinations. OK keeps them in the combinations and the input.</summary>
+''' <summary>
+''' The descriptions of the load combinations. OK keeps them in the combinations: the beam
+''' (caeEc110) makes its combinations the user's (EgnaKombinationer), the frame (caeEc120) writes
+''' them to the input. Avbryt leaves them.
+''' </summary>
 Public Class dlgLastKombText
     Private Sub dlgLastKombText_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
@@ -9,7 +13,7 @@ Public Class dlgLastKombText
             .CornerLabel = "Komb"
             .CurrentCol = 0
             .ColLabel = "Beskrivning"
-            .ColWidth = 320
+            .ColWidth = 360
             .SetRowLabels()
             .SetRowHeight(18)
             For r As Integer = 0 To clsLoadCombFile.list.Count - 1
@@ -18,6 +22,9 @@ Public Class dlgLastKombText
             Next
             .SetFrmSize(Me, btnBacka, OKButton, 14)
         End With
+        ' Avbryt stands where the back button stands outside the guide.
+        CancelBtn.Location = btnBacka.Location
+        CancelBtn.Visible = Not clsfrm.Guiden
     End Sub
 
     Private Sub GetDataFromGrid()
@@ -30,10 +37,15 @@ Public Class dlgLastKombText
                 bAndrad = True
             End If
         Next
-        ' A description is no factor, so the combinations do not see it change: it is written here.
+        ' A description is no factor, so the frame's combinations do not see it change: it is written here.
         If bAndrad Then
-            cyraDex.Construction.Load.Comblist.SetIndataParam()
-            cyraDex.Construction.IndataModifierad = True
+            Dim c As Object = cyraDex.Construction
+            If dlgLastnrText.EgnaLastfall() Then
+                c.EgnaKombinationer()
+            Else
+                c.Load.Comblist.SetIndataParam()
+                c.IndataModifierad = True
+            End If
         End If
     End Sub
 
@@ -45,6 +57,9 @@ Public Class dlgLastKombText
     Private Sub btnBacka_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBacka.Click
         GridEdit.EndEdit()
         GetDataFromGrid()
+        Me.Hide()
+    End Sub
+    Private Sub CancelBtn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CancelBtn.Click
         Me.Hide()
     End Sub
 End Class

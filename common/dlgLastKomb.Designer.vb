@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class dlgLastKombText
+Partial Class dlgLastKomb
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -19,6 +19,7 @@ Partial Class dlgLastKombText
 
     Friend WithEvents GridEdit As synolor.clsGridViewEdit
     Friend WithEvents btnBacka As System.Windows.Forms.Button
+    Friend WithEvents CancelBtn As System.Windows.Forms.Button
     Friend WithEvents OKButton As System.Windows.Forms.Button
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
@@ -27,6 +28,7 @@ Partial Class dlgLastKombText
     Private Sub InitializeComponent()
         Me.GridEdit = New synolor.clsGridViewEdit()
         Me.btnBacka = New System.Windows.Forms.Button()
+        Me.CancelBtn = New System.Windows.Forms.Button()
         Me.OKButton = New System.Windows.Forms.Button()
         CType(Me.GridEdit, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -49,6 +51,15 @@ Partial Class dlgLastKombText
         Me.btnBacka.Text = "< Föregående"
         Me.btnBacka.UseVisualStyleBackColor = True
         '
+        'CancelBtn
+        '
+        Me.CancelBtn.Location = New System.Drawing.Point(396, 320)
+        Me.CancelBtn.Name = "CancelBtn"
+        Me.CancelBtn.Size = New System.Drawing.Size(85, 24)
+        Me.CancelBtn.TabIndex = 3
+        Me.CancelBtn.Text = "Avbryt"
+        Me.CancelBtn.UseVisualStyleBackColor = True
+        '
         'OKButton
         '
         Me.OKButton.Location = New System.Drawing.Point(487, 320)
@@ -58,20 +69,22 @@ Partial Class dlgLastKombText
         Me.OKButton.Text = "OK"
         Me.OKButton.UseVisualStyleBackColor = True
         '
-        'dlgLastKombText
+        'dlgLastKomb
         '
+        Me.CancelButton = Me.CancelBtn
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(584, 356)
         Me.Controls.Add(Me.GridEdit)
         Me.Controls.Add(Me.btnBacka)
+        Me.Controls.Add(Me.CancelBtn)
         Me.Controls.Add(Me.OKButton)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.Name = "dlgLastKombText"
-        Me.Text = "Lastkombinationer beskrivning"
+        Me.Name = "dlgLastKomb"
+        Me.Text = "Lastkombinationer"
         CType(Me.GridEdit, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

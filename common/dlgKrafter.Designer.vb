@@ -94,7 +94,7 @@ Partial Class dlgKrafter
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.Name = "dlgKrafter"
-        Me.Text = "Stångkrafter"
+        Me.Text = "Laster"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -1,10 +1,15 @@
 ''' <summary>
-''' One bar load: load type, force type, direction, the values at the start and end, where it
-''' starts and how far it spreads, and the bars it is on. Every field is written straight into
-''' Force; Ta bort (when DeleteButton_Visible) tells the caller to remove the load.
+''' One load: the load case it belongs to, its type, the value at the start (and at the end of a
+''' trapezoidal load), where it starts and how far it spreads; on the frame (caeEc120) also its
+''' direction and the bars it is on. The beam (caeEc110) has neither, so those rows are left out
+''' there. Every field is written straight into Force. SetNewForce tells that the dialog closed with
+''' its OK button (a new load is then added), Delete that it closed with Ta bort (when
+''' DeleteButton_Visible).
 ''' </summary>
 Public Class dlgKraft
     Private m_bDelete As Boolean
+    Private m_bOK As Boolean
+    Private m_bEgna As Boolean
 
     Public Property Force As clsForce
 
@@ -19,11 +24,12 @@ Public Class dlgKraft
         Return m_bDelete
     End Function
 
+    ''' <summary>True when the dialog was closed with its OK button.</summary>
+    Public Function SetNewForce() As Boolean
+        Return m_bOK
+    End Function
+
     Private Sub dlgKraft_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        cmbLastTyp.Items.Clear()
-        For n As Integer = 0 To clsLoadType_Base.Lista.Count - 1
-            cmbLastTyp.Items.Add(clsLoadType_Base.Lista.Item(n).Desc)
-        Next
         cmbTyp.Items.Clear()
         For n As Integer = 0 To Force.Typer.Antal - 1
             cmbTyp.Items.Add(Force.Typer(n))
@@ -33,11 +39,25 @@ Public Class dlgKraft
             cmbRiktning.Items.Add(Force.Riktn(n))
         Next
         OKButton.Text = cyraDex.frm.OKButtonCaptionStang
+        m_bEgna = dlgLastnrText.EgnaLastfall()
+        ' The beam's loads act downward on the beam: the last two rows (direction, bars) are taken off.
+        If m_bEgna Then
+            For Each c As Control In New Control() {lblRiktning, cmbRiktning, lblStanger, edtStanger}
+                Controls.Remove(c)
+            Next
+        End If
+        lblStart.Text = If(m_bEgna, "Läge x [m]", "Start från j [m]")
+        ClientSize = New Size(ClientSize.Width, If(m_bEgna, edtUtbredning.Bottom, edtStanger.Bottom) + 51)
     End Sub
 
     Private Sub dlgKraft_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         ' Reset on every show so a reused dialog does not report a delete from an earlier one.
         m_bDelete = False
+        m_bOK = False
+        cmbLastTyp.Items.Clear()
+        For Each sNamn As String In dlgLastnrText.LastNamn()
+            cmbLastTyp.Items.Add(sNamn)
+        Next
         Skriv()
     End Sub
 
@@ -66,9 +86,11 @@ Public Class dlgKraft
     End Sub
     ''' <summary>The bars as their numbers from 1, separated by ";" or ","; an unknown bar is refused.</summary>
     Private Sub edtStanger_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtStanger.Validating
+        Dim c As Object = cyraDex.Construction
+        Dim nStanger As Integer = c.StangFile.Lista.Count
         Dim lista As New List(Of Integer)
         For Each sz As String In edtStanger.Text.Split(New Char() {";"c, ","c, " "c}, StringSplitOptions.RemoveEmptyEntries)
-            If Not IsNumeric(sz) OrElse CInt(sz) < 1 OrElse CInt(sz) > clsStangFile.Lista.Count Then
+            If Not IsNumeric(sz) OrElse CInt(sz) < 1 OrElse CInt(sz) > nStanger Then
                 e.Cancel = True
                 If clsfrm.bWindowsform Then MsgBox("Stång " & sz & " finns inte", MsgBoxStyle.OkOnly, "Indata fel")
                 Exit Sub
@@ -87,6 +109,7 @@ Public Class dlgKraft
         Me.Hide()
     End Sub
     Private Sub OKButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OKButton.Click
+        m_bOK = True
         Me.Hide()
     End Sub
 
@@ -94,17 +117,25 @@ Public Class dlgKraft
         Return String.Join(";", Force.StangList.ConvertAll(Function(i) (i + 1).ToString))
     End Function
 
-    ''' <summary>The end value is for a trapezoidal load, the spread for a partial one, the start for all but a uniform load.</summary>
+    ''' <summary>
+    ''' The end value is for a trapezoidal load, the spread for a partial one, the start for all but a
+    ''' uniform load, the direction for all but a moment; the unit follows the type.
+    ''' </summary>
     Private Sub VisaFalt()
         Dim typ As clsForce_bas.enumForceType = Force.Typ
         edtHoger.Enabled = (typ = clsForce_bas.enumForceType.Trapets)
         edtUtbredning.Enabled = (typ = clsForce_bas.enumForceType.Trapets)
         edtStart.Enabled = (typ <> clsForce_bas.enumForceType.Jamtutbredd)
         cmbRiktning.Enabled = (typ <> clsForce_bas.enumForceType.Punktmoment)
+        Select Case typ
+            Case clsForce_bas.enumForceType.Punktkraft : lblEnhetV.Text = "kN"
+            Case clsForce_bas.enumForceType.Punktmoment : lblEnhetV.Text = "kNm (medurs)"
+            Case Else : lblEnhetV.Text = "kN/m"
+        End Select
     End Sub
 
     Private Sub Skriv()
-        cmbLastTyp.SelectedIndex = Force.LoadType.Typ
+        If cmbLastTyp.Items.Count > 0 Then cmbLastTyp.SelectedIndex = Math.Max(0, Math.Min(CInt(Force.LoadType.Typ), cmbLastTyp.Items.Count - 1))
         cmbTyp.SelectedIndex = Force.Typ
         cmbRiktning.SelectedIndex = Force.Riktn.Index
         edtVanster.Text = Force.Vanster.txt

@@ -25,6 +25,7 @@ Partial Class dlgKraft
     Friend WithEvents cmbRiktning As System.Windows.Forms.ComboBox
     Friend WithEvents lblVanster As System.Windows.Forms.Label
     Friend WithEvents edtVanster As System.Windows.Forms.TextBox
+    Friend WithEvents lblEnhetV As System.Windows.Forms.Label
     Friend WithEvents lblHoger As System.Windows.Forms.Label
     Friend WithEvents edtHoger As System.Windows.Forms.TextBox
     Friend WithEvents lblStart As System.Windows.Forms.Label
@@ -48,6 +49,7 @@ Partial Class dlgKraft
         Me.cmbRiktning = New System.Windows.Forms.ComboBox()
         Me.lblVanster = New System.Windows.Forms.Label()
         Me.edtVanster = New System.Windows.Forms.TextBox()
+        Me.lblEnhetV = New System.Windows.Forms.Label()
         Me.lblHoger = New System.Windows.Forms.Label()
         Me.edtHoger = New System.Windows.Forms.TextBox()
         Me.lblStart = New System.Windows.Forms.Label()
@@ -96,87 +98,95 @@ Partial Class dlgKraft
         '
         'lblRiktning
         '
-        Me.lblRiktning.Location = New System.Drawing.Point(12, 69)
+        Me.lblRiktning.Location = New System.Drawing.Point(12, 173)
         Me.lblRiktning.Name = "lblRiktning"
         Me.lblRiktning.Size = New System.Drawing.Size(100, 13)
-        Me.lblRiktning.TabIndex = 4
+        Me.lblRiktning.TabIndex = 12
         Me.lblRiktning.Text = "Riktning"
         Me.lblRiktning.AutoSize = True
         '
         'cmbRiktning
         '
-        Me.cmbRiktning.Location = New System.Drawing.Point(120, 66)
+        Me.cmbRiktning.Location = New System.Drawing.Point(120, 170)
         Me.cmbRiktning.Name = "cmbRiktning"
         Me.cmbRiktning.Size = New System.Drawing.Size(170, 21)
-        Me.cmbRiktning.TabIndex = 5
+        Me.cmbRiktning.TabIndex = 13
         Me.cmbRiktning.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'lblVanster
         '
-        Me.lblVanster.Location = New System.Drawing.Point(12, 96)
+        Me.lblVanster.Location = New System.Drawing.Point(12, 69)
         Me.lblVanster.Name = "lblVanster"
         Me.lblVanster.Size = New System.Drawing.Size(100, 13)
-        Me.lblVanster.TabIndex = 6
+        Me.lblVanster.TabIndex = 4
         Me.lblVanster.Text = "Värde vänster"
         Me.lblVanster.AutoSize = True
         '
         'edtVanster
         '
-        Me.edtVanster.Location = New System.Drawing.Point(120, 93)
+        Me.edtVanster.Location = New System.Drawing.Point(120, 66)
         Me.edtVanster.Name = "edtVanster"
         Me.edtVanster.Size = New System.Drawing.Size(70, 20)
-        Me.edtVanster.TabIndex = 7
+        Me.edtVanster.TabIndex = 5
         Me.edtVanster.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'lblEnhetV
+        '
+        Me.lblEnhetV.AutoSize = True
+        Me.lblEnhetV.Location = New System.Drawing.Point(196, 69)
+        Me.lblEnhetV.Name = "lblEnhetV"
+        Me.lblEnhetV.TabIndex = 18
+        Me.lblEnhetV.Text = "kN"
         '
         'lblHoger
         '
-        Me.lblHoger.Location = New System.Drawing.Point(12, 122)
+        Me.lblHoger.Location = New System.Drawing.Point(12, 95)
         Me.lblHoger.Name = "lblHoger"
         Me.lblHoger.Size = New System.Drawing.Size(100, 13)
-        Me.lblHoger.TabIndex = 8
+        Me.lblHoger.TabIndex = 6
         Me.lblHoger.Text = "Värde höger"
         Me.lblHoger.AutoSize = True
         '
         'edtHoger
         '
-        Me.edtHoger.Location = New System.Drawing.Point(120, 119)
+        Me.edtHoger.Location = New System.Drawing.Point(120, 92)
         Me.edtHoger.Name = "edtHoger"
         Me.edtHoger.Size = New System.Drawing.Size(70, 20)
-        Me.edtHoger.TabIndex = 9
+        Me.edtHoger.TabIndex = 7
         Me.edtHoger.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblStart
         '
-        Me.lblStart.Location = New System.Drawing.Point(12, 148)
+        Me.lblStart.Location = New System.Drawing.Point(12, 121)
         Me.lblStart.Name = "lblStart"
         Me.lblStart.Size = New System.Drawing.Size(100, 13)
-        Me.lblStart.TabIndex = 10
+        Me.lblStart.TabIndex = 8
         Me.lblStart.Text = "Start från j [m]"
         Me.lblStart.AutoSize = True
         '
         'edtStart
         '
-        Me.edtStart.Location = New System.Drawing.Point(120, 145)
+        Me.edtStart.Location = New System.Drawing.Point(120, 118)
         Me.edtStart.Name = "edtStart"
         Me.edtStart.Size = New System.Drawing.Size(70, 20)
-        Me.edtStart.TabIndex = 11
+        Me.edtStart.TabIndex = 9
         Me.edtStart.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblUtbredning
         '
-        Me.lblUtbredning.Location = New System.Drawing.Point(12, 174)
+        Me.lblUtbredning.Location = New System.Drawing.Point(12, 147)
         Me.lblUtbredning.Name = "lblUtbredning"
         Me.lblUtbredning.Size = New System.Drawing.Size(100, 13)
-        Me.lblUtbredning.TabIndex = 12
+        Me.lblUtbredning.TabIndex = 10
         Me.lblUtbredning.Text = "Utbredning [m]"
         Me.lblUtbredning.AutoSize = True
         '
         'edtUtbredning
         '
-        Me.edtUtbredning.Location = New System.Drawing.Point(120, 171)
+        Me.edtUtbredning.Location = New System.Drawing.Point(120, 144)
         Me.edtUtbredning.Name = "edtUtbredning"
         Me.edtUtbredning.Size = New System.Drawing.Size(70, 20)
-        Me.edtUtbredning.TabIndex = 13
+        Me.edtUtbredning.TabIndex = 11
         Me.edtUtbredning.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblStanger
@@ -204,6 +214,7 @@ Partial Class dlgKraft
         Me.btnDelete.TabIndex = 16
         Me.btnDelete.Text = "Ta bort"
         Me.btnDelete.UseVisualStyleBackColor = True
+        Me.btnDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         '
         'OKButton
         '
@@ -213,6 +224,7 @@ Partial Class dlgKraft
         Me.OKButton.TabIndex = 17
         Me.OKButton.Text = "Stäng"
         Me.OKButton.UseVisualStyleBackColor = True
+        Me.OKButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OKButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
         '
         'dlgKraft
@@ -229,6 +241,7 @@ Partial Class dlgKraft
         Me.Controls.Add(Me.cmbRiktning)
         Me.Controls.Add(Me.lblVanster)
         Me.Controls.Add(Me.edtVanster)
+        Me.Controls.Add(Me.lblEnhetV)
         Me.Controls.Add(Me.lblHoger)
         Me.Controls.Add(Me.edtHoger)
         Me.Controls.Add(Me.lblStart)
@@ -244,7 +257,7 @@ Partial Class dlgKraft
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.Name = "dlgKraft"
-        Me.Text = "Stångkraft"
+        Me.Text = "Last"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
