@@ -32,6 +32,17 @@ Public Class LauncherTests
             Assert.Equal({"caeEc701 Rymdpålgrupp", "caeEc702 Rymdpålgrupp lastkombinering", "caeEc710 Vinkelstödmur", "caeEc711 Vinge", "caeEc712 Plattgrundläggning"}, Texter(f.ListView1))
             f.ComboBox1.SelectedItem = "Alla program"
             Assert.Equal(f.ProgramList.list.Count, f.ListView1.Items.Count)
+            f.ComboBox1.SelectedItem = "ec7 Grundläggning"
+            f.chkVisa_alla_programen.Checked = False
+            f.Close()
+        End Using
+        ' Both choices are saved on close and read back at the next start.
+        synolor.My.MySettings.Default.Reload()
+        Assert.Equal(8, synolor.My.MySettings.Default.Alternativ)
+        Assert.False(synolor.My.MySettings.Default.Visa_alla_programen)
+        Using f As New frmMain()
+            f.Show()
+            Assert.Equal(5, f.ListView1.Items.Count)
         End Using
     End Sub
 
