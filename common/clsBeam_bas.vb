@@ -17,7 +17,6 @@ Public Class clsBeam_bas
     ''' <summary>The load cases and combinations are generated anew at the next Statik.</summary>
     Public GenerateLoadComb As Boolean = True
 
-    Protected m_eSectionType As enumSectionType
     Private m_ToolTipMsg As String = ""
     Private m_bStatikOk As Boolean
 
@@ -140,7 +139,6 @@ Public Class clsBeam_bas
     End Enum
 
     Public Sub New(ByVal eSectionType As enumSectionType)
-        m_eSectionType = eSectionType
         SnittKrafter = New clsSnittKrafter(Me)
     End Sub
 

@@ -14,7 +14,6 @@ Partial Public Class clsElementSectionForces
 
     ''' <summary>One load case of a combination as it acts on one bar.</summary>
     Public Class clsLastfall
-        Public Hled As Integer
         Public Faktor As Single
         ''' <summary>The case belongs to a free load type.</summary>
         Public Fri As Boolean
@@ -62,7 +61,6 @@ Partial Public Class clsElementSectionForces
             clsFrame.GETHLD(False, 0, typ, hleds, stid)
             For Each hled As Integer In hleds
                 Dim lf As New clsLastfall
-                lf.Hled = hled
                 lf.Faktor = faktor
                 lf.Fri = clsLoadType_Base.FRI_base_1(typ)
                 clsFrame.SEKFIL(ISTANG, hled, lf.SEK, "LOAD")

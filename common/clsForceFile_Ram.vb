@@ -26,9 +26,6 @@ Partial Public Class clsForceFile
     Public Sub RemoveStang(ByVal row As Integer, ByVal iStang As Integer)
         If row >= 0 And row < List.Count Then List(row).RemoveStang(iStang)
     End Sub
-    Public Function count() As Integer
-        Return List.Count
-    End Function
 
     ''' <summary>
     ''' Row is zero-based; a SAVE past the end appends. Nr is the load type, Typ the force type,
@@ -178,7 +175,7 @@ Partial Public Class clsForceFile
         cyraDex.Doc.EndTable()
     End Sub
     ''' <summary>The bars one-based and joined with ";", e.g. "1;3".</summary>
-    Private Shared Function StangText(ByVal force As clsForce) As String
+    Friend Shared Function StangText(ByVal force As clsForce) As String
         Return String.Join(";", force.StangList.ConvertAll(Function(i) (i + 1).ToString))
     End Function
 

@@ -24,8 +24,6 @@ Public Class clsGridViewEdit
         Public BreddSatt As Boolean
     End Class
 
-    ' Space between the grid, the buttons and the form's edges.
-    Private Const marg As Integer = 12
     Private m_CurrentRow As Integer
     Private m_CurrentCol As Integer
     Private m_RowHeight As Integer = 22
@@ -436,11 +434,11 @@ Public Class clsGridViewEdit
         Width = bredd
         Height = ColumnHeadersHeight + rader * m_RowHeight + 3
         Dim hoger As Integer = Math.Max(Right, Left + back.Width + 6 + ok.Width)
-        ok.Top = Bottom + marg
+        ok.Top = Bottom + caeFrmSize.marg
         ok.Left = hoger - ok.Width
         back.Top = ok.Top
         back.Left = ok.Left - 6 - back.Width
-        frm.ClientSize = New Size(hoger + marg, ok.Bottom + marg)
+        frm.ClientSize = New Size(hoger + caeFrmSize.marg, ok.Bottom + caeFrmSize.marg)
     End Sub
 #End Region
 

@@ -59,7 +59,7 @@ Partial Public Class clsLoadCombFile
     Public Shared Function SLS_Text() As String
         Return Text_base_1(SLS_base_1)
     End Function
-    Private Shared Function Text_base_1(ByVal i As Integer) As String
+    Friend Shared Function Text_base_1(ByVal i As Integer) As String
         If i < 1 Or i > list.Count Then Return ""
         Return i.ToString & " " & list(i - 1).desc
     End Function

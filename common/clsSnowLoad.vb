@@ -97,7 +97,7 @@ Public Class clsSnowLoad
         If Sk.num < 3 Then Return 0.4!
         Return 0.6!
     End Function
-    Public Function psi2(Optional ByVal b As Boolean = False) As Single
+    Public Function psi2() As Single
         If Sk.num < 2 Then Return 0.1!
         Return 0.2!
     End Function

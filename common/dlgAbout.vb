@@ -18,7 +18,7 @@ Public Class dlgAbout
 
     ''' <summary>
     ''' Every program's clscaeApp has GetAboutText(r, szRad, bRubrik), True while row r exists;
-    ''' it is reached late-bound since clscaeApp_bas does not declare it.
+    ''' it is reached late-bound, and clscaeApp_bas's (no rows) serves a program whose clscaeApp has none.
     ''' </summary>
     Private Sub SkrivText()
         Dim app As Object = cyraDex

@@ -50,7 +50,7 @@ Public Class dlgBelastning
             sb.AppendLine("Stångkrafter")
             For Each force As clsForce In clsForceFile_bas.List
                 sb.AppendLine(String.Format("{0,3}  {1,-35} {2,-12} stång {3}", force.LoadType.Typ_base_1, force.Text, force.Riktn.text,
-                                            String.Join(";", force.StangList.ConvertAll(Function(i) (i + 1).ToString))))
+                                            clsForceFile.StangText(force)))
             Next
             sb.AppendLine()
             sb.AppendLine("Knutkrafter")

@@ -4,17 +4,6 @@
 ''' removes their spans. OK hands the lengths to Construction.NodeList.
 ''' </summary>
 Public Class dlgFaltLengder
-    Private m_Status As enumDialogStatus
-
-    Public Property Status() As enumDialogStatus
-        Get
-            Return m_Status
-        End Get
-        Set(ByVal value As enumDialogStatus)
-            m_Status = value
-        End Set
-    End Property
-
     Private Sub dlgFaltLengder_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         With GridEdit
             .CornerLabel = "Fack"
@@ -41,7 +30,6 @@ Public Class dlgFaltLengder
             GridEdit.Num = lengder(i)
         Next
         GridEdit.SetRowLabels()
-        m_Status = enumDialogStatus.eBreak
     End Sub
 
     ''' <summary>The lengths of the rows down to the first empty one; at least one span remains.</summary>
@@ -63,12 +51,10 @@ Public Class dlgFaltLengder
         GridEdit.EndEdit()
         GetDataFromGrid()
         Me.Hide()
-        m_Status = enumDialogStatus.eNext
     End Sub
     Private Sub btnBacka_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBacka.Click
         GridEdit.EndEdit()
         GetDataFromGrid()
         Me.Hide()
-        m_Status = enumDialogStatus.ePrevious
     End Sub
 End Class

@@ -30,14 +30,8 @@ Public Class dlgKraft
     End Function
 
     Private Sub dlgKraft_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        cmbTyp.Items.Clear()
-        For n As Integer = 0 To Force.Typer.Antal - 1
-            cmbTyp.Items.Add(Force.Typer(n))
-        Next
-        cmbRiktning.Items.Clear()
-        For n As Integer = 0 To Force.Riktn.Antal - 1
-            cmbRiktning.Items.Add(Force.Riktn(n))
-        Next
+        dlgTakLaster.FyllLista(cmbTyp, Force.Typer)
+        dlgTakLaster.FyllLista(cmbRiktning, Force.Riktn)
         OKButton.Text = cyraDex.frm.OKButtonCaptionStang
         m_bEgna = dlgLastnrText.EgnaLastfall()
         ' The beam's loads act downward on the beam: the last two rows (direction, bars) are taken off.
@@ -101,7 +95,7 @@ Public Class dlgKraft
             If Not lista.Contains(iStang) Then Force.RemoveStang(iStang)
         Next
         Force.AddStangRange(lista)
-        edtStanger.Text = StangText()
+        edtStanger.Text = clsForceFile.StangText(Force)
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
@@ -112,10 +106,6 @@ Public Class dlgKraft
         m_bOK = True
         Me.Hide()
     End Sub
-
-    Private Function StangText() As String
-        Return String.Join(";", Force.StangList.ConvertAll(Function(i) (i + 1).ToString))
-    End Function
 
     ''' <summary>
     ''' The end value is for a trapezoidal load, the spread for a partial one, the start for all but a
@@ -142,7 +132,7 @@ Public Class dlgKraft
         edtHoger.Text = Force.Hoger.txt
         edtStart.Text = Force.Start.txt
         edtUtbredning.Text = Force.Utbredning.txt
-        edtStanger.Text = StangText()
+        edtStanger.Text = clsForceFile.StangText(Force)
         VisaFalt()
     End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class dlgKrafter
                 End Select
                 lstKrafter.Items.Add(sText)
             Else
-                lstKrafter.Items.Add(force.Text & ", " & force.Riktn.text & ", stång " & String.Join(";", force.StangList.ConvertAll(Function(s) (s + 1).ToString)))
+                lstKrafter.Items.Add(force.Text & ", " & force.Riktn.text & ", stång " & clsForceFile.StangText(force))
             End If
         Next
         If lstKrafter.Items.Count > 0 Then lstKrafter.SelectedIndex = Math.Max(0, Math.Min(i, lstKrafter.Items.Count - 1))

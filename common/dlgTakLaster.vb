@@ -34,7 +34,7 @@ Public Class dlgTakLaster
         End Get
     End Property
 
-    Private Shared Sub FyllLista(ByVal cmb As ComboBox, ByVal lista As clsAlternativLista)
+    Friend Shared Sub FyllLista(ByVal cmb As ComboBox, ByVal lista As clsAlternativLista)
         cmb.Items.Clear()
         For i As Integer = 0 To lista.Antal - 1
             cmb.Items.Add(lista(i))

@@ -5,7 +5,7 @@ Public Class dlgVisaLkb
     Private Sub dlgVisaLkb_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         lstLkb.Items.Clear()
         For i As Integer = 1 To clsLoadCombFile.list.Count
-            lstLkb.Items.Add(i.ToString & " " & clsLoadCombFile.list(i - 1).desc)
+            lstLkb.Items.Add(clsLoadCombFile.Text_base_1(i))
         Next
         If LoadComb_base_1 >= 1 And LoadComb_base_1 <= lstLkb.Items.Count Then lstLkb.SelectedIndex = LoadComb_base_1 - 1
     End Sub
