@@ -72,7 +72,7 @@ Public Class dlgLicens
                 btnClose.Text = strings("close")
 
             Case enumLicensStatus.eLicenseExpired
-                Me.Text = strings("license") & strings("licenseOk")
+                Me.Text = strings("license") & strings("licenseExpired")
                 LicensStatus.ForeColor = Color.OrangeRed
                 LicensStatus.Text = strings("licenseExpired")
                 text_LicenseExpirationDate.BackColor = Color.OrangeRed
@@ -82,7 +82,7 @@ Public Class dlgLicens
                 btnClose.Text = strings("exit")
 
             Case enumLicensStatus.eLicenseNotForThisApplication
-                Me.Text = strings("license") & strings("licenseOk")
+                Me.Text = strings("license") & strings("licenseMissing")
                 LicensStatus.ForeColor = Color.DarkRed
                 LicensStatus.Text = strings("licenseMissing")
                 exitOnClose = True

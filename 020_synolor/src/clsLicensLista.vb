@@ -170,7 +170,7 @@ Public Class clsLicensLista
             Dim request As System.Net.WebRequest = System.Net.WebRequest.Create(URI)
 
             ' Get the response.
-            Dim response As System.Net.WebResponse = request.GetResponse()
+            Using response As System.Net.WebResponse = request.GetResponse()
 
             ' Get the stream containing content returned by the server.
             Dim dataStream As IO.Stream = response.GetResponseStream()
@@ -236,6 +236,7 @@ Public Class clsLicensLista
                 End Select
 
             Next
+            End Using
 
             ' Reached only after all ten lines have been consumed.
             Return True

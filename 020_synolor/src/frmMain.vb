@@ -574,7 +574,7 @@ Private m_WebMapPath As String = "http://www.konstruktionsprogram.example/map/"
 
             ' The executable is expected in the launcher's own folder and is named after the first
             ' word of the item text.
-            Dim program As String = Application.StartupPath + "\" + MenuItem.GetProgramName(selectedItems.Text) + ".exe"
+            Dim program As String = IO.Path.Combine(Application.StartupPath, MenuItem.GetProgramName(selectedItems.Text) + ".exe")
 
             Try
                 Shell(program, AppWinStyle.NormalFocus)
@@ -656,7 +656,7 @@ Private m_WebMapPath As String = "http://www.konstruktionsprogram.example/map/"
 
     Private Sub ToolStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
 
-        Dim program As String = Application.StartupPath + "\" + MenuItem.GetProgramName(e.ClickedItem.Name) + ".exe"
+        Dim program As String = IO.Path.Combine(Application.StartupPath, MenuItem.GetProgramName(e.ClickedItem.Name) + ".exe")
         Try
             Shell(program, AppWinStyle.NormalFocus)
         Catch ex As Exception

@@ -4,6 +4,9 @@ Imports synolor
 
 ''' <summary>The launcher's jobs, through its own forms and classes.</summary>
 Public Class LauncherTests
+    ' The suite's bin/, which the build fills with the programs and the stand-ins.
+    Private Shared ReadOnly Bin As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "bin"))
+
     Public Sub New()
         basCyraDex.cyraDex = New clsCyraDex()
         clsfrm.bWindowsform = False
@@ -60,6 +63,16 @@ Public Class LauncherTests
             Dim fore As Integer = antal()
             Utlos(f.ToolStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(f.ToolStrip1.Items("caeEc101")))
             Assert.Equal(fore + 1, antal())
+            ' The real caeEc230 of bin/ with its .exe.config there. The test host's StartupPath is the
+            ' test platform's folder, so the button names the program by its way from there to bin/.
+            Dim knapp As ToolStripItem = f.ToolStrip1.Items("caeEc230")
+            knapp.Name = New Uri(Application.StartupPath & "/").MakeRelativeUri(New Uri(IO.Path.Combine(Bin, "caeEc230"))).ToString()
+            Utlos(f.ToolStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(knapp))
+            Threading.Thread.Sleep(5000)
+            Dim pgrep As Process = Process.Start(New ProcessStartInfo("pgrep", "-f " & IO.Path.Combine(Application.StartupPath, knapp.Name & ".exe")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim id As String = pgrep.StandardOutput.ReadLine()
+            Assert.NotNull(id)
+            Process.GetProcessById(CInt(id)).Kill()
         End Using
     End Sub
 
@@ -116,6 +129,37 @@ Public Class LauncherTests
             Mata(d.edtd, "10")
             Assert.Equal({"-1,20", "-0,80", "-0,50", "0,80", "-0,50"}, {d.lblCpe1A.Text, d.lblCpe1B.Text, d.lblCpe1C.Text, d.lblCpe1D.Text, d.lblCpe1E.Text})
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceLookups_EachGetsTheRefusalAtOnce()
+        ' The stand-in from bin/ refuses every customer number: each of five lookups in a row gets
+        ' its refusal (the message box without a caption of its own), none a time-out.
+        Dim adress As String = GetSetting("GarraLor", "Info", "LicensServer", "")
+        Dim server As Process = Process.Start(New ProcessStartInfo("mono", """" & IO.Path.Combine(Bin, "LicensServer.exe") & """ http://localhost:" & (20000 + Process.GetCurrentProcess().Id Mod 10000) & "/php/") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine()
+        Dim rutor As New List(Of String)
+        Dim klocka As Stopwatch = Stopwatch.StartNew()
+        Using t As New Timer With {.Interval = 100, .Enabled = True}
+            ' Closes each message box the lookups show, keeping its caption.
+            AddHandler t.Tick, Sub()
+                                   For Each ruta As Form In Application.OpenForms.Cast(Of Form).Where(Function(r) r.Modal).ToList()
+                                       rutor.Add(ruta.Text)
+                                       ruta.Close()
+                                   Next
+                               End Sub
+            Dim lista As New clsLicensLista()
+            Try
+                For i As Integer = 1 To 5
+                    Assert.False(lista.GetLicensInfo("123456789", New clsLicensInfo()))
+                Next
+            Finally
+                server.Kill()
+                If adress = "" Then DeleteSetting("GarraLor", "Info", "LicensServer") Else SaveSetting("GarraLor", "Info", "LicensServer", adress)
+            End Try
+        End Using
+        Assert.Equal(Enumerable.Repeat("cyraDex", 5), rutor)
+        Assert.InRange(klocka.Elapsed.TotalSeconds, 0, 30)
     End Sub
 
     <Fact>
