@@ -223,6 +223,7 @@ Public Class frmMain
 #Region "Indata betong och armering"
     Private Sub mnuIndata_BetongArmering_Click(sender As Object, e As EventArgs) Handles mnuIndata_BetongArmering.Click
         cyraDex.frm.ShowDlgModal(Me, dlgBetong)
+        Call Modifierad()
     End Sub
 #End Region
 
@@ -234,6 +235,7 @@ Public Class frmMain
 
     Private Sub mnuIndata_Snittkrafter_Click(sender As Object, e As EventArgs) Handles mnuIndata_Snittkrafter.Click
         cyraDex.frm.ShowDlgModal(Me, dlgSnittkrafter)
+        Call Modifierad()
     End Sub
 
     Private Sub mnuIndata_Parametrar_Click(sender As Object, e As EventArgs) Handles mnuIndata_Parametrar.Click
@@ -258,6 +260,7 @@ Public Class frmMain
 
     Private Sub mnuIndata_AvvikandeArmeringsdiameter_Click(sender As Object, e As EventArgs) Handles mnuIndata_AvvikandeArmeringsdiameter.Click
         cyraDex.frm.ShowDlgModal(Me, dlgAvvikandeArmDim)
+        Call Modifierad()
     End Sub
 
 

@@ -365,26 +365,20 @@ Public Class frmMain
     Private Sub mnuIndata_Lasteffekt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Lasteffekt.Click
         cyraDex.frm.ShowDlgModal(Me, dlgLasteffekt)
 
-        ' The model is marked changed and the report menus enabled only when the dialog says a
-        ' file was read.
-        If dlgLasteffekt.FileRead Then
-            'Markera modellen som modifierad och vad som ska uppdaters
-            Call Modifierad()
+        'Markera modellen som modifierad och vad som ska uppdaters
+        Call Modifierad()
 
-            'Aktivera menyer
-            Call EnableMenus()
-        End If
+        'Aktivera menyer
+        Call EnableMenus()
     End Sub
 
     Private Sub mnuIndata_Lastkombinationer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Lastkombinationer.Click
         cyraDex.frm.ShowDlgModal(Me, dlgLastKombinationer)
-        If dlgLastKombinationer.FileRead Then
-            'Markera modellen som modifierad och vad som ska uppdaters
-            Call Modifierad()
+        'Markera modellen som modifierad och vad som ska uppdaters
+        Call Modifierad()
 
-            'Aktivera menyer
-            Call EnableMenus()
-        End If
+        'Aktivera menyer
+        Call EnableMenus()
     End Sub
 
     Private Sub mnuIndata_Huvudlast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Huvudlast.Click

@@ -212,6 +212,7 @@ Public Class frmMain
     '------------------------------------------------------------------------------
     Private Sub mnuIndata_Snittkrafter_Click(sender As System.Object, e As System.EventArgs) Handles mnuIndata_Snittkrafter.Click
         cyraDex.frm.ShowDlgModal(Me, dlgSnittkrafter)
+        Modifierad()
     End Sub
     '------------------------------------------------------------------------------
     Private Sub mnuDimensionera_Balkdimension_Click(sender As System.Object, e As System.EventArgs) Handles mnuDimensionera_Dimensionera.Click

@@ -4,17 +4,37 @@ Imports System.Windows.Forms
 
 Public Class GuideTests
 
-    ''' <summary>Shows dlg as the guide does and presses its Nästa button once it is up.</summary>
-    Private Shared Sub VisaOchNasta(ByVal dlg As Form, ByVal knapp As Button)
+    ''' <summary>Shows dlg as the guide does and, once it is up, runs steg and presses its Nästa button.</summary>
+    Private Shared Sub VisaOchNasta(ByVal dlg As Form, ByVal knapp As Button, Optional ByVal steg As Action = Nothing)
         Dim timer As New Timer With {.Interval = 300}
         AddHandler timer.Tick, Sub()
                                    timer.Stop()
+                                   If steg IsNot Nothing Then steg()
                                    knapp.PerformClick()
                                End Sub
         AddHandler dlg.Shown, Sub() timer.Start()
         cyraDex.frm.ShowDlgModal(Nothing, dlg)
         timer.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' The methods that a handler of frmMain calls after its dialog, read from its compiled body (call
+    ''' or callvirt and a method token): frmMain is not shown here, as its Load checks the licence.
+    ''' </summary>
+    Private Shared Function AnropEfterDialog(ByVal sHandler As String) As String()
+        Dim m = GetType(frmMain).GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim il = m.GetMethodBody().GetILAsByteArray()
+        Dim lista As New List(Of String)
+        For i As Integer = 0 To il.Length - 5
+            If il(i) = &H28 Or il(i) = &H6F Then
+                Try
+                    lista.Add(m.Module.ResolveMethod(BitConverter.ToInt32(il, i + 1)).Name)
+                Catch ex As ArgumentException
+                End Try
+            End If
+        Next
+        Return lista.SkipWhile(Function(s) s <> "ShowDlgModal").Skip(1).ToArray()
+    End Function
 
     <Fact>
     Public Sub GuidensTreStegBeharOchLamnarIndata()
@@ -48,5 +68,31 @@ Public Class GuideTests
         End Try
         c.Modifierad()
         Assert.Equal(135, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
+    End Sub
+
+    ''' <summary>
+    ''' Indata > Lasteffekt and Indata > Lastkombinationer by hand, no file read: after each dialog
+    ''' frmMain recalculates and enables the reports (Modifierad, EnableMenus) as the guide does.
+    ''' </summary>
+    <Fact>
+    Public Sub MenynGerGuidensResultatUtanFil()
+        cyraDex = New clscaeApp
+        Dim c As clsEc102 = cyraDex.Construction
+        Dim d1 As New dlgLasteffekt
+        VisaOchNasta(d1, d1.OKButton, Sub()
+                                          For i As Integer = 0 To 8
+                                              d1.GridEdit.Rows(0).Cells(i).Value = {"Egentyngd_a", "Perm", "17,2", "0", "0", "0", "0", "100", "0"}(i)
+                                          Next
+                                      End Sub)
+        Assert.Equal({"Modifierad", "EnableMenus"}, AnropEfterDialog("mnuIndata_Lasteffekt_Click"))
+        c.Modifierad()
+        Assert.Equal(135, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
+
+        ' ULS Ba max of Egentyngd a 1,35 -> 1,50.
+        Dim d2 As New dlgLastKombinationer
+        VisaOchNasta(d2, d2.OKButton, Sub() d2.GridEdit.Rows(0).Cells(2).Value = "1,5")
+        Assert.Equal({"Modifierad", "EnableMenus"}, AnropEfterDialog("mnuIndata_Lastkombinationer_Click"))
+        c.Modifierad()
+        Assert.Equal(150, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
     End Sub
 End Class

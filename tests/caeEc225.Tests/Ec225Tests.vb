@@ -25,6 +25,23 @@ Public Class Ec225Tests
         cyraDex.Construction.CheckModifierad(False)
     End Sub
 
+    ' The methods that a handler of frmMain calls, read from its compiled body (call or callvirt and
+    ' a method token): frmMain itself is not made here, as its constructor checks the licence.
+    Private Shared Function Anrop(sHandler As String) As List(Of String)
+        Dim m = GetType(frmMain).GetMethod(sHandler, BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim il = m.GetMethodBody().GetILAsByteArray()
+        Dim lista As New List(Of String)
+        For i As Integer = 0 To il.Length - 5
+            If il(i) = &H28 Or il(i) = &H6F Then
+                Try
+                    lista.Add(m.Module.ResolveMethod(BitConverter.ToInt32(il, i + 1)).Name)
+                Catch ex As ArgumentException
+                End Try
+            End If
+        Next
+        Return lista
+    End Function
+
     ' Shows dlg as frmMain does (ShowDlgModal) and, once its own Shown has filled it, runs act.
     Private Shared Sub Visa(dlg As Form, act As Action)
         Dim t As New Timer With {.Interval = 100}
@@ -141,12 +158,16 @@ Public Class Ec225Tests
     <Fact>
     Public Sub Job07_ConcreteClassGivesItsDesignValues()
         Dim c = Starta()
+        Dim fore = Resultat(c)
         Dim dlg As New dlgBetong
         Visa(dlg, Sub()
                       dlg.cmbBtgKlass.SelectedItem = "C30"
                       dlg.OKButton.PerformClick()
                   End Sub)
+        Assert.Contains("Modifierad", Anrop("mnuIndata_BetongArmering_Click"))
         Modifierad()
+        ' C40 to C30: the stresses are those of the new class.
+        Assert.NotEqual(fore, Resultat(c))
         With c.BetongMaterial.Betong
             Assert.Equal("C30/37", .Desc)
             Assert.Equal({20.0, 2.9, 2.03, 32.8}, {Math.Round(.fcd, 1), Math.Round(.fctm, 1), Math.Round(.fctk005, 2), Math.Round(.Ecm / 1000, 1)})
@@ -159,14 +180,19 @@ Public Class Ec225Tests
     <Fact>
     Public Sub Job10_ForceGridSetsTheSections()
         Dim c = Starta()
+        Dim fore = Resultat(c)
         Dim dlg As New dlgSnittkrafter
         Visa(dlg, Sub()
                       For i As Integer = 0 To 5
                           dlg.GridEdit.Rows(1).Cells(i).Value = {"-100", "50", "10", "-50", "30", "5"}(i)
                       Next
+                      dlg.GridEdit.Rows(0).Cells(4).Value = "250"
                       dlg.OKButton.PerformClick()
                   End Sub)
+        Assert.Contains("Modifierad", Anrop("mnuIndata_Snittkrafter_Click"))
         Modifierad()
+        ' Bruks My 100 -> 250 kNm (Mz 100): σs 366 -> 725 MPa.
+        Assert.True(Resultat(c)(2) > 1.9 * fore(2))
         Assert.Equal(2, CInt(c.Snittkrafter.antal))
         ' The new area row gets row 0's areas; row 0 keeps its own.
         c.Armering.Load(1)
@@ -204,6 +230,23 @@ Public Class Ec225Tests
         Modifierad()
         Assert.Equal(2, Jarn(c).Where(Function(p) p.Y = zUk).Count())
         Assert.Equal(5, Jarn(c).Count)
+    End Sub
+
+    <Fact>
+    Public Sub Job15_DeviatingDiameterIsUsedInTheSecondLayer()
+        Dim c = Balk(1000, 0, 150, 0, 100)
+        Dim fore = Resultat(c)
+        Dim dlg As New dlgAvvikandeArmDim
+        Visa(dlg, Sub()
+                      dlg.chkArmeringAvvikandeDiam.Checked = True
+                      dlg.GetType().GetMethod("chkArmeringAvvikandeDiam_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {dlg.chkArmeringAvvikandeDiam, EventArgs.Empty})
+                      Skriv(dlg, dlg.edtDiamUklag2, "25")
+                      dlg.OKButton.PerformClick()
+                  End Sub)
+        Assert.Contains("Modifierad", Anrop("mnuIndata_AvvikandeArmeringsdiameter_Click"))
+        Modifierad()
+        ' 4 ø16 and 1 ø25 in place of 5 ø16: more steel, lower σs.
+        Assert.True(Resultat(c)(2) < fore(2))
     End Sub
 
     <Fact>
