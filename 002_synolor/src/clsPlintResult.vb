@@ -71,16 +71,12 @@ Public Class clsPlintResult
     Return NDragband * As_erf_SLS
   End Function
 
-  ''' <summary>
-  ''' Rounds once over all bands, so the result can be less than NDragband * AntalJarn. For
-  ''' example, 3 bands of 4.2 bars give 13, not 15.
-  ''' </summary>
   Public Function Sum_As_ULS() As Integer
-    Return Math.Ceiling(NDragband * As_erf_ULS / Asjarn)
+    Return NDragband * Math.Ceiling(As_erf_ULS / Asjarn)
   End Function
 
   Public Function Sum_As_SLS() As Integer
-    Return Math.Ceiling(NDragband * As_erf_SLS / Asjarn)
+    Return NDragband * Math.Ceiling(As_erf_SLS / Asjarn)
   End Function
 
 

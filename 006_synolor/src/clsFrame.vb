@@ -6,23 +6,23 @@
 Public Class clsFrame
     Public Shared SectionForces As New clsElementSectionForces
 
-    ''' <summary>The largest support reaction Rz (kN, upward) of node lKnut in combinations 1 to lNoLoadComb; never below 0.</summary>
+    ''' <summary>The largest support reaction Rz (kN, upward) of node lKnut in combinations 1 to lNoLoadComb.</summary>
     Public Shared Function MaxRzUpplag(ByRef lNoLoadComb As Integer, ByRef lKnut As Integer) As Single
         MaxRzUpplag = 0
         For iLkb As Integer = 1 To Math.Min(lNoLoadComb, clsLoadCombFile.list.Count)
             Dim Rmax(), Rmin() As Single
             cyraDex.Construction.Kombinera(iLkb, clsBeam_bas.enumStorhet.eReaktion, Rmax, Rmin)
-            If lKnut >= 1 And lKnut <= Rmax.Length Then MaxRzUpplag = Math.Max(MaxRzUpplag, Rmax(lKnut - 1))
+            If lKnut >= 1 And lKnut <= Rmax.Length Then MaxRzUpplag = If(iLkb = 1, Rmax(lKnut - 1), Math.Max(MaxRzUpplag, Rmax(lKnut - 1)))
         Next
     End Function
 
-    ''' <summary>The smallest support reaction Rz (kN, upward) of node lKnut in combinations 1 to lNoLoadComb; never above 0.</summary>
+    ''' <summary>The smallest support reaction Rz (kN, upward) of node lKnut in combinations 1 to lNoLoadComb.</summary>
     Public Shared Function MinRzUpplag(ByRef lNoLoadComb As Integer, ByRef lKnut As Integer) As Single
         MinRzUpplag = 0
         For iLkb As Integer = 1 To Math.Min(lNoLoadComb, clsLoadCombFile.list.Count)
             Dim Rmax(), Rmin() As Single
             cyraDex.Construction.Kombinera(iLkb, clsBeam_bas.enumStorhet.eReaktion, Rmax, Rmin)
-            If lKnut >= 1 And lKnut <= Rmin.Length Then MinRzUpplag = Math.Min(MinRzUpplag, Rmin(lKnut - 1))
+            If lKnut >= 1 And lKnut <= Rmin.Length Then MinRzUpplag = If(iLkb = 1, Rmin(lKnut - 1), Math.Min(MinRzUpplag, Rmin(lKnut - 1)))
         Next
     End Function
 End Class

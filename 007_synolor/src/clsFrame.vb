@@ -1894,8 +1894,7 @@ Public Class clsFrame
 
 
     ''' <summary>
-    ''' Starts at zero, so the result is never above zero. For each combination it uses the value
-    ''' RESUPL prints as Rz,max.
+    ''' For each combination it uses the value RESUPL prints as Rz,max.
     ''' </summary>
     Public Shared Function MinRzUpplag(ByRef lNoLoadComb As Integer, ByRef lKnut As Integer) As Single
         Dim IREF(3) As Integer
@@ -1909,15 +1908,12 @@ Public Class clsFrame
         If IUPP <> 0 Then
             For IHLED = 1 To lNoLoadComb
                 Call clsFrame.SectionForces.MOMEXT(False, IUPP, IHLED, PUPPL, 2, 3)
-                MinRzUpplag = Math.Min(MinRzUpplag, PUPPL(2, 1))
+                MinRzUpplag = If(IHLED = 1, PUPPL(2, 1), Math.Min(MinRzUpplag, PUPPL(2, 1)))
             Next IHLED
         End If
         Return MinRzUpplag
     End Function
 
-    ''' <summary>
-    ''' Starts at zero, so the result is never below zero.
-    ''' </summary>
     Public Shared Function MaxRzUpplag(ByRef lNoLoadComb As Integer, ByRef lKnut As Integer) As Single
         Dim IREF(3) As Integer
         Dim PUPPL(3, 2) As Single
@@ -1930,7 +1926,7 @@ Public Class clsFrame
         If IUPP <> 0 Then
             For IHLED = 1 To lNoLoadComb
                 Call clsFrame.SectionForces.MOMEXT(False, IUPP, IHLED, PUPPL, 2, 3)
-                MaxRzUpplag = Math.Max(MaxRzUpplag, PUPPL(2, 1))
+                MaxRzUpplag = If(IHLED = 1, PUPPL(2, 1), Math.Max(MaxRzUpplag, PUPPL(2, 1)))
             Next IHLED
         End If
         Return MaxRzUpplag

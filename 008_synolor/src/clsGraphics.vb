@@ -301,7 +301,7 @@ Public Class clsGraphics
             ritobjekt.xstartgeom = xstart + pale.xcrd.num * scalexy
             ritobjekt.zstartgeom = zstart + pale.ycrd.num * scalexy
             ritobjekt.Geometri(pale.Id, scalexy, gm, iAntalKoordinater)
-            SetDrawObjectColour(index, ritobjekt)
+            SetDrawObjectColour(index, ritobjekt, True)
             drawObjects.Add(ritobjekt)
 
             ' ****************************************************
@@ -711,11 +711,11 @@ Public Class clsGraphics
     End Function
 
     ''' <summary>
-    ''' MinKraftFarg(i) bands 2 to 10 map to e20 to e100. Any other value, including 0, 1, negatives
-    ''' or anything above 10, falls to e10.
+    ''' MinKraftFarg(i), or MaxKraftFarg(i) when bMax is set, bands 2 to 10 map to e20 to e100. Any
+    ''' other value, including 0, 1, negatives or anything above 10, falls to e10.
     ''' </summary>
-    Private Sub SetDrawObjectColour(i As Integer, ByRef drawObject As clsDrawObject)
-        Select Case cyraDex.Construction.MinKraftFarg(i)
+    Private Sub SetDrawObjectColour(i As Integer, ByRef drawObject As clsDrawObject, Optional bMax As Boolean = False)
+        Select Case If(bMax, cyraDex.Construction.MaxKraftFarg(i), cyraDex.Construction.MinKraftFarg(i))
             Case 10
                 drawObject.FillColour = enumFarg.e100
             Case 9

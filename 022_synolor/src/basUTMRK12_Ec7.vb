@@ -211,8 +211,7 @@ Module basUTMRK12_Ec7
                     .Doc.AddText(allstr4(2))
                 End If
 
-                ' NRES, not LDELA, is printed as the load number.
-                .Doc.AddWrite(New String() {"I2", "2X", "A", "T23", "F9.1", "F9.1", "F9.1", "F9.1", "F9.1"}, New Object() {NRES, LastIdDesc(LastId), PXD, PZD, PZC1, MYD1, MYD})
+                .Doc.AddWrite(New String() {"I2", "2X", "A", "T23", "F9.1", "F9.1", "F9.1", "F9.1", "F9.1"}, New Object() {LDELA, LastIdDesc(LastId), PXD, PZD, PZC1, MYD1, MYD})
 
             Loop
 

@@ -78,7 +78,7 @@ Public Class JobbTests
         Assert.Equal(0, fl.q2, 4)
     End Sub
 
-    ''' <summary>Travers > Upplagsreaktioner: one wheel load moved over a span, max Rz at the first position, 1.5·P·(L - x)/L.</summary>
+    ''' <summary>Travers > Upplagsreaktioner: one wheel load moved over a span, max Rz at the first position and min at the last, 1.5·P·(L - x)/L.</summary>
     <Fact>
     Public Sub TraversUpplagsreaktioner()
         Dim b As clsBeam = BalkTests.NyBalk(enumBeamLoadTypes.Travers, {5})
@@ -91,6 +91,7 @@ Public Class JobbTests
         Dim f() As String = r(1).Split(";"c)
         Assert.Equal("P=50x=0,5", f(1))
         Assert.Equal(67.5, CDbl(f(2)), 1)
+        Assert.Equal("1;P=50x=4,5;7,5", r(2))
         Assert.Equal(5, r.Length)
     End Sub
 

@@ -84,7 +84,7 @@ Public Class Ec241Tests
         s = Med(c, clsPlinttyp.enumTyp.e6palar)
         Assert.Contains("Cxy.................................................   753 kN", s)
         Assert.Contains("Ty ULS..............................................   312 kN", s)
-        Assert.Contains("Armeringsmängd y-riktning...........................  2152 mm2   11 st", s)
+        Assert.Contains("Armeringsmängd y-riktning...........................  2152 mm2   12 st", s)
     End Sub
 
     <Fact>

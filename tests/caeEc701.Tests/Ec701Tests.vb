@@ -136,6 +136,16 @@ Public Class Ec701Tests
         Assert.Null(cyraDex.Construction.MouseMove(1, 1, d))
     End Sub
 
+    ''' <summary>Max/Min view: the copy the max view shows (Id) takes MaxKraftFarg, the min view's (Id + 300) MinKraftFarg; pile 1 (-24 kN) is the least in max and the most in min.</summary>
+    <Fact>
+    Public Sub MaxMinViewColoursEachCopyByItsOwnForce()
+        Start()
+        Dim d As New List(Of clsDrawObject)
+        cyraDex.Construction.Graphics.Diagram = enumGraphics.eDiagram
+        cyraDex.Construction.Graphics.Create(800, 600, 0, 0, d, False)
+        Assert.Equal({"e10", "e100"}, d.Where(Function(o) o.bGeometri AndAlso o.Id Mod 300 = 0).Select(Function(o) o.FillColour.ToString()))
+    End Sub
+
     <Fact>
     Public Sub SkvCsvAndDxfAreWritten()
         Start()

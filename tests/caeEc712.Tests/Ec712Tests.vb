@@ -181,6 +181,7 @@ Public Class Ec712Tests
         Modifierad()
         Assert.Equal(3, c.Laster.Antal)
         Assert.Equal({3, 1, 1.0, 2.4, 147.99, 18.33, 0, 166.33, 25.0}, Tabell("Resultat allmänna")(2))
+        Assert.Equal({1.0, 2.0, 3.0}, Tabell("Laster uk grundplatta").Select(Function(r) r(0)))
         Dim satt = Tabell("Sättningsberäkning").Where(Function(r) r.Length = 8).ToList()
         Assert.Equal({4.0, 4.0, 4.0, 4.0, 4.0}, satt.Select(Function(r) r(2)))
         Assert.Equal({4.36, 2.29, 1.55, 1.17, 0.94}, satt.Select(Function(r) r(5)))
