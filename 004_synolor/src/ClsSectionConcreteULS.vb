@@ -523,7 +523,7 @@ Public Class clsSectionConcreteULS
 		' Any other code, including VrdcOK where the concrete alone carries the shear, zeroes the
 		' stirrup result.
 		If ShearDesign = enumAsvFmStatusCode.OK Then
-			ShearData.raawmin = CSng(0.08 * Concrete.fck ^ CSng(1 / 3) / Stirrup.fyk)
+			ShearData.raawmin = CSng(0.08 * Math.Sqrt(Concrete.fck) / Stirrup.fyk)
 
 			d1 = CSng(0.75 * Ast.d * (1 + caeMath.COTdeg(Alpha)))
 			' Stirrup.Area is area per unit length. For example, two legs of fi = 0.01 (7.85e-5

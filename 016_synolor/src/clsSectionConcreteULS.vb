@@ -205,7 +205,7 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
         Dim Mrd As Single = 0.0
         Dim deltax As Single = h / 10.0
         Dim tryagain As Boolean = True
-        Dim x As Single = Asc.d
+        Dim x As Single = 0
         Dim sigmasc As Single
         Dim sigmast As Single
         Dim Nrdsc As Single

@@ -582,14 +582,14 @@ Public Class clsSection
         tmp = 0
         Dim Z As Int16
         For Z = 0 To m_Antalkoordinater - 1
-            If m_x(Z) > xymax Then xymax = System.Math.Max(System.Math.Max(m_x(Z), m_y(Z)), xymax)
+            xymax = System.Math.Max(System.Math.Max(2 * System.Math.Abs(m_x(Z)), m_y(Z)), xymax)
             If m_y(Z) > tmp Then tmp = m_y(Z)
         Next
         ' Includes point 12, so the closing point is flipped with the rest.
         For Z = 0 To m_Antalkoordinater
             m_y(Z) = tmp - m_y(Z)
         Next
-        ' A section with no positive x extent leaves no outline.
+        ' A section with no extent leaves no outline.
         If xymax = 0 Then
             m_Antalkoordinater = 0
             Exit Sub

@@ -140,6 +140,7 @@ Public Class dlgTra
         x = btnSviktStyvhet.Left
         y = btnSviktStyvhet.Top
         cyraDex.frm.ShowDlgXY(Me, My.Forms.dlgSviktStyvhet, x, y)
+        edtStyvhetVinkelrat.Text = tra.SviktStyvhet.Styvhet.txt
     End Sub
 
     Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click

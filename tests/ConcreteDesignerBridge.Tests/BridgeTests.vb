@@ -73,10 +73,11 @@ Public Class BridgeTests
     <Fact>
     Public Sub StirrupsOnlyWhereVEdExceedsVRdc()
         ' VRd,c = 0.12 k (100 rho fck)^(1/3) b d = 258 kN; at the end support VEd 300 kN needs
-        ' Asw/s = VEd / (0.9 d fywd cot(theta)) = 0.300 / (0.4905 * 434.8 * 1.5) = 938 mm2/m.
+        ' Asw/s = VEd / (0.9 d fywd cot(theta)) = 0.300 / (0.4905 * 434.8 * 1.5) = 938 mm2/m, below
+        ' the minimum of EN 1992-1-1 (9.5N), 0.08 sqrt(40) / 500 * 1000 mm = 1012 mm2/m.
         Dim c = Start(Fil)
         Dim b = c.CurrentReinforcment.ShearBuffer
-        Assert.InRange(b.asv(0, 0) * 1000000.0!, 930, 946)
+        Assert.InRange(b.asv(0, 0) * 1000000.0!, 1010, 1014)
         Assert.Equal(0, b.asv(0, 2))
     End Sub
 

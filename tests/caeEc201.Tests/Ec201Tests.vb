@@ -91,6 +91,11 @@ Public Class Ec201Tests
         Assert.Equal(603, Mm2(c.AsTop), 0)
         Assert.True(Mm2(c.AsBottom) < enkel)
         c = Berakna(enumSecDimMethod.Symmetric, 100, 0)
+        ' The compression zone, x = 46 mm, lies above the top bars (d' = 55), which then take
+        ' tension (sigma's = -141 MPa): 0.8 x b fcd + As sigma's = As fyd and 0.8 x b fcd
+        ' (d - 0.4 x) + As sigma's (d - d') = 0.1 MNm give As = 679 mm2 in each layer (the
+        ' stepwise search lands above).
+        Assert.InRange(Mm2(c.AsBottom), 679, 700)
         Assert.Equal(c.AsTop.NoOfBars, c.AsBottom.NoOfBars)
         Assert.Equal(Mm2(c.AsTop), Mm2(c.AsBottom))
         Assert.Equal(Ritade(c, enumGraphics.eSection) + 2 * c.AsTop.NoOfBars, Ritade(c, enumGraphics.ePaintMain))

@@ -60,6 +60,12 @@ Public Class Ec204Tests
             Assert.NotEqual(Drawing.Color.Black.ToArgb(), gra)
             Assert.Equal(Drawing.Color.White.ToArgb(), bmp.GetPixel(300, 20).ToArgb())
         End Using
+        ' A slab strip 1000 x 250 is scaled by its full width, as the 400 by its height:
+        ' 0.8 * 0.8 * 400 px over 1000 mm, so it stays within the window.
+        c.Tvarsnitt.Lista.Index = 6 : c.Tvarsnitt.ombw() : c.Tvarsnitt.h.num = 0.25!
+        c.Modifierad()
+        c.Graphics.Create(600, 400, objs)
+        Assert.Equal(0.256!, c.Tvarsnitt.xyscale, 3)
     End Sub
 
     <Fact>

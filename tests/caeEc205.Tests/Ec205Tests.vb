@@ -69,6 +69,12 @@ Public Class Ec205Tests
         Assert.True(Gra(c, 190, 100))
         Assert.False(Gra(c, 190, 320))
         Assert.True(Gra(c, 305, 320))
+        ' Wider than high, a 1200 x 150 flange on a 300 x 500 web is scaled by its width:
+        ' the flange spans 172 to 428 px across and 147 to 179 px down.
+        c.Tvarsnitt.h.num = 0.5! : c.Tvarsnitt.bw.num = 0.3! : c.Tvarsnitt.bfok.num = 1.2!
+        c.Modifierad()
+        Assert.True(Gra(c, 180, 160))
+        Assert.False(Gra(c, 100, 150))
     End Sub
 
     <Fact>

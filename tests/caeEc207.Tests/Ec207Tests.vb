@@ -93,6 +93,12 @@ Public Class Ec207Tests
         Dim s = ReportText(Skjuv(140))
         Assert.EndsWith("677 mm²/m", Rad(s, "Bygelarea"))
         Assert.EndsWith("278 mm", Rad(s, "Minsta avstånd"))
+        ' With theta 22 the shear needs 391 mm2/m, less than the minimum of EN 1992-1-1 (9.5N):
+        ' 0.08 * sqrt(40) / 500 * 400 mm = 405 mm2/m.
+        Dim c = Skjuv(140)
+        c.Indata.Teta.num = 22
+        c.Modifierad()
+        Assert.EndsWith("405 mm²/m", Rad(ReportText(c), "Bygelarea"))
     End Sub
 
     <Fact>

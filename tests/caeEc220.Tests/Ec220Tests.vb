@@ -47,6 +47,11 @@ Public Class Ec220Tests
         c.Graphics.Diagram = enumGraphics.ePaintMain
         c.Graphics.Create(600, 400, objs)
         Assert.Equal(nSection + 4, objs.Count)
+        ' NEd -100 kN, MEd 80 kNm (85.4 with the second order): the compression zone, 44 mm, lies
+        ' above the top bars, which take tension. By hand 451 mm2 in each layer: 3 fi16.
+        c.Snittkrafter.SMdBrott.num = 80 : c.Snittkrafter.SNdBrott.num = -100
+        c.Modifierad()
+        Assert.Equal(603, Mm2(c.AsTop), 0)
     End Sub
 
     <Fact>

@@ -142,6 +142,34 @@ Public Class BalkTests
         IO.File.Delete(path)
     End Sub
 
+    ''' <summary>Trä dialog, Svikt "&gt;&gt;": the chosen board's stiffness shows in the box and stays.</summary>
+    <Fact>
+    Public Sub SviktStyvhetVisasEfterVal()
+        Dim b As clsBeam = NyBalk(enumBeamLoadTypes.FloorBeam)
+        Dim dlg As New dlgTra With {.tra = b.Section}
+        Dim visad As String = ""
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f = Windows.Forms.Application.OpenForms.OfType(Of dlgSviktStyvhet)().FirstOrDefault()
+                               If f Is Nothing Then Exit Sub
+                               t.Stop()
+                               f.listSviktStyvhet.SelectedIndex = 3
+                               f.OKButton.PerformClick()
+                           End Sub
+        AddHandler dlg.Shown, Sub()
+                                  t.Start()
+                                  dlg.btnSviktStyvhet.PerformClick()
+                                  visad = dlg.edtStyvhetVinkelrat.Text
+                                  dlg.ValidateChildren()
+                                  dlg.OKButton.PerformClick()
+                              End Sub
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        t.Dispose()
+        ' Glespanel 28x95 c/c 0,4 m.
+        Assert.Equal("3,50", visad)
+        Assert.Equal(3.5!, b.Section.SviktStyvhet.Styvhet.num)
+    End Sub
+
     ''' <summary>Rapport, Rapport statik and Rapport trä print their parts.</summary>
     <Fact>
     Public Sub Rapporterna()
