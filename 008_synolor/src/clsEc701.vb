@@ -333,6 +333,8 @@ Public Class clsEc701
         Dim Last_maxId_base_1 As Integer
         Dim Pale_maxId_base_1 As Integer
 
+        ' The combined forces' max and min (clsEc702, Calculated) are not replaced by the unit load cases'.
+        If mCalculated Then Exit Sub
         ' The arrays get Count + 1 slots, and CalcMaxMinKraft fills them from index 0.
         ReDim fMaxKraft(clsPalFile.List.Count)
         ReDim fMinKraft(clsPalFile.List.Count)

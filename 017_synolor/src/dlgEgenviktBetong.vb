@@ -30,6 +30,8 @@ Public Class dlgEgenviktBetong
 
     Private Sub OKButton_Click(sender As Object, e As EventArgs) Handles OKButton.Click
         cyraDex.Construction.Load.Floor.Egentyngd.num = Tjocklek.num * Tunghet.num
+        ' Read-and-reset, so the floor does not count as changed and the area loads are not generated anew.
+        cyraDex.Construction.Load.Floor.Egentyngd.Modifierad()
         Me.Hide()
     End Sub
 

@@ -317,6 +317,7 @@ Public Class frmMain
                             pPelarDim = New clsPelarDim
                             pPelarDim.Radx.num = intX
                             pPelarDim.Rady.num = intY
+                            pPelarDim.SetPelarPlassering(intX, intY, cyraDex.Construction.Xstrimlalista.Items.Count, cyraDex.Construction.Ystrimlalista.Items.Count)
                             dlgPelare.pPelarDim = pPelarDim
                             dlgPelare.bVisachkCalc = True
                             cyraDex.frm.ShowDlgMouse(Me, pictGrafik, dlgPelare, e.X, e.Y)

@@ -16,6 +16,7 @@ Public Class Ec231Tests
     Private Shared Sub Pelare(m As clsEc231, x As Integer, y As Integer)
         Dim p As New clsPelarDim
         p.Radx.num = x : p.Rady.num = y : p.bCalc = True
+        p.SetPelarPlassering(x, y, m.Xstrimlalista.Items.Count, m.Ystrimlalista.Items.Count)
         m.PelarDimLista.Add(p)
         m.CheckModifierad(True)
     End Sub
@@ -74,6 +75,11 @@ Public Class Ec231Tests
         m.ResultatGenomstansning.DataAccess(1, Vd, d, Cx, Cy, qdx, qdy, Asx, Asy, a, b, "LOAD")
         Assert.Equal((x(0) * (y(8) + y(10)) + y(0) * (x(8) + x(10))) / 2, Vd, 0)
         Assert.True(Asx > 0 And Asy > 0)
+        ' At the corner crossing (1;4) a corner column, punched over the width Bx + By/2.
+        Pelare(m, 1, 4)
+        Assert.Equal("H", m.PelarDimLista.Fetch(1, 4).Plass.Value)
+        m.ResultatGenomstansning.DataAccess(2, Vd, d, Cx, Cy, qdx, qdy, Asx, Asy, a, b, "LOAD")
+        Assert.Equal(0.25 + 0.25 / 2, Cx, 3)
     End Sub
 
     <Fact>
@@ -128,9 +134,22 @@ Public Class Ec231Tests
         Dim MS As Single = Statik(m, enumStrimleRiktning.Xriktning)(1)
         Dim last As New clsYtLast
         last.Radx1.num = 1 : last.Radx2.num = 3 : last.Rady1.num = 1 : last.Rady2.num = 4
-        last.Gk.num = 10 : last.Qkb.num = 0 : last.Qkf.num = 0
+        last.Qkb.num = 0 : last.Qkf.num = 0
+        ' Gk from the self-weight list as dlgYtlast.btnListaEgenvikter takes it: 400 mm · 25 kN/m³ = 10.
+        Dim dlg As New dlgEgenviktBetong
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               dlg.edtTjocklek.Text = "400"
+                               dlg.ValidateChildren()
+                               dlg.OKButton.PerformClick()
+                           End Sub
+        AddHandler dlg.Shown, Sub() t.Start()
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        last.Gk.num = m.Load.Floor.Egentyngd.num
         m.Load.YtlastList.Items.Add(last)
         m.CheckModifierad(True)
+        Assert.Equal(10.0!, m.Load.YtlastList.Items.Last.Gk.num)
         Assert.True(Statik(m, enumStrimleRiktning.Xriktning)(1) < MS - 1)
     End Sub
 

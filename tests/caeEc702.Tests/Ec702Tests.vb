@@ -95,6 +95,9 @@ Public Class Ec702Tests
         Assert.Equal(11, clsLasterFile.List.Count)
         Assert.Equal({-24, 10, 23}, {N(1, 1), N(2, 1), N(3, 1)})
         Assert.Equal(1000.0!, clsLasterFile.List(3).NEdx.num)
+        ' frmMain.Modifierad after the step: the Max/Min list and graphic keep the combined forces (pile 9 as in the table).
+        cyraDex.Construction.Modifierad(True)
+        Assert.Equal({610, 333}, {CInt(cyraDex.Construction(8)), CInt(cyraDex.Construction.MinKraft(8))})
     End Sub
 
     <Fact>
