@@ -446,7 +446,7 @@ Public Class clsBrigadeReader
         If element.GetType Is GetType(InputResultNodeLine) Then
             With CType(element, InputResultNodeLine)
                 Dim sectionNo As Integer = 0
-                Dim lineNo As Integer = 0
+                Dim lineNo As Integer = clsLines.desc.Count
                 'New element added to collection of lines
                 clsLines.desc.Add(.Id)
                 For Each node As Node In .Node

@@ -126,6 +126,7 @@ Public Class clsConcreteDesigner
         NoOfSections.num = Geometry.path.Count(0)
         ' Syncs the old count to the loaded data so initialize does not rebuild over it.
         OldAntalsnitt = NoOfSections.num
+        omKrafterSkjuv.Value = ULSShear.Force.Valid()
         CheckModifierad(True)
     End Sub
     Public Overrides Function CheckModifierad(Optional ByVal bForceCalc As Boolean = False) As Boolean
@@ -155,10 +156,10 @@ Public Class clsConcreteDesigner
             ' group is written. A crack control change alone triggers calc but not the envelope
             ' recomputation.
             m_bReCalcULSandSLSReinforcement = (Tvarsnitt.Modifierad_SetIndataParam Or Geometry.Modifierad_SetIndataParam Or BetongMaterial.Modifierad_SetIndataParam Or Parametrar.Modifierad_SetIndataParam Or _
-                AntalJarnPerLager.Modifierad_SetIndataParam Or ULSBending.Force.Modifierad_SetIndataParam Or ULSShear.Force.Modifierad_SetIndataParam Or SLSCrackWidth.Modifierad_SetIndataParam)
+                AntalJarnPerLager.Modifierad_SetIndataParam Or ULSBending.Force.Modifierad_SetIndataParam Or ULSShear.Force.Modifierad_SetIndataParam Or SLSCrackWidth.Modifierad_SetIndataParam Or ForceReductionCheck())
 
 
-            CheckModifierad = (ForceReductionCheck() Or SLSCrackControl.Modifierad_SetIndataParam Or _
+            CheckModifierad = (SLSCrackControl.Modifierad_SetIndataParam Or _
                 Fatigue.Modifierad_SetIndataParam Or m_bReCalcULSandSLSReinforcement)
             If CurrentReinforcment.Modifierad() Then CheckModifierad = True
 
@@ -191,6 +192,7 @@ Public Class clsConcreteDesigner
             Length.num = Geometry.path.maxscrd(0)
             NoOfSections.num = Geometry.path.Count(0)
             OldAntalsnitt = NoOfSections.num
+            omKrafterSkjuv.Value = ULSShear.Force.Valid()
             Return
         End If
         Clear()

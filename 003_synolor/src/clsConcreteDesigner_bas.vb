@@ -100,7 +100,9 @@ Public MustInherit Class clsConcreteDesigner_bas
         End If
     End Sub
     Public Sub SetLanguage()
+        Dim Typ As enumTvarSnittsTyper = Tvarsnitt.Typ
         Tvarsnitt.SetLanguage()
+        Tvarsnitt.Typ = Typ
         clsDesignsituation.SetLanguage()
     End Sub
     Public Sub Initiera()
@@ -109,7 +111,7 @@ Public MustInherit Class clsConcreteDesigner_bas
         UkMiljo.Kant = enumKant.euk
     End Sub
     Public Sub SetCommonCalcParameters()
-
+        clsSecType.Type = Tvarsnitt.Typ
         With BetongMaterial
             AsTop.Init(enumSectionSide.eTop, Tvarsnitt.h.num, .ArmeringOk.diam.num, .CmOk.num, .ArmeringByg.diam.num, .Dmax.num)
             AsTop.Desc = .ArmeringOk.Lista.text

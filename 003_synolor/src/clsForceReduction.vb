@@ -130,9 +130,11 @@ Public Class clsForceReduction
                     oReduction.RedSection = oReduction.ToSection
                     IndexMEdRed.Add(oReduction.ToSection, oReduction)
                 Case enumForceRowReduction.SupportEdge
-                    oReduction.RedSection = oReduction.FromSection
+                    ' The support section gets a copy of its own: the moment at the edge between
+                    ' it and the section before. From 5 at x 10 and width 0.6 give x 9.7.
+                    oReduction.RedSection = oReduction.FromSection - 1
                     oReduction.Left = True
-                    IndexMEdRed.Add(oReduction.FromSection, oReduction)
+                    IndexMEdRed.Add(oReduction.FromSection, oReduction.Kopia())
                     oReduction.RedSection = oReduction.ToSection
                     oReduction.Left = False
                     IndexMEdRed.Add(oReduction.ToSection, oReduction)

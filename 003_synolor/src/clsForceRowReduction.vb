@@ -39,6 +39,9 @@ Public Class clsForceRowReduction
         Tvarkraft.Value = cyraDex.InputParam.GetIndataParamText(enumInPar.eSnittkraft_Reduktion_Stod_rad_Vd, irad, 0)
         UpplagsBredd.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_Reduktion_Stod_rad_UpplBredd, irad, 0)
     End Sub
+    Public Function Kopia() As clsForceRowReduction
+        Return CType(MemberwiseClone(), clsForceRowReduction)
+    End Function
     Public ReadOnly Property Text() As String
         Get
             ' iUpplag is printed as a whole number.

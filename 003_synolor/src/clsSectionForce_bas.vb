@@ -644,8 +644,9 @@ Public Class clsSectionForce_bas
     End Sub
     Public Sub GetDimMdxkrd(ByRef iLine As Integer, ByRef iSection As Integer, ByRef MEdmin As Single, ByRef MEdmax As Single, ByRef fxkrd As Single)
         Dim fTemp As Single
-        Load(iLine, iSection, fTemp, MEdmin, fTemp, fTemp, MEdmax, fTemp)
-        fxkrd = cyraDex.Construction.Geometry.path.GetScrd(iLine, iSection)
+        ' A negative section index is read as section 0.
+        Load(iLine, Math.Max(iSection, 0), fTemp, MEdmin, fTemp, fTemp, MEdmax, fTemp)
+        fxkrd = cyraDex.Construction.Geometry.path.GetScrd(iLine, Math.Max(iSection, 0))
     End Sub
 
     Public Property RubReport As String

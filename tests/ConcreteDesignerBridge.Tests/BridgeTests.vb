@@ -58,22 +58,38 @@ Public Class BridgeTests
         Dim objs = Rita(c)
         Assert.Contains(objs, Function(o) o.bArmJarn)
         Assert.Equal(3, objs.Where(Function(o) o.bUpplag).Count)
+        ' A file with a second line (the same nodes under another id): both lines are read and listed.
+        Dim x As String = Kopia()
+        Dim t As String = IO.File.ReadAllText(x)
+        Dim linje As String = t.Substring(t.IndexOf("<ResultNodeLine>"), t.IndexOf("</Input>") - t.IndexOf("<ResultNodeLine>"))
+        IO.File.WriteAllText(x, t.Replace("</Input>", linje.Replace("Linje 1", "Linje 2") & "</Input>"))
+        c = Start(x)
+        Assert.Equal(2, clsLines.Count)
+        Assert.Equal({"Linje 1", "Linje 2"}, clsLines.desc.Take(2))
+        Assert.Equal(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 1, 5))
     End Sub
 
     <Fact>
     Public Sub TopSteelOverTheSupportFollowsTheStressBlock()
-        ' C40 (fcd 26.7), fyd 435, d 545: Fs (d - Fs / (2 b fcd)) = 0.625 MNm gives Fs 1.197 MN,
-        ' As = 2750 mm2. Mid-span the top needs none.
+        ' C40 (fcd 26.7), fyd 435, slab strip (type 7): cover 35 without the stirrup, d = 600 - 35 - 8
+        ' = 557: Fs (d - Fs / (2 b fcd)) = 0.625 MNm gives Fs 1.168 MN, As = 2690 mm2. Mid-span the
+        ' top needs none.
         Dim c = Start(Fil)
-        Assert.InRange(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), 2650, 2850)
+        Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
+        Assert.InRange(As5, 2650, 2750)
         Assert.Equal(0, c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 2))
         Assert.True(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.max, 0, 2) > 1000)
+        ' Sub main sets the language after reading the file; every Räkna om gives the same figures.
+        c.SetLanguage()
+        c.CheckModifierad(True)
+        c.CheckModifierad(True)
+        Assert.Equal(As5, c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5))
     End Sub
 
     <Fact>
     Public Sub StirrupsOnlyWhereVEdExceedsVRdc()
-        ' VRd,c = 0.12 k (100 rho fck)^(1/3) b d = 258 kN; at the end support VEd 300 kN needs
-        ' Asw/s = VEd / (0.9 d fywd cot(theta)) = 0.300 / (0.4905 * 434.8 * 1.5) = 938 mm2/m, below
+        ' VRd,c = 0.12 k (100 rho fck)^(1/3) b d = 261 kN; at the end support VEd 300 kN needs
+        ' Asw/s = VEd / (0.9 d fywd cot(theta)) = 0.300 / (0.5013 * 434.8 * 1.5) = 918 mm2/m, below
         ' the minimum of EN 1992-1-1 (9.5N), 0.08 sqrt(40) / 500 * 1000 mm = 1012 mm2/m.
         Dim c = Start(Fil)
         Dim b = c.CurrentReinforcment.ShearBuffer
@@ -220,6 +236,8 @@ Public Class BridgeTests
     <Fact>
     Public Sub ShearGridChangesTheStirrups()
         Dim c = Start(Fil)
+        ' The file holds shear forces: the main form's ULS shear menu is enabled at once.
+        Assert.True(c.omKrafterSkjuv.Value)
         Dim dlg As New dlgKrafterSkjuv
         dlg.force = c.ULSShear.Force
         AddHandler dlg.Shown, Sub()
@@ -234,21 +252,32 @@ Public Class BridgeTests
     End Sub
 
     <Fact>
-    Public Sub ReductionToTheSupportEdgeLowersVEd()
+    Public Sub ReductionToTheSupportEdgeLowersVEdAndMEd()
         Dim c = Start(Fil)
         ' The main form's refresh after opening the file.
         c.CheckModifierad()
         Dim fore As Single = c.CurrentReinforcment.ShearBuffer.asv(0, 0)
+        Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
         Dim dlg As New dlgSnittkraftReduktion
         AddHandler dlg.Shown, Sub()
                                   dlg.btnShear_SupportEdge.Checked = True
                                   dlg.edtUpplagsBredd.Text = "500"
+                                  ' Support 2 (x 10): moment to the support edge, width 600.
+                                  dlg.listSupport.SelectedIndex = 1
+                                  dlg.btnMoment_SupportEdge.Checked = True
+                                  dlg.edtUpplagsBredd.Text = "600"
                                   dlg.OKButton.PerformClick()
                               End Sub
         cyraDex.frm.ShowDlgModal(Nothing, dlg)
         c.CheckModifierad()
         Assert.Equal(enumForceRowReduction.SupportEdge, c.ForceReduction.list(0).eTvarkraft)
         Assert.True(c.CurrentReinforcment.ShearBuffer.asv(0, 0) < fore)
+        ' MEd at x 9.7 between -100 (x 8) and -625 kNm: -625 + 525 * 0.3 / 2 = -546 kNm; the top
+        ' steel over the support follows without Räkna om.
+        Dim n, m, v, m2 As Single
+        c.ULSBending.Force.GetDimMd(0, 5, n, m, v, n, m2, v)
+        Assert.Equal(-0.54625!, m, 4)
+        Assert.InRange(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), 2300, As5 - 300)
     End Sub
 
     <Fact>
