@@ -29,6 +29,12 @@ Public Class AppTests
     Public Sub LicenceCheckRefusesWithoutLicence()
         cyraDex = New clscaeApp
         Assert.Equal(enumLicensStatus.eLicenseNotForThisApplication, CType(cyraDex.Licens.CheckThisApplicationsLicense(), enumLicensStatus))
+        ' The licence dialog's caption tells that status, not a valid licence (hidden, never closed: closing ends the program).
+        Dim d As New dlgLicens()
+        d.Show()
+        Windows.Forms.Application.DoEvents()
+        d.Hide()
+        Assert.Equal("Licens: Licens för detta program saknas", d.Text)
     End Sub
 
     <Fact>
