@@ -17,25 +17,6 @@ Public Class GuideTests
         timer.Dispose()
     End Sub
 
-    ''' <summary>
-    ''' The methods that a handler of frmMain calls after its dialog, read from its compiled body (call
-    ''' or callvirt and a method token): frmMain is not shown here, as its Load checks the licence.
-    ''' </summary>
-    Private Shared Function AnropEfterDialog(ByVal sHandler As String) As String()
-        Dim m = GetType(frmMain).GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim il = m.GetMethodBody().GetILAsByteArray()
-        Dim lista As New List(Of String)
-        For i As Integer = 0 To il.Length - 5
-            If il(i) = &H28 Or il(i) = &H6F Then
-                Try
-                    lista.Add(m.Module.ResolveMethod(BitConverter.ToInt32(il, i + 1)).Name)
-                Catch ex As ArgumentException
-                End Try
-            End If
-        Next
-        Return lista.SkipWhile(Function(s) s <> "ShowDlgModal").Skip(1).ToArray()
-    End Function
-
     <Fact>
     Public Sub GuidensTreStegBeharOchLamnarIndata()
         Dim c As clsEc102 = CalcTests.NyModell("Egentyngd_b", 1, 2, 100)
@@ -84,14 +65,14 @@ Public Class GuideTests
                                               d1.GridEdit.Rows(0).Cells(i).Value = {"Egentyngd_a", "Perm", "17,2", "0", "0", "0", "0", "100", "0"}(i)
                                           Next
                                       End Sub)
-        Assert.Equal({"Modifierad", "EnableMenus"}, AnropEfterDialog("mnuIndata_Lasteffekt_Click"))
+        Assert.Equal({"Modifierad", "EnableMenus"}, Anrop(GetType(frmMain), "mnuIndata_Lasteffekt_Click").SkipWhile(Function(n) n <> "ShowDlgModal").Skip(1))
         c.Modifierad()
         Assert.Equal(135, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
 
         ' ULS Ba max of Egentyngd a 1,35 -> 1,50.
         Dim d2 As New dlgLastKombinationer
         VisaOchNasta(d2, d2.OKButton, Sub() d2.GridEdit.Rows(0).Cells(2).Value = "1,5")
-        Assert.Equal({"Modifierad", "EnableMenus"}, AnropEfterDialog("mnuIndata_Lastkombinationer_Click"))
+        Assert.Equal({"Modifierad", "EnableMenus"}, Anrop(GetType(frmMain), "mnuIndata_Lastkombinationer_Click").SkipWhile(Function(n) n <> "ShowDlgModal").Skip(1))
         c.Modifierad()
         Assert.Equal(150, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
     End Sub

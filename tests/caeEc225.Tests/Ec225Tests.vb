@@ -25,23 +25,6 @@ Public Class Ec225Tests
         cyraDex.Construction.CheckModifierad(False)
     End Sub
 
-    ' The methods that a handler of frmMain calls, read from its compiled body (call or callvirt and
-    ' a method token): frmMain itself is not made here, as its constructor checks the licence.
-    Private Shared Function Anrop(sHandler As String) As List(Of String)
-        Dim m = GetType(frmMain).GetMethod(sHandler, BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim il = m.GetMethodBody().GetILAsByteArray()
-        Dim lista As New List(Of String)
-        For i As Integer = 0 To il.Length - 5
-            If il(i) = &H28 Or il(i) = &H6F Then
-                Try
-                    lista.Add(m.Module.ResolveMethod(BitConverter.ToInt32(il, i + 1)).Name)
-                Catch ex As ArgumentException
-                End Try
-            End If
-        Next
-        Return lista
-    End Function
-
     ' Shows dlg as frmMain does (ShowDlgModal) and, once its own Shown has filled it, runs act.
     Private Shared Sub Visa(dlg As Form, act As Action)
         Dim t As New Timer With {.Interval = 100}
@@ -164,7 +147,7 @@ Public Class Ec225Tests
                       dlg.cmbBtgKlass.SelectedItem = "C30"
                       dlg.OKButton.PerformClick()
                   End Sub)
-        Assert.Contains("Modifierad", Anrop("mnuIndata_BetongArmering_Click"))
+        Assert.Contains("Modifierad", Anrop(GetType(frmMain), "mnuIndata_BetongArmering_Click"))
         Modifierad()
         ' C40 to C30: the stresses are those of the new class.
         Assert.NotEqual(fore, Resultat(c))
@@ -189,7 +172,7 @@ Public Class Ec225Tests
                       dlg.GridEdit.Rows(0).Cells(4).Value = "250"
                       dlg.OKButton.PerformClick()
                   End Sub)
-        Assert.Contains("Modifierad", Anrop("mnuIndata_Snittkrafter_Click"))
+        Assert.Contains("Modifierad", Anrop(GetType(frmMain), "mnuIndata_Snittkrafter_Click"))
         Modifierad()
         ' Bruks My 100 -> 250 kNm (Mz 100): σs 366 -> 725 MPa.
         Assert.True(Resultat(c)(2) > 1.9 * fore(2))
@@ -243,7 +226,7 @@ Public Class Ec225Tests
                       Skriv(dlg, dlg.edtDiamUklag2, "25")
                       dlg.OKButton.PerformClick()
                   End Sub)
-        Assert.Contains("Modifierad", Anrop("mnuIndata_AvvikandeArmeringsdiameter_Click"))
+        Assert.Contains("Modifierad", Anrop(GetType(frmMain), "mnuIndata_AvvikandeArmeringsdiameter_Click"))
         Modifierad()
         ' 4 ø16 and 1 ø25 in place of 5 ø16: more steel, lower σs.
         Assert.True(Resultat(c)(2) < fore(2))

@@ -79,9 +79,7 @@ Public Class Ec231Tests
         Pelare(m, 1, 4)
         Assert.Equal("H", m.PelarDimLista.Fetch(1, 4).Plass.Value)
         ' frmMain's right click (behind the licence check, so read from its compiled body) places it so too.
-        Dim il = GetType(frmMain).GetMethod("pictGrafik_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetMethodBody().GetILAsByteArray()
-        Dim tok = BitConverter.GetBytes(GetType(clsPelarDim).GetMethod("SetPelarPlassering").MetadataToken)
-        Assert.Contains(Enumerable.Range(1, il.Length - 4), Function(i) il.Skip(i).Take(4).SequenceEqual(tok))
+        Assert.Contains("SetPelarPlassering", Anrop(GetType(frmMain), "pictGrafik_MouseDown"))
         m.ResultatGenomstansning.DataAccess(2, Vd, d, Cx, Cy, qdx, qdy, Asx, Asy, a, b, "LOAD")
         Assert.Equal(0.25 + 0.25 / 2, Cx, 3)
     End Sub

@@ -46,25 +46,6 @@ Public Class StalTests
         RemoveHandler dlg.Shown, visad
     End Sub
 
-    ''' <summary>
-    ''' The methods that a handler of frmMain calls, read from its compiled body (call or callvirt and
-    ''' a method token): frmMain itself is not made here, as its constructor checks the licence.
-    ''' </summary>
-    Private Shared Function Anrop(ByVal sHandler As String) As List(Of String)
-        Dim m = GetType(frmMain).GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim il = m.GetMethodBody().GetILAsByteArray()
-        Dim lista As New List(Of String)
-        For i As Integer = 0 To il.Length - 5
-            If il(i) = &H28 Or il(i) = &H6F Then
-                Try
-                    lista.Add(m.Module.ResolveMethod(BitConverter.ToInt32(il, i + 1)).Name)
-                Catch ex As ArgumentException
-                End Try
-            End If
-        Next
-        Return lista
-    End Function
-
     <Fact>
     Public Sub StartLaddarProfilerOchRitarHEA200()
         Dim c As clsEc301 = Start()
@@ -162,7 +143,7 @@ Public Class StalTests
         Assert.Equal(2, c.SectionForce.Antal)
         Assert.Equal(-50, c.SectionForce.items(1).NEd.num)
         Assert.Equal(12, c.SectionForce.items(1).VEd.num)
-        Assert.Contains("Modifierad", Anrop("mnuIndata_Snittkrafter_Click"))
+        Assert.Contains("Modifierad", Anrop(GetType(frmMain), "mnuIndata_Snittkrafter_Click"))
         c.CheckModifierad()
         ' MyEd 44 -> 60 kNm beside NEd -287 kN: 6.62 gives 1.07 in place of the start case's 0.92.
         Assert.True(GMax("") > 0.95)
