@@ -165,8 +165,8 @@ Public Class clsEc701
 
     Public WriteOnly Property IndataModifierad() As enumPalGruppData
         Set(value As enumPalGruppData)
-            ' Changes to piles or loads make the stored max and min stale. Changes to piles or
-            ' pile types also need a redraw.
+            ' Changes to piles or loads make the stored max and min, and clsEc702's combined
+            ' forces (Calculated), stale. Changes to piles or pile types also need a redraw.
             Select Case value
                 Case enumPalGruppData.eSystemdata
                     SetIndataParam()
@@ -177,9 +177,11 @@ Public Class clsEc701
                     Palfile.SetIndataParam()
                     m_bRitaOm = True
                     mMaxMinCalculated = False
+                    mCalculated = False
                 Case enumPalGruppData.eLaster
                     Lasterfile.SetIndataParam()
                     mMaxMinCalculated = False
+                    mCalculated = False
                 Case enumPalGruppData.eLastkombination
                     LastKombination.SetIndataParam()
             End Select

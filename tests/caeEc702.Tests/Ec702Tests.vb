@@ -100,6 +100,39 @@ Public Class Ec702Tests
         Assert.Equal({610, 333}, {CInt(cyraDex.Construction(8)), CInt(cyraDex.Construction.MinKraft(8))})
     End Sub
 
+    ''' <summary>After Beräkna, Indata > Pålar adds two piles: as after Öppna, the combined results are stale (Resultat greyed) and the unit load cases' max and min come back until the next Beräkna.</summary>
+    <Fact>
+    Public Sub TvaNyaPalarEfterBeraknaGerEnhetslastfallensMaxMinTillNastaBerakna()
+        Start()
+        cyraDex.Construction.BeraknaPalKrafter()
+        Dim dlg As New dlgPalar
+        Visa(dlg, dlg.OKButton, Sub()
+                                    For Each Rad In {10, 11} ' piles 11 and 12 at x 0, y -1 and 1
+                                        dlg.GridEdit.CurrentRow = Rad
+                                        dlg.GridEdit.CurrentCol = 0 : dlg.GridEdit.Txt = clsPalDataFile.GetDesc(0)
+                                        dlg.GridEdit.CurrentCol = 3 : dlg.GridEdit.Num = 2 * Rad - 21.0!
+                                    Next
+                                End Sub)
+        cyraDex.Construction.Modifierad(True) ' frmMain.Modifierad; EnableMenus follows Calculated
+        Assert.False(cyraDex.Construction.Calculated)
+        Using Lista As New dlgMaxMinPalkrafter
+            Lista.SkrivTab()
+            Dim Cell = Function(k As Integer, r As Integer) CStr(Lista.gridResultat.Item(k, r).Value)
+            Assert.Equal({"1250", "-1250", "278", "-218"}, {Cell(0, 0), Cell(1, 1), Cell(0, 13), Cell(1, 13)})
+        End Using
+        ' Max/Min grafik: Calc, then the diagram draws all twelve piles in both views.
+        cyraDex.Construction.Calc(True)
+        Dim d As New List(Of clsDrawObject)
+        cyraDex.Construction.Graphics.Diagram = enumGraphics.eDiagram
+        cyraDex.Construction.Graphics.Create(800, 600, 0, 0, d, False)
+        Assert.Equal(24, d.Where(Function(o) o.bGeometri).Count)
+        ' A new Beräkna, then frmMain.Modifierad: pile 9's combined max and min (as in its table row).
+        cyraDex.Construction.BeraknaPalKrafter()
+        cyraDex.Construction.Modifierad(True)
+        Assert.True(cyraDex.Construction.Calculated)
+        Assert.Equal({506, 277}, {CInt(cyraDex.Construction(8)), CInt(cyraDex.Construction.MinKraft(8))})
+    End Sub
+
     <Fact>
     Public Sub KombineradePalkrafterOchDetaljenMedAndraOrdningen()
         Start()
