@@ -266,6 +266,7 @@ Public Class frmMain
 
     Private Sub mnuDimensionera_Armeringsmangd_Click(sender As Object, e As EventArgs) Handles mnuDimensionera_Armeringsmangd.Click
         cyraDex.frm.ShowDlgModal(Me, dlgDimensionera)
+        Call Modifierad()
     End Sub
 
     Private Sub mnuVisa_Tvarsnitt_Click(sender As Object, e As EventArgs) Handles mnuVisa_Tvarsnitt.Click

@@ -189,7 +189,7 @@ Public Class clsEc241
                 ' so Ty is tiny rather than exactly zero.
                 Alpha_y = PI / 2
 
-                Gp = Plattaby.num * Plattaby.num * Plattah.num * 25
+                Gp = Plattabx.num * Plattaby.num * Plattah.num * 25
             Case clsPlinttyp.enumTyp.e3palar
                 ccd = 2 * Sqrt((cc_x / 2) ^ 2 + (cc_ly / 3) ^ 2)
                 Alpha_x = Acos(cc_x / ccd)
@@ -197,24 +197,24 @@ Public Class clsEc241
                 ' For three piles, Alpha_y is measured from the x strut direction, so Alpha_x is
                 ' subtracted.
                 Alpha_y -= Alpha_x
-                Gp = Plattaby.num * Plattaby.num / 2 * Plattah.num * 25
+                Gp = Plattabx.num * Plattaby.num / 2 * Plattah.num * 25
             Case clsPlinttyp.enumTyp.e4palar
                 ccd = Sqrt((cc_x) ^ 2 + (cc_ly) ^ 2)
                 Alpha_x = Acos(cc_x / ccd)
                 Alpha_y = Acos(cc_ly / ccd)
-                Gp = Plattaby.num * Plattaby.num * Plattah.num * 25
+                Gp = Plattabx.num * Plattaby.num * Plattah.num * 25
             Case clsPlinttyp.enumTyp.e6palar
                 ccd = Sqrt((cc_x) ^ 2 + (cc_ly) ^ 2)
                 Alpha_x = Acos(cc_x / ccd)
                 Alpha_y = Acos(cc_ly / ccd)
-                Gp = Plattaby.num * Plattaby.num * Plattah.num * 25
+                Gp = Plattabx.num * Plattaby.num * Plattah.num * 25
         End Select
 
         '1.3.1
         Ppale_ULS = (Qbrott.num + Gp * 1.2) / Plinttyp.Npalar
         ' Both limit states spread the column load and the cap weight equally over the piles. ULS,
-        ' on the line above, factors Gp by 1.2. Defaults with 4 piles give Gp = 1.2*1.2*0.85*25 =
-        ' 30.6, so ULS = (3200 + 36.7)/4 = 809 and SLS = (1900 + 30.6)/4 = 483.
+        ' on the line above, factors Gp by 1.2. Defaults with 4 piles give Gp = 1.5*1.2*0.85*25 =
+        ' 38.3, so ULS = (3200 + 45.9)/4 = 811 and SLS = (1900 + 38.3)/4 = 485.
         Ppale_SLS = (Qbruks.num + Gp) / Plinttyp.Npalar
 
         '1.3.7

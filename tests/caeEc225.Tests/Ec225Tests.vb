@@ -233,7 +233,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job16_RecalculationUsesTheEditedArea()
+    Public Sub Job16_RecalculationAndOkUseTheEditedArea()
         Dim c = Balk(804, 0, 100, 0, 80)
         Dim dlg As New dlgDimensionera, fore, efter As String
         Visa(dlg, Sub()
@@ -245,6 +245,15 @@ Public Class Ec225Tests
                   End Sub)
         Assert.True(CSng(efter) < CSng(fore) And CSng(efter) > 0)
         Assert.Equal(CSng(efter), Resultat(c)(0), 2)
+        ' OK without Räkna om: frmMain recalculates, so 804 mm² again gives the first utilisation.
+        dlg = New dlgDimensionera
+        Visa(dlg, Sub()
+                      dlg.GridEdit.Rows(0).Cells(1).Value = "804"
+                      dlg.OKButton.PerformClick()
+                  End Sub)
+        Assert.Contains("Modifierad", Anrop(GetType(frmMain), "mnuDimensionera_Armeringsmangd_Click"))
+        Modifierad()
+        Assert.Equal(CSng(fore), Resultat(c)(0), 2)
     End Sub
 
     <Fact>

@@ -44,14 +44,14 @@ Public Class Ec241Tests
     Public Sub StartDesignsTheDefaultCapAndReportsIt()
         Dim s = Rapport(Start())
         Assert.Contains("Antal pålar.........................................     4 st", s)
-        ' P = (3200 + 1.2 * 1.2² * 0.85 * 25) / 4 = 809 kN; C = P / sin θ; T = C cos θ cos α.
+        ' P = (3200 + 1.2 * 1.5 * 1.2 * 0.85 * 25) / 4 = 811 kN; C = P / sin θ; T = C cos θ cos α.
         Assert.Contains("  45,8°", s)
-        Assert.Contains("Cxy.................................................  1129 kN", s)
-        Assert.Contains("Tx ULS..............................................   633 kN", s)
-        Assert.Contains("Ty SLS..............................................   279 kN", s)
+        Assert.Contains("Cxy.................................................  1132 kN", s)
+        Assert.Contains("Tx ULS..............................................   635 kN", s)
+        Assert.Contains("Ty SLS..............................................   280 kN", s)
         ' As = T / fyd; lb = fi/4 * fyd / (2.25 fctd), C40: fctd = 1.64 MPa.
-        Assert.Contains("Armeringsmängd x-riktning...........................  1456 mm2/dragband", s)
-        Assert.Contains("Armeringsmängd y-riktning...........................  1076 mm2/dragband", s)
+        Assert.Contains("Armeringsmängd x-riktning...........................  1460 mm2/dragband", s)
+        Assert.Contains("Armeringsmängd y-riktning...........................  1079 mm2/dragband", s)
         Assert.Contains("Förankringslängd....................................   472 mm", s)
         ' Column node against k4 ν' fcd, pile node against ν' fcd (ν' = 0.84, fcd = 26.7).
         Assert.Contains("σc0.................................................  26,0 <  67,2 MPa", s)
@@ -60,9 +60,9 @@ Public Class Ec241Tests
         Assert.Contains("ac1................................................. 0,618 m2", s)
         Assert.Contains("FRdu................................................  6286 kN", s)
         ' SLS: As so that wk = wk,max in each direction; bar counts over 2 tie bands.
-        Assert.Contains("Armeringsmängd......................................  1428 mm2/dragband", s)
+        Assert.Contains("Armeringsmängd......................................  1432 mm2/dragband", s)
         Assert.Contains("Sprickbredd.......................................wk  0,30 mm", s)
-        Assert.Contains("Armeringsmängd y-riktning...........................  2260 mm2   12 st", s)
+        Assert.Contains("Armeringsmängd y-riktning...........................  2268 mm2   12 st", s)
     End Sub
 
     <Fact>
@@ -71,20 +71,20 @@ Public Class Ec241Tests
         ' Two piles: x tie only, steeper strut, no y rows anywhere.
         Dim s = Med(c, clsPlinttyp.enumTyp.e2palar)
         Assert.Contains("  54,0°", s)
-        Assert.Contains("Cxy.................................................  2001 kN", s)
+        Assert.Contains("Cxy.................................................  2007 kN", s)
         Assert.DoesNotContain("Ty ULS", s)
         Assert.DoesNotContain("y-riktning", s)
         ' Three piles: half the self-weight and half ac1, y steel in ULS but no Ty or SLS y block.
         s = Med(c, clsPlinttyp.enumTyp.e3palar)
         Assert.Contains("ac1................................................. 0,309 m2", s)
-        Assert.Contains("Armeringsmängd y-riktning...........................  3606 mm2   18 st", s)
+        Assert.Contains("Armeringsmängd y-riktning...........................  3611 mm2   18 st", s)
         Assert.DoesNotContain("Ty ULS", s)
         Assert.DoesNotContain("bruksstadiet y-riktning", s)
         ' Six piles: the 4-pile angle, loads over 6, three tie bands in y.
         s = Med(c, clsPlinttyp.enumTyp.e6palar)
-        Assert.Contains("Cxy.................................................   753 kN", s)
-        Assert.Contains("Ty ULS..............................................   312 kN", s)
-        Assert.Contains("Armeringsmängd y-riktning...........................  2152 mm2   12 st", s)
+        Assert.Contains("Cxy.................................................   755 kN", s)
+        Assert.Contains("Ty ULS..............................................   313 kN", s)
+        Assert.Contains("Armeringsmängd y-riktning...........................  2158 mm2   12 st", s)
     End Sub
 
     <Fact>
