@@ -201,6 +201,8 @@ Public Class clsConcreteDesigner
         ' modul
 
         Geometry.path.GetIndataParam()
+        ForceReduction.CreateList(0, Geometry.path.Count(0))
+        ForceReduction.GetIndataParam()
         NoOfSections.num = Geometry.path.NoOfSections
         ' Kept equal to the loaded count so initialize leaves the read data alone.
         OldAntalsnitt = NoOfSections.num

@@ -227,6 +227,7 @@ Public MustInherit Class clsConcreteDesigner_bas
         ReadResultFile(szFilePath)
 
         GetIndataParamStd()
+        ForceReduction.GetIndataParam()
 
         CheckModifierad(True)
 

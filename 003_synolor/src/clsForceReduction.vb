@@ -71,6 +71,8 @@ Public Class clsForceReduction
         Dim iUpplag As Integer = 0
 
         list.Clear()
+        ' Made for the current supports: their count is taken, so the next check keeps the list.
+        cyraDex.Construction.Geometry.path.ModifieradSupport()
         For Section As Integer = 0 To lAntalSnitt - 1
             cyraDex.Construction.Geometry.path.Load(CurrentLine, Section, Xpos, Loaded)
             If Loaded Then
@@ -130,27 +132,27 @@ Public Class clsForceReduction
                     oReduction.RedSection = oReduction.ToSection
                     IndexMEdRed.Add(oReduction.ToSection, oReduction)
                 Case enumForceRowReduction.SupportEdge
-                    ' The support section gets a copy of its own: the moment at the edge between
-                    ' it and the section before. From 5 at x 10 and width 0.6 give x 9.7.
+                    ' Keys keep their RedSection and Left in copies. The support section: moment and
+                    ' shear at its edge toward the section before. From 5 at x 10, width 0.6: x 9.7.
                     oReduction.RedSection = oReduction.FromSection - 1
                     oReduction.Left = True
                     IndexMEdRed.Add(oReduction.FromSection, oReduction.Kopia())
                     oReduction.RedSection = oReduction.ToSection
                     oReduction.Left = False
-                    IndexMEdRed.Add(oReduction.ToSection, oReduction)
+                    IndexMEdRed.Add(oReduction.ToSection, oReduction.Kopia())
                 Case enumForceRowReduction.FE_ElementEdge
                     ' Element edge for moment looks one section outside the span. From 3 and To 4
                     ' give 2 and 5.
                     oReduction.RedSection = oReduction.FromSection - 1
-                    IndexMEdRed.Add(oReduction.FromSection, oReduction)
+                    IndexMEdRed.Add(oReduction.FromSection, oReduction.Kopia())
                     oReduction.RedSection = oReduction.ToSection + 1
-                    IndexMEdRed.Add(oReduction.ToSection, oReduction)
+                    IndexMEdRed.Add(oReduction.ToSection, oReduction.Kopia())
             End Select
             Select Case oReduction.eTvarkraft
                 Case enumForceRowReduction.SupportEdge
-                    oReduction.RedSection = oReduction.FromSection
+                    oReduction.RedSection = oReduction.FromSection - 1
                     oReduction.Left = True
-                    IndexVEdRed.Add(oReduction.FromSection, oReduction)
+                    IndexVEdRed.Add(oReduction.FromSection, oReduction.Kopia())
                     oReduction.RedSection = oReduction.ToSection
                     oReduction.Left = False
                     IndexVEdRed.Add(oReduction.ToSection, oReduction)
@@ -158,7 +160,7 @@ Public Class clsForceReduction
                     ' Element edge for shear shifts both ends down by one. From 3 and To 4 give 2
                     ' and 3.
                     oReduction.RedSection = oReduction.FromSection - 1
-                    IndexVEdRed.Add(oReduction.FromSection, oReduction)
+                    IndexVEdRed.Add(oReduction.FromSection, oReduction.Kopia())
                     oReduction.RedSection = oReduction.ToSection - 1
                     IndexVEdRed.Add(oReduction.ToSection, oReduction)
             End Select

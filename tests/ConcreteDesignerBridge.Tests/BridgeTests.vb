@@ -103,6 +103,10 @@ Public Class BridgeTests
         Dim p As String = IO.Path.GetTempFileName()
         cyraDex.InputParam.SetIndataFileName(p)
         c.BetongMaterial.CmOk.num = 0.05!
+        ' Support 2 with the moment to its edge, as the reduction dialog and the main form set it.
+        c.ForceReduction.list(1).eMoment = enumForceRowReduction.SupportEdge
+        c.CheckModifierad()
+        Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
         Assert.True(cyraDex.SaveInputfile())
         Dim t As String = IO.File.ReadAllText(p)
         ' The open dialog lists input files holding the program's name and reads their result file.
@@ -116,6 +120,14 @@ Public Class BridgeTests
         Assert.Equal(11, c.NoOfSections.num)
         Assert.Equal(0.05!, c.BetongMaterial.CmOk.num)
         Assert.Equal(nBars, c.CurrentReinforcment.AsBending.BendingList.count())
+        ' The main form's refresh after Öppna: the reduction is back, with its top steel.
+        c.CheckModifierad()
+        Assert.Equal(enumForceRowReduction.SupportEdge, c.ForceReduction.list(1).eMoment)
+        Assert.Equal(As5, c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5))
+        ' So too when the open dialog reads the input file with its result file (after a drop).
+        c = Start()
+        cyraDex.GetInputDataSpec(p) : c.GetIndataParam(Fil) : c.CheckModifierad()
+        Assert.Equal(As5, c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5))
         IO.File.Delete(p)
     End Sub
 
@@ -253,31 +265,54 @@ Public Class BridgeTests
 
     <Fact>
     Public Sub ReductionToTheSupportEdgeLowersVEdAndMEd()
+        ' The first thing after reading the file.
         Dim c = Start(Fil)
-        ' The main form's refresh after opening the file.
-        c.CheckModifierad()
-        Dim fore As Single = c.CurrentReinforcment.ShearBuffer.asv(0, 0)
+        Dim fore As Single = c.CurrentReinforcment.ShearBuffer.asv(0, 5)
         Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
         Dim dlg As New dlgSnittkraftReduktion
         AddHandler dlg.Shown, Sub()
-                                  dlg.btnShear_SupportEdge.Checked = True
-                                  dlg.edtUpplagsBredd.Text = "500"
-                                  ' Support 2 (x 10): moment to the support edge, width 600.
+                                  ' Support 2 (x 10): moment and shear to the support edge, width 600.
                                   dlg.listSupport.SelectedIndex = 1
+                                  dlg.btnShear_SupportEdge.Checked = True
                                   dlg.btnMoment_SupportEdge.Checked = True
                                   dlg.edtUpplagsBredd.Text = "600"
                                   dlg.OKButton.PerformClick()
                               End Sub
         cyraDex.frm.ShowDlgModal(Nothing, dlg)
         c.CheckModifierad()
-        Assert.Equal(enumForceRowReduction.SupportEdge, c.ForceReduction.list(0).eTvarkraft)
-        Assert.True(c.CurrentReinforcment.ShearBuffer.asv(0, 0) < fore)
+        ' VEd at the left edge x 9.7 between 340 (x 8) and 500 kN: 476 kN.
+        Dim n, m, v, m2 As Single
+        c.ULSShear.GetDimVd(False, 0, 5, n, m, v)
+        Assert.Equal(0.476!, v, 4)
+        Assert.True(c.CurrentReinforcment.ShearBuffer.asv(0, 5) < fore)
         ' MEd at x 9.7 between -100 (x 8) and -625 kNm: -625 + 525 * 0.3 / 2 = -546 kNm; the top
         ' steel over the support follows without Räkna om.
-        Dim n, m, v, m2 As Single
         c.ULSBending.Force.GetDimMd(0, 5, n, m, v, n, m2, v)
         Assert.Equal(-0.54625!, m, 4)
         Assert.InRange(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), 2300, As5 - 300)
+    End Sub
+
+    <Fact>
+    Public Sub ElementEdgeKeepsEachSectionsOwnNeighbour()
+        Dim c = Start(Fil)
+        Dim dlg As New dlgSnittkraftReduktion
+        AddHandler dlg.Shown, Sub()
+                                  dlg.listSupport.SelectedIndex = 1
+                                  dlg.btnShear_ElementEdge.Checked = True
+                                  dlg.btnMoment_ElementEdge.Checked = True
+                                  dlg.OKButton.PerformClick()
+                              End Sub
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        c.CheckModifierad()
+        ' Support 2 (x 10) takes MEd -100 kNm and VEd 340 kN from x 8, the section after it
+        ' MEd 67.5 kNm from x 14: not the other key's section.
+        Dim n, m, v, m2 As Single
+        c.ULSShear.GetDimVd(False, 0, 5, n, m, v)
+        Assert.Equal(0.34!, v, 4)
+        c.ULSBending.Force.GetDimMd(0, 5, n, m, v, n, m2, v)
+        Assert.Equal(-0.1!, m, 4)
+        c.ULSBending.Force.GetDimMd(0, 6, n, m, v, n, m2, v)
+        Assert.Equal(0.0675!, m, 4)
     End Sub
 
     <Fact>
