@@ -217,6 +217,7 @@ Public Class clsEc231
                        Armfläns, .Dmax.num)
       AsBottom_y.Desc = .ArmeringUk.Lista.text
       AsBottom_y.eSectionTension = enumSectionTensionSide.eBottom
+      Stirrup.Init(.ArmeringByg.diam.num)
 
     End With
     With DimConcreteULS
@@ -240,6 +241,7 @@ Public Class clsEc231
 
     For Each lPelarDimKeyPar In PelarDimLista.Items
       With lPelarDimKeyPar.Value
+        If .Radx.num > Xstrimlalista.Items.Count Or .Rady.num > Ystrimlalista.Items.Count Then .bCalc = False
         ' Computed columns need row numbers of 1 or more, because StatikStrimla uses them as
         ' 1-based list indices. On failure calc returns False with empty results.
         If .bCalc AndAlso (.Radx.num <= 0 Or .Rady.num <= 0) Then
@@ -1733,6 +1735,7 @@ Public Class clsEc231
     Dim Berakna2 As Boolean
 
     For Each YtLast In basCyraDex.cyraDex.Construction.Load.YtlastList.Items
+      LinjeStart = False
 
       If eStrimleRiktning = enumStrimleRiktning.Xriktning Then
         ' A surface load applies only when its row and column range covers the whole element

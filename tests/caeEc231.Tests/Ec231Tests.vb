@@ -153,6 +153,48 @@ Public Class Ec231Tests
         m.CheckModifierad(True)
         Assert.Equal(10.0!, m.Load.YtlastList.Items.Last.Gk.num)
         Assert.True(Statik(m, enumStrimleRiktning.Xriktning)(1) < MS - 1)
+        ' Only the two spans under it carry it; the other two keep the roof load w. Three-moment
+        ' equation, four 5 m spans, 10 on the first two, w on the last two: MS = -25·(13·10 - w)/112.
+        Dim w As Single = 6 + m.Load.YtlastList.Items(0).Qkf.num
+        Assert.Equal(-25 * (13 * 10 - w) / 112, Statik(m, enumStrimleRiktning.Xriktning)(1), 1)
+    End Sub
+
+    <Fact>
+    Public Sub ShearReinforcementIsCountedInLegsOfTheStirrupDiameter()
+        Dim m As clsEc231 = Ny()
+        Pelare(m, 2, 4)
+        m.Load.YtlastList.Items(0).Qkf.num = 45
+        Dim n As New List(Of Single)
+        For Each fi As Single In {0.012, 0.01}
+            m.BetongMaterial.ArmeringByg.diam.num = fi
+            m.CheckModifierad(True)
+            Dim Vd, d, Cx, Cy, qdx, qdy, Asx, Asy, a, b As Single
+            m.ResultatGenomstansning.DataAccess(1, Vd, d, Cx, Cy, qdx, qdy, Asx, Asy, a, b, "LOAD")
+            n.Add(a + b)
+            cyraDex.Doc.Dispose()
+            m.eReportType = enumReportType.eStd
+            m.report()
+            Assert.Contains("Summa vertikal skjuvarmering  = " & (a + b).ToString("#") & " antal skär", Text())
+        Next
+        ' The legs of Byg Φ12 (113 mm² each) and of Φ10 (78,5 mm²) carry the same area: 6,97 and 10,0.
+        Assert.Equal(6.97, n(0), 2)
+        Assert.Equal(n(0) * 1.44, n(1), 2)
+    End Sub
+
+    <Fact>
+    Public Sub FewerStripsLeaveOutTheColumnsBeyondTheGrid()
+        Dim m As clsEc231 = Ny()
+        Pelare(m, 2, 4)
+        Pelare(m, 3, 2)
+        ' Grunddata: three Y strips in place of four, so line 4 and its column are gone.
+        m.Ystrimlalista.Antal.num = 3
+        m.CheckModifierad(True)
+        Assert.False(m.PelarDimLista.Fetch(2, 4).bCalc)
+        Assert.True(m.PelarDimLista.Fetch(3, 2).bCalc)
+        Dim objs As New List(Of clsDrawObject)
+        m.Graphics.Diagram = enumGraphics.ePaintMain
+        m.Graphics.Create(1000, 750, objs, False)
+        Assert.Equal(1, objs.Where(Function(o) o.bGeometri And o.FillColour = enumFarg.eMagenta).Count)
     End Sub
 
     <Fact>
