@@ -264,7 +264,7 @@ Public Class clsRebar
 
     ''' <summary>
     ''' Mean steel stress over all bars, from a linear strain profile with ecu at the edge and the
-    ''' neutral axis at depth z. Each layer is capped at fyd, and z must be nonzero. Also overwrites
+    ''' neutral axis at depth z. Each layer is held within ±fyd, and z must be nonzero. Also overwrites
     ''' d with the bar-weighted mean depth. With no bars it returns fyd and leaves d unchanged.
     ''' </summary>
     Public Function fst(ByRef ecu As Single, ByRef z As Single) As Single
@@ -282,7 +282,7 @@ Public Class clsRebar
         End Select
         If top Then
             For Each Rebar In Rebars
-                a += Rebar * Math.Min((z - cm.ztp(Idx)) / z * ecu * Es, fyd)
+                a += Rebar * Math.Max(Math.Min((z - cm.ztp(Idx)) / z * ecu * Es, fyd), -fyd)
                 b += Rebar * cm.ztp(Idx)
                 Idx += 1
             Next
@@ -290,7 +290,7 @@ Public Class clsRebar
             For Each Rebar In Rebars
                 ' With z 0.1, ztp 0.45, ecu 0.0035 and Es 200000: 3.5 × 0.0035 × 200000 = 2450,
                 ' which is capped to fyd.
-                a += Rebar * Math.Min((cm.ztp(Idx) - z) / z * ecu * Es, fyd)
+                a += Rebar * Math.Max(Math.Min((cm.ztp(Idx) - z) / z * ecu * Es, fyd), -fyd)
                 b += Rebar * cm.ztp(Idx)
                 Idx += 1
             Next

@@ -313,10 +313,11 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
                 DDdb = Ast.d
                 Ast.Area = Nrd / sigmast
                 ErrCode = Ast.GenerateBars(Section)
-                ' Later passes restart h/10 below the last depth with step h/100. With h = 0.5
-                ' that is x - 0.05 and steps of 0.005, 0.0005 and 0.00005.
+                ' Later passes restart h/10 below the last depth, but not past the compressed
+                ' edge, with step h/100. With h = 0.5 that is x - 0.05 and steps of 0.005, 0.0005
+                ' and 0.00005.
                 deltax = h / 100
-                x -= h / 10
+                x = Math.Max(x - h / 10, 0)
             Else
                 BendingData.RebarStatusCode = enumRebarStatusCode.SectionError
                 Return enumRebarStatusCode.SectionError

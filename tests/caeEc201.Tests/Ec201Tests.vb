@@ -102,6 +102,23 @@ Public Class Ec201Tests
     End Sub
 
     <Fact>
+    Public Sub SmallMomentsLetTheTopBarsYieldInTension()
+        ' Symmetrisk, MEd 10 kNm: x = 6 mm, far above the top bars (d' = 55), which yield in tension
+        ' at -fyd (not -2308 MPa): 0.8 x b fcd = 2 As fyd and 0.8 x b fcd ((d + d')/2 - 0.4 x)
+        ' = 0.01 MNm give As = 58 mm2 in each layer (the stepwise search lands above).
+        Dim c = Berakna(enumSecDimMethod.Symmetric, 10, 0)
+        Assert.Equal(-434.8, c.SectionDimConcrete.BendingData.Sigmac, 1)
+        Assert.InRange(Mm2(c.AsBottom), 58, 73)
+        ' One given top bar, MEd 20 kNm: x = 16 mm, 0.8 x b fcd = (As + A's) fyd and
+        ' 0.8 x b fcd (d - 0.4 x) - A's fyd (d - d') = 0.02 MNm give As = 107 mm2.
+        c.DimMetod.eSecDimMethod = enumSecDimMethod.Given
+        c.DimMetod.NoOfBars.num = 1
+        c.Snittkrafter.SMdBrott.num = 20
+        c.Modifierad()
+        Assert.InRange(Mm2(c.AsBottom), 106, 115)
+    End Sub
+
+    <Fact>
     Public Sub AnOverloadedSectionReportsItAndKeepsTheLastBars()
         Dim c = Start()
         Dim meddelande As String = ""
