@@ -157,11 +157,11 @@ Public Class clsForceReduction
                     oReduction.Left = False
                     IndexVEdRed.Add(oReduction.ToSection, oReduction)
                 Case enumForceRowReduction.FE_ElementEdge
-                    ' Element edge for shear shifts both ends down by one. From 3 and To 4 give 2
-                    ' and 3.
+                    ' Element edge for shear, as for moment, looks one section outside the span.
+                    ' From 3 and To 4 give 2 and 5.
                     oReduction.RedSection = oReduction.FromSection - 1
                     IndexVEdRed.Add(oReduction.FromSection, oReduction.Kopia())
-                    oReduction.RedSection = oReduction.ToSection - 1
+                    oReduction.RedSection = oReduction.ToSection + 1
                     IndexVEdRed.Add(oReduction.ToSection, oReduction)
             End Select
         Next

@@ -32,6 +32,14 @@ Public Class clsEc702
         MyBase.GetIndataParam()
         Lasteffekt.GetIndataParam()
     End Sub
+    ''' <summary>
+    ''' Indata > Laster (dlgLasteffekt), as a pile change: the combined pile forces are stale until
+    ''' the next Beräkna, and the unit load cases follow the edited load effects.
+    ''' </summary>
+    Public Sub LasteffektModifierad()
+        Lasteffekt.Snittkrafter.CalcPalLaster()
+        mCalculated = False
+    End Sub
     Public Overloads Sub BeraknaPalKrafter()
         Dim SnittKraftKomb(5) As Single '  Kraftvektor
         Dim PalFakt(5) As Single '  Kraftvektor

@@ -177,6 +177,7 @@ Public Class frmMain
                     status = dlgPalar.Status
                 Case Is = 4
                     synolor.cyraDex.frm.ShowDlgModal(Me, dlgLasteffekt)
+                    cyraDex.Construction.LasteffektModifierad()
                     status = dlgLasteffekt.Status
                 Case Is = 5
                     synolor.cyraDex.frm.ShowDlgModal(Me, dlgCalc)
@@ -234,6 +235,8 @@ Public Class frmMain
     End Sub
     Private Sub mnuIndata_Laster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Laster.Click
         synolor.cyraDex.frm.ShowDlgModal(Me, dlgLasteffekt)
+        cyraDex.Construction.LasteffektModifierad()
+        Me.Modifierad()
     End Sub
     Private Sub mnuIndata_Lastkombinationer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIndata_Lastkombinationer.Click
         synolor.cyraDex.frm.ShowDlgModal(Me, dlgLastKombinationer)

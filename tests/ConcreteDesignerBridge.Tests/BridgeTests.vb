@@ -316,6 +316,32 @@ Public Class BridgeTests
     End Sub
 
     <Fact>
+    Public Sub ElementEdgeShearOnTheRightOfADoubleSupportTakesTheSectionAfterIt()
+        ' The file with the support at x 10 given twice, read with "dubbla snitt vid stöd" on (as
+        ' dlgLasSnittkrafter's OK): sections 5 and 6 form support 1.
+        Dim xml As String = IO.File.ReadAllText(Fil)
+        Dim i As Integer = xml.IndexOf("<Node><NodeNumber>6<")
+        Dim sFil As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(sFil, xml.Insert(i, xml.Substring(i, xml.IndexOf("</Node>", i) + 7 - i)))
+        Dim c = Start()
+        clsPathGeometry_bas.DoubleSectionsAtSupport = True
+        c.GetResultFile(sFil)
+        Dim dlg As New dlgSnittkraftReduktion
+        AddHandler dlg.Shown, Sub()
+                                  dlg.listSupport.SelectedIndex = 0
+                                  dlg.btnShear_ElementEdge.Checked = True
+                                  dlg.OKButton.PerformClick()
+                              End Sub
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        c.CheckModifierad()
+        ' The right support section takes VEd 340 kN from x 12, not the left section's 500 kN.
+        Dim n, m, v As Single
+        c.ULSShear.GetDimVd(False, 0, 6, n, m, v)
+        Assert.Equal(0.34!, v, 4)
+        IO.File.Delete(sFil)
+    End Sub
+
+    <Fact>
     Public Sub LaidStirrupsAndBarsAreDrawnAndHoverShowsAHint()
         Dim c = Start(Fil)
         With c.CurrentReinforcment.AsShear.Data

@@ -133,6 +133,50 @@ Public Class Ec702Tests
         Assert.Equal({506, 277}, {CInt(cyraDex.Construction(8)), CInt(cyraDex.Construction.MinKraft(8))})
     End Sub
 
+    ''' <summary>After Beräkna, Indata > Laster (six vertical piles, G and Q rows) raises G and adds two rows: as after a pile change, the combined results are stale and the unit cases follow the new loads until the next Beräkna.</summary>
+    <Fact>
+    Public Sub EnLastandringEfterBeraknaGerDeNyaLasternasEnhetslastfallTillNastaBerakna()
+        Assert.Equal({"LasteffektModifierad", "Modifierad"}, Anrop(GetType(frmMain), "mnuIndata_Laster_Click").SkipWhile(Function(n) n <> "ShowDlgModal").Skip(1))
+        Assert.Contains("LasteffektModifierad", Anrop(GetType(frmMain), "Guiden"))
+        Start(False)
+        clsPalFile.List.Clear()
+        For Each y In {-1.0!, 1.0!}
+            For Each x In {-1.5!, 0!, 1.5!}
+                cyraDex.Construction.Palfile.Add(New clsPale With {.xcrd = New clsFlyttal With {.num = x}, .ycrd = New clsFlyttal With {.num = y}})
+            Next
+        Next
+        cyraDex.Construction.IndataModifierad = enumPalGruppData.ePalar
+        With cyraDex.Construction.Lasteffekt.Snittkrafter
+            .Antal = 2
+            .Current = 0 : .LastText = "Egentyngd_a" : .EnvelopText = "Perm" : .PlusHojd = 17.2! : .My_ = 360 : .Pz = 2400
+            .Current = 1 : .LastText = "Temperaturändring" : .EnvelopText = "Var" : .PlusHojd = 17.2! : .Mx = 150 : .Pz = 600
+        End With
+        cyraDex.Construction.BeraknaPalKrafter()
+        Dim dlg As New dlgLasteffekt
+        Visa(dlg, dlg.OKButton, Sub()
+                                    dlg.GridEdit.CurrentRow = 0 : dlg.GridEdit.CurrentCol = 7 : dlg.GridEdit.Num = 3000
+                                    For Each Rad In {2, 3} ' G rows Pz 200 and 300
+                                        dlg.GridEdit.CurrentRow = Rad
+                                        dlg.GridEdit.CurrentCol = 0 : dlg.GridEdit.Txt = "Egentyngd_a"
+                                        dlg.GridEdit.CurrentCol = 1 : dlg.GridEdit.Txt = "Perm"
+                                        dlg.GridEdit.CurrentCol = 2 : dlg.GridEdit.Num = 17.2!
+                                        dlg.GridEdit.CurrentCol = 7 : dlg.GridEdit.Num = 100 * Rad
+                                    Next
+                                End Sub)
+        cyraDex.Construction.LasteffektModifierad() : cyraDex.Construction.Modifierad(True) ' as frmMain
+        Assert.False(cyraDex.Construction.Calculated)
+        ' G: 3000/6 - 360x/(4*1,5²) at x -1,5, 0, 1,5; Q: 600/6 + 150y/(6*1²) at y -1, 1; Pz 300/6.
+        Assert.Equal({560, 500, 440, 75, 125, 50}, {N(1, 1), N(1, 2), N(1, 3), N(2, 1), N(2, 4), N(4, 1)})
+        Using Lista As New dlgMaxMinPalkrafter
+            Lista.SkrivTab()
+            Assert.Equal({"560", "-167"}, {CStr(Lista.gridResultat.Item(0, 2).Value), CStr(Lista.gridResultat.Item(1, 2).Value)})
+        End Using
+        ' A new Beräkna: pile 2 (x 0) Pz,max+ = 1,35 (500 + 33 + 50) + 0,9 · 75.
+        cyraDex.Construction.BeraknaPalKrafter()
+        Assert.True(cyraDex.Construction.Calculated)
+        Assert.Contains("   2      855      855      583      583", Rapport(enumReportType.ePalkrafter_Kombinerade))
+    End Sub
+
     <Fact>
     Public Sub KombineradePalkrafterOchDetaljenMedAndraOrdningen()
         Start()
