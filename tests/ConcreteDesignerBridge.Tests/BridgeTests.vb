@@ -27,6 +27,19 @@ Public Class BridgeTests
         Return objs
     End Function
 
+    ' dlgSnittkraftReduktion as the main form shows it: the support, the choices of Val, OK, then
+    ' the main form's check.
+    Friend Shared Sub Reducera(c As clsConcreteDesigner, iStod As Integer, Val As Action(Of dlgSnittkraftReduktion))
+        Dim dlg As New dlgSnittkraftReduktion
+        AddHandler dlg.Shown, Sub()
+                                  dlg.listSupport.SelectedIndex = iStod
+                                  Val(dlg)
+                                  dlg.OKButton.PerformClick()
+                              End Sub
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        c.CheckModifierad()
+    End Sub
+
     ' A copy of the result file in a folder of its own.
     Friend Shared Function Kopia() As String
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "cdb" & Guid.NewGuid().ToString("N"))
@@ -269,17 +282,12 @@ Public Class BridgeTests
         Dim c = Start(Fil)
         Dim fore As Single = c.CurrentReinforcment.ShearBuffer.asv(0, 5)
         Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
-        Dim dlg As New dlgSnittkraftReduktion
-        AddHandler dlg.Shown, Sub()
-                                  ' Support 2 (x 10): moment and shear to the support edge, width 600.
-                                  dlg.listSupport.SelectedIndex = 1
-                                  dlg.btnShear_SupportEdge.Checked = True
-                                  dlg.btnMoment_SupportEdge.Checked = True
-                                  dlg.edtUpplagsBredd.Text = "600"
-                                  dlg.OKButton.PerformClick()
-                              End Sub
-        cyraDex.frm.ShowDlgModal(Nothing, dlg)
-        c.CheckModifierad()
+        ' Support 2 (x 10): moment and shear to the support edge, width 600.
+        Reducera(c, 1, Sub(dlg)
+                           dlg.btnShear_SupportEdge.Checked = True
+                           dlg.btnMoment_SupportEdge.Checked = True
+                           dlg.edtUpplagsBredd.Text = "600"
+                       End Sub)
         ' VEd at the left edge x 9.7 between 340 (x 8) and 500 kN: 476 kN.
         Dim n, m, v, m2 As Single
         c.ULSShear.GetDimVd(False, 0, 5, n, m, v)
@@ -295,15 +303,10 @@ Public Class BridgeTests
     <Fact>
     Public Sub ElementEdgeKeepsEachSectionsOwnNeighbour()
         Dim c = Start(Fil)
-        Dim dlg As New dlgSnittkraftReduktion
-        AddHandler dlg.Shown, Sub()
-                                  dlg.listSupport.SelectedIndex = 1
-                                  dlg.btnShear_ElementEdge.Checked = True
-                                  dlg.btnMoment_ElementEdge.Checked = True
-                                  dlg.OKButton.PerformClick()
-                              End Sub
-        cyraDex.frm.ShowDlgModal(Nothing, dlg)
-        c.CheckModifierad()
+        Reducera(c, 1, Sub(dlg)
+                           dlg.btnShear_ElementEdge.Checked = True
+                           dlg.btnMoment_ElementEdge.Checked = True
+                       End Sub)
         ' Support 2 (x 10) takes MEd -100 kNm and VEd 340 kN from x 8, the section after it
         ' MEd 67.5 kNm from x 14: not the other key's section.
         Dim n, m, v, m2 As Single
@@ -326,14 +329,7 @@ Public Class BridgeTests
         Dim c = Start()
         clsPathGeometry_bas.DoubleSectionsAtSupport = True
         c.GetResultFile(sFil)
-        Dim dlg As New dlgSnittkraftReduktion
-        AddHandler dlg.Shown, Sub()
-                                  dlg.listSupport.SelectedIndex = 0
-                                  dlg.btnShear_ElementEdge.Checked = True
-                                  dlg.OKButton.PerformClick()
-                              End Sub
-        cyraDex.frm.ShowDlgModal(Nothing, dlg)
-        c.CheckModifierad()
+        Reducera(c, 0, Sub(dlg) dlg.btnShear_ElementEdge.Checked = True)
         ' The right support section takes VEd 340 kN from x 12, not the left section's 500 kN.
         Dim n, m, v As Single
         c.ULSShear.GetDimVd(False, 0, 6, n, m, v)
