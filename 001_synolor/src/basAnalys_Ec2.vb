@@ -104,7 +104,11 @@ Module basAnalys_Ec2
       _IS = 0.0F
     End If
 
-    FACTT = (ALPHA - 1.0F)
+    If ZC > DZ And ZC > DTK Then
+      FACTT = (ALPHA - 1.0F)
+    Else
+      FACTT = ALPHA
+    End If
     ' Once the zone reaches past DDK, the strips already count the concrete where those bars sit,
     ' so only ALPHA-1 is added. Otherwise the full ALPHA is added.
     If ZC > DDK Then
