@@ -106,16 +106,16 @@ Sub ResArmeringsAreaYZ()
                 lStadie = lStadie + 1
             End If
 
-        Loop
+        Loop Until lSnitt >= 400
 
         ' Writes a last row with fewer than four bars.
         If (lStadie <> 0) Then
             cyraDex.Doc.AddText(fTmp2)
         End If
 
+        cyraDex.Doc.EndTable()
     End If
 
-    cyraDex.Doc.EndTable()
 
 End Sub
 
