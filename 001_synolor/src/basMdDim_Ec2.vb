@@ -362,7 +362,7 @@ Module basMdDim_Ec2
         '  given armering i överkant med NJTK järn
         If szComnd = "G" Then
             ASTK = NJTK * FITK ^ 2 * System.Math.PI / 4
-            INLAS(BALK, NDSTK, ZTPDK, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, RET)
+            INLAS(BALK, NDSTK, ZTPDK, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, eStatusCode)
             If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
             DEFF(H, ECT, ELP, ZTPDK, NJTK, JILTK, NLTK, NFSTK, FSTK, DTK, FSTKDT)
             ENARMERING = True
@@ -582,7 +582,7 @@ TUFFARE3:
             Else
                 ASDK = Math.Max((-NBTG - SUMAST + NDIM) / FSDKDD, 0)
             End If
-            INLAS(BALK, NDSDK, ZTPTK, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, RET)
+            INLAS(BALK, NDSDK, ZTPTK, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, eStatusCode)
             If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
             If DRAG Then
                 DEFF(H, ECT, ELP, ZTPTK, NJDK, JILDK, NLDK, NFSDK, FSDK, DDK, FSDKDD)
