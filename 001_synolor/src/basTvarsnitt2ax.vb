@@ -378,7 +378,7 @@ Module basTvarsnitt2ax
                 newtempgeom(1, lKant) = latempgeom(1, lIndex)
                 newtempgeom(2, lKant) = latempgeom(2, lIndex)
                 lIndex = lIndex + 1
-                If lIndex > lAntal Then lIndex = 1
+                If lIndex > lAntal - 1 Then lIndex = 1
             Next
 
             newtempgeom(1, lAntal) = newtempgeom(1, 1)
@@ -676,9 +676,15 @@ Module basTvarsnitt2ax
 
         ResAnalysKort2ax(lSnitt, binverterad, fAlfa, ysp, ysc, zsc)
         GetTranMat(fAlfa, temptramat)
+        If binverterad Then
+            zsc = -zsc
+        End If
 
         For index As Integer = 1 To lAntalArmKrd
             ArmLagen(index, latyta, latZ, diameter, "LOAD")
+            If binverterad Then
+                latZ = -latZ
+            End If
             fYkrd(index) = latyta - ysc
             fZkrd(index) = latZ - zsc
             TRNKRD(fYkrd(index), fZkrd(index), temptramat, "LG")
@@ -845,7 +851,11 @@ Module basTvarsnitt2ax
         For lKant As Integer = 1 To lAntalArmKrd
             temp_sp_yt = fArmYkrd(lKant) - fytp
             latZ = fArmZkrd(lKant) - fztp
-            latyta = fArmArea(lKant) * fAlpha
+            If fArmZkrd(lKant) > fZ Then
+                latyta = fArmArea(lKant) * fAlpha
+            Else
+                latyta = fArmArea(lKant) * (fAlpha - 1)
+            End If
             fIyz = fIyz - temp_sp_yt * latZ * latyta
         Next
     End Sub
