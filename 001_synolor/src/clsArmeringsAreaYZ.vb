@@ -117,7 +117,7 @@ Public Class clsArmeringsAreaYZ
         ' Otherwise the slot after the last bar is zeroed so the report loop stops there.
         If m_Antal = -1 Then
             'Läste ingen data (tom lista) krav!
-            ArmeringsAreaYZ_(0, 0, 0, 0, "SAVE")
+            ArmeringsAreaYZ_(1, 0, 0, 0, "SAVE")
         Else
             ArmeringsAreaYZ_(m_Antal + 1, 0, 0, 0, "SAVE")
         End If
@@ -271,8 +271,8 @@ Public Class clsArmeringsAreaYZ
             Loop
             ' A nonzero counter means a partial line of 1 to 3 bars is still pending.
             If lRowTCount Then basCyraDex.cyraDex.Doc.AddText(szPrintTxt)
-        End If
 
-        basCyraDex.cyraDex.Doc.EndTable()
+            basCyraDex.cyraDex.Doc.EndTable()
+        End If
     End Sub
 End Class
