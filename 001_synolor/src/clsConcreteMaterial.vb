@@ -180,7 +180,8 @@ Public Class clsConcreteMaterial
         ' on each call, even after one has already returned True.
         Modifierad = Betong.Modifierad Or ArmeringOk.Modifierad Or ArmeringUk.Modifierad Or ArmeringByg.Modifierad Or _
                     Designsituation.Modifierad Or clsEcNad.Modifierad Or fywdmax.Modifierad Or Mattavvikelse.Modifierad Or _
-                    CmOk.Modifierad Or CmUk.Modifierad Or Dmax.Modifierad Or islbrqd.Modifierad
+                    CmOk.Modifierad Or CmUk.Modifierad Or Dmax.Modifierad Or islbrqd.Modifierad Or _
+                    omRotera180.Modifierad
 
         ' Read-and-clear: a second call returns False for eAl unless it has changed again in
         ' between.
