@@ -347,7 +347,7 @@ Public Class clsGraphics
 
         'Zbet
 
-        ReDim xyab(1, narm)
+        ReDim xyab(1, 2 * narm)
         nxa = 0
         ' Builds the filled area from the polyline points that lie below ayc. The first point is
         ' always kept. Where a segment crosses ayc, the crossing point is added, interpolated from
