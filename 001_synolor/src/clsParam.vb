@@ -96,6 +96,6 @@ Public Class clsParam
         ' Or evaluates every operand, so each member's Modifierad is read on every call.
         Modifierad = kt.Modifierad Or ZetaOk.Modifierad Or ZetaUk.Modifierad Or _
         FIeff.Modifierad Or ecs.Modifierad Or Es.Modifierad Or ep.Modifierad Or _
-        srmmax.Modifierad Or wkmaxOk.Modifierad Or wkmaxUk.Modifierad Or SpanCykler.Modifierad Or Kappa.Modifierad Or SkarPerBygel.Modifierad Or BockningsRadie.Modifierad Or Defmax.Modifierad
+        srmmax.Modifierad Or wkmaxOk.Modifierad Or wkmaxUk.Modifierad Or SpanCykler.Modifierad Or Kappa.Modifierad Or AlphaBygel.Modifierad Or SkarPerBygel.Modifierad Or BockningsRadie.Modifierad Or Defmax.Modifierad
     End Function
 End Class
