@@ -483,8 +483,13 @@ Public Class clsRebar
                             If Cnt = 0 Then
                                 Exit While
                             End If
-                            choose(n2) = False
-                            n2 += 1
+                            If n2 < lista2.Count Then
+                                choose(n2) = False
+                                n2 += 1
+                            Else
+                                choose(n1) = False
+                                n1 -= 1
+                            End If
                             Cnt -= 1
                         End While
                     End If
