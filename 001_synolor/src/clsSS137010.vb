@@ -297,6 +297,8 @@ Public Class clsSS137010
         Index = -1
         Do While Index = -1
             Select Case Exponeringsklass.Index
+                Case 0
+                    Index = 0
                 Case 1
                     Select Case vctekv.Index
                         Case 6
@@ -406,7 +408,7 @@ Public Class clsSS137010
 
         ' XS1, XS2, XD1 and XD2 share row 3, while XS3 and XD3 share row 4.
         Select Case Exponeringsklass.Index
-            Case 1
+            Case 0, 1
                 Index = 0
             Case 2
                 Index = 1
@@ -460,7 +462,7 @@ Public Class clsSS137010
             Case 3, 4
                 Return "35,40,45,50,55"
             Case 5, 8
-                Return "40,45"
+                Return "35,40,45"
             Case 9
                 Return "35,40,45"
             Case 10
