@@ -131,7 +131,7 @@ Public Class dlgBetong
 
     Private Sub skriv()
         cmbDesignsituation.Text = cyraDex.Construction.BetongMaterial.Designsituation.text
-        cmbBtgKlass.Text = cyraDex.Construction.BetongMaterial.Betong.Desc
+        cmbBtgKlass.Text = cyraDex.Construction.BetongMaterial.Betong.Desc.Split("/"c)(0)
 
         SkrivFsvMax()
 
@@ -319,7 +319,7 @@ Public Class dlgBetong
         ElseIf (rbtnNA_Norge.Checked) Then
             clsEcNad.Nad = enumEcNad.eNorway
         End If
-        clsfywdmax.om.Value = chkFsvMax.Checked
+        If clsEcNad.BridgeDesign Then clsfywdmax.om.Value = chkFsvMax.Checked
         cyraDex.Construction.BetongMaterial.SetIndataParam()
     End Sub
 
