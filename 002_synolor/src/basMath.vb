@@ -182,7 +182,7 @@ Public Function arccot(ByVal s As Single) As Single
 End Function
 
 ''' <summary>
-''' Same value as arccot, because 2 * Atan(1) is pi/2.
+''' 90 plus the arctangent in degrees, so 180 - acot(s) equals arccot(s); s = 1 gives 135.
 ''' </summary>
 Public Function acot(ByVal s As Single) As Single
     
@@ -263,7 +263,7 @@ Public Function Tal2RitningsText(ByVal ftal As Single, ByVal szFormatString As S
     szTemp = ftal.ToString(szFormatString)
     
     ' Högerställ texten
-    szStr = Space(Len(szFormatString) - Len(szTemp))
+    szStr = Space(System.Math.Max(0, Len(szFormatString) - Len(szTemp)))
     szStr = szStr + szTemp
     
     Tal2RitningsText = szStr
