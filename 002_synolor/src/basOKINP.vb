@@ -13,6 +13,9 @@ Module basOKINP
         ElseIf System.Math.Abs(Y - NEWY) < EPS Then
             OKINP = True
             X = OLDX
+        ElseIf NEWY = OLDY Then
+            OKINP = True
+            X = OLDX
         Else
             X = OLDX + ((NEWX - OLDX) / (NEWY - OLDY)) * (Y - OLDY)
             OKINP = False
