@@ -196,8 +196,8 @@ Public Shared Sub ZERPOL(ByRef COEF() As Single, ByRef NDEG As Integer, ByRef XP
         ' The square of half the linear-over-quadratic ratio, minus constant over quadratic. For
         ' x² - 4 (COEF = -4, 0, 1) this is 4, which gives roots 2 and -2.
         zeroPoly = System.Math.Pow(COEF(2), 2) / (4 * System.Math.Pow(COEF(3), 2)) - COEF(1) / COEF(3)
-        ' A value of exactly zero reports no root.
-        If zeroPoly > 0 Then
+        ' A value of exactly zero (a double root) reports two equal roots.
+        If zeroPoly >= 0 Then
             zeroPoly = System.Math.Sqrt(zeroPoly)
             NPOLY = 2
             XPOLY(1) = (-COEF(2) / (2 * COEF(3)) + zeroPoly)
@@ -206,6 +206,7 @@ Public Shared Sub ZERPOL(ByRef COEF() As Single, ByRef NDEG As Integer, ByRef XP
             NPOLY = 0
         End If
     Else
+        zeroPoly = 1.0!
         ZERPO3(COEF, 0.0001, 20, zeroPoly, iCount)
         ' Reaching the limit of 20 iterations counts as no root.
         If iCount < 20 Then
@@ -218,7 +219,7 @@ Public Shared Sub ZERPOL(ByRef COEF() As Single, ByRef NDEG As Integer, ByRef XP
 End Sub
 Public Shared Sub ZERPO3(ByRef COEF() As Single, ByRef EPS As Single, ByRef MLOOP As Integer, ByRef XNEW As Single, ByRef NLOOP As Integer)
     Dim FOLD, FNEW, XOLD, X As Single
-    Dim ILOOP As Boolean
+    Dim ILOOP As Boolean = True
     XOLD = 0.0
     FOLD = COEF(1)
     FNEW = 1.0
@@ -340,7 +341,7 @@ Public Shared Function Tal2RitningsText(ByVal ftal As Single, ByVal szFormatStri
     szTemp = ftal.ToString(szFormatString)
 
     ' Högerställ texten
-    szStr = Space(Len(szFormatString) - Len(szTemp))
+    szStr = Space(System.Math.Max(0, Len(szFormatString) - Len(szTemp)))
     szStr = szStr + szTemp
 
     Tal2RitningsText = szStr
