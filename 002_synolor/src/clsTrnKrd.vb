@@ -9,7 +9,7 @@ Public Class clsTrnKrd
     
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim rad As Double
-        rad = grad * 3.1415 / 180
+        rad = grad * System.Math.PI / 180
         ' Cosine and sine form a unit vector, so L in TrnMat is 1.
         TrnMat(System.Math.Cos(rad), System.Math.Sin(rad))
     End Sub
