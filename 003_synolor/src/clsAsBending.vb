@@ -513,8 +513,8 @@ Public Class clsAsBending
     End Function
 
     Public Sub GenerateAsModule(Lines As clsLines)
-        Dim fAsm2 As Single = cyraDex.Construction.AsBendingMaxmm2(-1, Lines)
-        Dim fAsmu2 As Single = cyraDex.Construction.AsBendingMaxmm2(-1, Lines)
+        Dim fAsm2 As Single = cyraDex.Construction.AsBendingMaxmm2(-1, Lines) / (1000 * 1000)
+        Dim fAsmu2 As Single = cyraDex.Construction.AsBendingMaxmm2(-1, Lines) / (1000 * 1000)
 
         If cyraDex.Construction.Geometry.path.TvrTyp = 7 Or cyraDex.Construction.Geometry.path.TvrTyp = 10 Then
             ' For TvrTyp 7 and 10 the layer value divides 1000; otherwise it multiplies the bar
@@ -618,9 +618,9 @@ Public Class clsAsBending
 
 
             If clsfrm.CurrentLanguage = enumLanguage.Sv Then
-                slangd = If(Envelope = enumEnvelope.max, "ök", "uk")
+                slangd = If(Envelope = enumEnvelope.min, "ök", "uk")
             Else
-                slangd = If(Envelope = enumEnvelope.max, "top", "bot")
+                slangd = If(Envelope = enumEnvelope.min, "top", "bot")
             End If
             ' Area and diameter are stored in m² and m and printed in mm² and mm.
             cyraDex.Doc.AddWrite(New String() {"I2", "3X", "A", "4X", "F8.2", "F8.2", "F7.0", "F8.1", "F6.2"},
@@ -681,9 +681,9 @@ Public Class clsAsBending
                 cyraDex.Doc.AddText(Overskrif2(2))
             End If
             If clsfrm.CurrentLanguage = enumLanguage.Sv Then
-                slangd = If(kvp.Key.envelope = enumEnvelope.max, "ök", "uk")
+                slangd = If(kvp.Key.envelope = enumEnvelope.min, "ök", "uk")
             Else
-                slangd = If(kvp.Key.envelope = enumEnvelope.max, "top", "bot")
+                slangd = If(kvp.Key.envelope = enumEnvelope.min, "top", "bot")
             End If
 
             cyraDex.Doc.AddWrite(New String() {"2X", "A", "I10", "F8.2", "F8.2", "F6.2"},
