@@ -197,9 +197,9 @@ Public Class clsAsShearBuffer
             DataAccess = True
         ElseIf szComnd = "SAVE" Then
             mModifierad = True
-            fxbeg = fxbeg - xRef
-            fxend = fxend - xRef
-            DataAccess = Save(key, eRef, xRef, fxbeg, fxend, farea, fdiam, falpha, fteta, fAntalSkar, szLittra)
+            Dim fxbegRel As Single = fxbeg - xRef
+            Dim fxendRel As Single = fxend - xRef
+            DataAccess = Save(key, eRef, xRef, fxbegRel, fxendRel, farea, fdiam, falpha, fteta, fAntalSkar, szLittra)
         Else
             DataAccess = False
         End If
