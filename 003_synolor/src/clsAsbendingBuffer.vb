@@ -174,10 +174,13 @@ Public Class clsAsbendingBuffer
 
         key.Id = id
         If (szComnd = "LOAD") Then
-            Me.Load(key, Envelope, eRef, xRef, fxbeg, fxend, farea, fdiam, flbj, flbk, iLager, iNiva, fKantavstand, szLittra)
-            fxbeg = fxbeg + xRef
-            fxend = fxend + xRef
-            DataAccess = True
+            If (CBool(Me.Load(key, Envelope, eRef, xRef, fxbeg, fxend, farea, fdiam, flbj, flbk, iLager, iNiva, fKantavstand, szLittra))) Then
+                fxbeg = fxbeg + xRef
+                fxend = fxend + xRef
+                DataAccess = True
+            Else
+                DataAccess = False
+            End If
         ElseIf (szComnd = "SAVE") Then
             fxbeg = fxbeg - xRef
             fxend = fxend - xRef
