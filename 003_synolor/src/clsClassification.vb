@@ -385,11 +385,13 @@ Public Class clsClassification
 
     Function Modifierad() As Boolean
 
-        ' Only these four inputs count. A change to the shear values, the factors,
-        ' TrafficLoadsIncluded or Calc alone does not make Modifierad_SetIndataParam write the
-        ' parameters.
+        ' Only these inputs count. A change to Calc alone does not make
+        ' Modifierad_SetIndataParam write the parameters.
         Modifierad = ANew_bending.Modifierad() Or BNew_bending.Modifierad() Or
-                     CalcAloadsComb.Modifierad() Or CalcBLoadsComb.Modifierad()
+                     ANew_shear.Modifierad() Or BNew_shear.Modifierad() Or
+                     AFactor.Modifierad() Or BFactor.Modifierad() Or
+                     CalcAloadsComb.Modifierad() Or CalcBLoadsComb.Modifierad() Or
+                     TrafficLoadsIncluded.Modifierad()
 
     End Function
 
