@@ -633,7 +633,7 @@ Public MustInherit Class clsConcreteDesigner_bas
                 ' and the two digits 6 from the end. Saving "bridge_#03.xml" strips the
                 ' 8-character "_#03.xml" and writes "bridge_#04.xml"; numbers below 10 are
                 ' zero-padded to keep the two-digit form.
-                If sFilename IsNot Nothing And sFilename(sFilename.Length - 7) = "#" Then
+                If sFilename IsNot Nothing AndAlso sFilename.Length >= 7 AndAlso sFilename(sFilename.Length - 7) = "#" Then
                     Try
                         Dim ipos As Integer
                         ipos = Convert.ToInt32(sFilename.Substring(sFilename.Length - 6, 2))
