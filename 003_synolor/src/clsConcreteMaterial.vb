@@ -219,7 +219,7 @@ Public Class clsConcreteMaterial
     ''' eAl flag is read and cleared here, so a second call returns False for that change.
     ''' </summary>
     Public Function Modifierad() As Boolean
-        Dim bar As Boolean = Betong.Modifierad Or ArmeringOk.Modifierad Or ArmeringUk.Modifierad Or ArmeringByg.Modifierad Or Designsituation.Modifierad() Or clsEcNad.Modifierad() Or fywdmax.Modifierad Or Mattavvikelse.Modifierad Or CmOk.Modifierad Or CmUk.Modifierad Or Dmax.Modifierad Or islbrqd.Modifierad
+        Dim bar As Boolean = Betong.Modifierad Or ArmeringOk.Modifierad Or ArmeringUk.Modifierad Or ArmeringByg.Modifierad Or Designsituation.Modifierad() Or clsEcNad.Modifierad() Or fywdmax.Modifierad Or Mattavvikelse.Modifierad Or CmOk.Modifierad Or CmUk.Modifierad Or Dmax.Modifierad Or islbrqd.Modifierad Or omRotera180.Modifierad
         If m_eAl_Modifierad Then bar = True : m_eAl_Modifierad = False
         Return bar
     End Function
@@ -348,10 +348,10 @@ Public Class clsConcreteMaterial
     Public Sub ReportConcreteSLS()
         Dim sz As String()
         Dim en_desing As String() = {"Material properties SLS .....................................@",
-                                     "Concrete..........  fcm        fctk0,05     Ecm  @",
+                                     "Concrete..........  fctm       fctk0,05     Ecm  @",
                                      "                    MPa          MPa        GPa "}
         Dim sv_desing As String() = {"Materialparametrar bruksstadie...............................@",
-                                     "Betong ...........  fcm        fctk0,05     Ecm @",
+                                     "Betong ...........  fctm       fctk0,05     Ecm @",
                                      "                    MPa          MPa        GPa"}
         If clsfrm.CurrentLanguage = enumLanguage.En Then
             sz = en_desing
