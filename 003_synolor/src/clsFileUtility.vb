@@ -131,11 +131,12 @@ Public Class clsFileUtility
                                       Optional ByVal szDialogTitel As String = "Öppna fil",
                                       Optional ByVal szFilter As String = "Alla filer (*.xml)|*.xml") As Boolean
         Try
+            dlgSaveFileDialog.Title = szDialogTitel
             dlgSaveFileDialog.Filter = szFilter
             dlgSaveFileDialog.FileName = FilePath
-            Call dlgSaveFileDialog.ShowDialog()
+            If dlgSaveFileDialog.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return False
             FilePath = dlgSaveFileDialog.FileName
-            ' False only when the dialog leaves an empty file name.
+            ' False when the user cancels or the dialog leaves an empty file name.
             Return (FilePath <> Nothing)
         Catch ex As Exception
             Dim sz As String = "fileUtility.stdfrmFileNameGet" & vbCrLf & ex.Source & vbCrLf & ex.Message
