@@ -491,9 +491,8 @@ Public Class clsFileXMLBuffert
                 Loop Until Mid(s, i, 2) = vbNewLine
                 i = i + 1
             ElseIf Mid(s, i, 1) = ";" Then
-            ElseIf Asc(Mid(s, i, 1)) = 9 Then
+            ElseIf Mid(s, i, 1) = vbTab Then
                 FileBuffert &= " "
-                i = i + 1
             Else
                 FileBuffert &= Mid(s, i, 1)
             End If
@@ -511,7 +510,7 @@ Public Class clsFileXMLBuffert
         Dim s As String = Nothing
         Dim sr As String = Nothing
         sr = Nothing
-        ilpos1 = 1
+        ilpos1 = 0
         ilLetter = Len(FileBuffert)
         Do
             Do
@@ -543,8 +542,8 @@ Public Class clsFileXMLBuffert
         ilpos1 = 1
         Do
             If Mid(FileBuffert, ilpos1, 2) = vbNewLine Then
-                ilpos1 += 1
-                FileBuffert = Mid(FileBuffert, ilpos1, Len(FileBuffert) - ilpos1)
+                ilpos1 += 2
+                FileBuffert = Mid(FileBuffert, ilpos1, Len(FileBuffert) - ilpos1 + 1)
                 Exit Do
             End If
             ilpos1 += 1
@@ -650,7 +649,7 @@ Public Class clsFileXMLBuffert
                     szId = Replace(szIdDef(j), "rad##", szId)
                     Me.SetItem(szId, szVarde(i, j))
                 Else
-                    Me.SetItem(szIdDef(j), szVarde(i, 0))
+                    Me.SetItem(szIdDef(j), szVarde(i, j))
                 End If
             Next
         Next
