@@ -132,7 +132,7 @@ Public Class clsFlyttal
                     _Tal = m_fTal * 10 ^ m_Base
                     ' Example: 250 with precision 4 gives 3.39, rounded to 3. Then 4 + 2 - 3 =
                     ' 3 characters of "0.000..." give "##0.0", shown as "250.0".
-                    iAntal = Math.Log(_Tal) / Math.Log(10) + 1
+                    iAntal = Math.Log(Math.Abs(_Tal)) / Math.Log(10) + 1
                     iAntal = m_Precision + 2 - iAntal
                     ' At least "0" is kept, so the integer part always shows.
                     If iAntal < 1 Then iAntal = 1
