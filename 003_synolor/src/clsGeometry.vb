@@ -172,6 +172,7 @@ Public Class clsGeometry
                         oLineNode.ShapeNo = j
                         If oLineNode.FromNode = -1 Then
                             oLineNode.FromNode = NodeNo
+                            oLineNode.ToNode = NodeNo
                         Else
                             oLineNode.ToNode = NodeNo
                         End If
