@@ -1791,7 +1791,7 @@ Public Class clsGraphics
             drawObject.MattLinjexy(xyscalegeom, cyraDex.Construction.CurrentReinforcment.Lengd, 0, 0, False)
         Else
             drawObject.zstartpaper = zstart
-            drawObject.zstartgeom = zstart + cyraDex.Construction.Geometry.path.MaxHojd * xyscalegeom
+            drawObject.zstartgeom = cyraDex.Construction.Geometry.path.MaxHojd * xyscalegeom
             drawObject.MattLinjexy(xyscalegeom, cyraDex.Construction.CurrentReinforcment.Lengd, 0, 1, False)
         End If
 
@@ -1869,6 +1869,7 @@ Public Class clsGraphics
                     scrd = scrdn
 
                 End If
+                scrd = cyraDex.Construction.Geometry.path.scrd.num
             Next
         End If
     End Sub
@@ -2067,7 +2068,7 @@ Public Class clsGraphics
                     .xstartpaper = xstart
                     .zstartpaper = CInt(zstart2)
                     .LinjeTjocklek = enumLinjeTjocklek.etjock
-                    If kant = enumKant.eok Then
+                    If typ = enumEnvelope.min Then
                         .LineColour = enumFarg.eBlue
                     Else
                         .LineColour = enumFarg.eGreen
