@@ -96,7 +96,7 @@ Public Class clsMattLinje
       If Abs(mx2 - mx1) < 0.00001 Then
         Angle = 90
       Else
-        Angle = CShort((Atan((my2 - my1) / (mx2 - mx1)) * 180 / 3.141516))
+        Angle = CShort((Atan((my2 - my1) / (mx2 - mx1)) * 180 / System.Math.PI))
       End If
     End Get
   End Property
@@ -222,7 +222,7 @@ Public Class clsMattLinje
         dxf.Text.x = CInt((x1g + x2g) / 2 + kx)
         dxf.Text.y = CInt((y1g + y2g) / 2 + ky)
       Case enumHorizontalDxfText.eDxf_Right
-        Ax(1) = x2g + dxf.Text.GetTextLengd(Len(HStr) + 1)
+        Ax(1) = Ax(1) + dxf.Text.GetTextLengd(Len(HStr) + 1)
         dxf.Text.x = CInt(x2g + dxf.Text.GetTextLengd(1))
         dxf.Text.y = CInt(y2g + underSize + dxf.Text.GetSize * 0.2)
     End Select
