@@ -474,7 +474,7 @@ Public Class clsPathGeometry_bas
                 typ = cyraDex.InputParam.GetIndataParamText(enumInPar.eBalk_Brytpunkt_Idx_typ, idx, 0)
                 ' The "J" written by SetIndataParam is read back as a support, and so is any other
                 ' text found within "SJY".
-                val.Support = If(InStr("SJY", typ) = 0, False, True)
+                val.Support = If(String.IsNullOrEmpty(typ) OrElse InStr("SJY", typ) = 0, False, True)
                 Dim key As New SectionKey
                 key.Line = 0
                 key.Section = idx
@@ -670,8 +670,8 @@ Public Class clsPathGeometry_bas
         ' For type 10 the flange entries are added twice to the web width: bw 0.3 with 0.5 stored
         ' gives 1.3.
         If TvrTyp() = 10 Then                                               'T-tvaersnitt
-            fMatt(3) = (fbw + 2 * fMatt(3))
-            fMatt(6) = (fbw + 2 * fMatt(6))
+            fMatt(3) = (fMatt(2) + 2 * fMatt(3))
+            fMatt(6) = (fMatt(2) + 2 * fMatt(6))
         End If
     End Sub
 
