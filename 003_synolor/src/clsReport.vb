@@ -360,9 +360,8 @@ Public Class clsReport
             basCyraDex.cyraDex.doc.AddWrite({"A", "T53", "F4.2"}, {strválbar2(2), DimConcreteSLS.wkmaxbottom * 1000.0})
             basCyraDex.cyraDex.doc.AddWrite({"A", "T53", "F4.2"}, {strválbar2(3), DimConcreteSLS.Zetatop})
             basCyraDex.cyraDex.doc.AddWrite({"A", "T53", "F4.2"}, {strválbar2(4), DimConcreteSLS.Zetabottom})
+            basCyraDex.cyraDex.doc.EndTable()
         End If
-
-        basCyraDex.cyraDex.doc.EndTable()
 
         ' creep and forces for crack
         Dim strChoices3 As String() = {"SLS, Applied forces for crack control.........................@",
