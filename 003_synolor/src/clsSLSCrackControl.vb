@@ -88,6 +88,10 @@ Public Class clsSLSCrackControl
                             End If
                             mSigmact = 0
                             mSigmast = 0
+                            mSigmacc = 0
+                            mZ = 0
+                            mAID = 0
+                            mIID = 0
                             ' On the max pass, pMatt still holds the geometry chosen in the min
                             ' pass.
                             pTensionSide = .TensionSide(Ned, Med, pMatt.h, pMatt.en)
