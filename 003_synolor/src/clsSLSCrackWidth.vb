@@ -86,9 +86,9 @@ Public Class clsSLSCrackWidth
                             End If
                         End If
                         With DimConcreteSLS
-                            ' pMatt still holds the geometry of the previous pass here, or its
-                            ' defaults on the very first pass, because GetMatt runs only after the
-                            ' side is known.
+                            ' pMatt is first read for this section on the current envelope, and
+                            ' GetMatt runs again once the side is known.
+                            basCyraDex.cyraDex.Construction.Geometry.path.GetMatt(iLine, iSection, iEnvelope, pMatt)
                             pTensionSide = .TensionSide(NEd, MEd, pMatt.h, pMatt.en)
                             Select Case pTensionSide
                                 Case enumSectionTensionSide.eTop
