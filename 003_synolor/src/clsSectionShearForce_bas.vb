@@ -114,6 +114,7 @@ Public Class clsSectionShearForce_bas
         CountList.Clear()
 
         For i = 0 To NoOfSections - 1
+            SectionForce = New structSectionShearForce
             SectionForce.VEd = 0.1
             keyForce.Line = 0
             keyForce.Section = i
@@ -146,6 +147,7 @@ Public Class clsSectionShearForce_bas
     Public Sub Add(NoOfSections As Integer)
 
         For i = count(0) To NoOfSections - 1
+            SectionForce = New structSectionShearForce
             SectionForce.VEd = 0.1
             keyForce.Line = 0
             keyForce.Section = i
