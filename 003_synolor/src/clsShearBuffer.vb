@@ -260,7 +260,7 @@ Public Class clsShearBuffer
 
         For section = 0 To CurrentNoOfSections - 1
 
-            DataAccess(Line, section, x, d, vd, vc, vi, vs, fi, alpha, teta, asv, SPB, SPACE, AsvFmStatusCode, "LOAD")
+            If Not CBool(DataAccess(Line, section, x, d, vd, vc, vi, vs, fi, alpha, teta, asv, SPB, SPACE, AsvFmStatusCode, "LOAD")) Then Continue For
 
             ' Resistance series take the sign of VEd so they plot on the same side. A VEd of
             ' exactly zero counts as negative.
