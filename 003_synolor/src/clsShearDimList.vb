@@ -82,13 +82,13 @@ Public Class clsShearDimList
                 If row.SectionFrom.num <= s And s <= row.SectionToo.num Then
                     Select Case row.eAlternative
                         Case enumShearDim.eAso
-                            ' Overlapping rows of one alternative make Add throw on the repeated
-                            ' section.
-                            AsoList.Add(s, row.Aso.num)
+                            ' Where rows of one alternative overlap, the later row sets the
+                            ' section's value.
+                            AsoList(s) = row.Aso.num
                         Case enumShearDim.eBeta
-                            BetaList.Add(s, row.beta.num)
+                            BetaList(s) = row.beta.num
                         Case Else
-                            KiList.Add(s, row.ki.num)
+                            KiList(s) = row.ki.num
                     End Select
                 End If
 
