@@ -11,7 +11,7 @@ Public Class clsTrnKrd
     ' Transformationsmatris från grader, positiv (dx,dz)
     Sub TrnMatGrad(ByVal grad As Single)
         Dim vinkel As Double
-        vinkel = grad * 3.1415 / 180
+        vinkel = grad * Math.PI / 180
         TrnMat(Math.Cos(vinkel), Math.Sin(vinkel))
     End Sub
     ' Transformationsmatris från koordinatdifferenser,  positiv (dx,dz) 
