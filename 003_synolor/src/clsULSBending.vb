@@ -94,10 +94,11 @@ Public Class clsULSBending
 
         For h As Integer = 0 To list.Count - 1
             curl = list(h)
+            aIntp = 0
             For l As Integer = 0 To scrd.Count - 2
-                ' The test is strict, so a point must lie inside an interval and not on one of
-                ' its ends.
-                If scrd(l) < curl.scrd And scrd(l + 1) > curl.scrd Then
+                ' A point may lie inside an interval or on one of its ends; intervals of zero
+                ' width are skipped.
+                If scrd(l) < scrd(l + 1) And scrd(l) <= curl.scrd And scrd(l + 1) >= curl.scrd Then
                     aIntp = (amount(l + 1) - amount(l)) / (scrd(l + 1) - scrd(l))
                     aIntp = aIntp * (curl.scrd - scrd(l)) + amount(l)
                     Exit For
@@ -163,7 +164,7 @@ Public Class clsULSBending
                 xr = basCyraDex.cyraDex.Construction.Geometry.path.GetScrd(Lines(0), j + 1)
             Else
                 xr = fxmax
-                Mdm = 0
+                Mdu = 0
             End If
             Dim xx As Single = AlSnitt(Lines(0), j)
             If HasSupport Then
