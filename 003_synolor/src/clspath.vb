@@ -108,7 +108,7 @@ Public Class clsLines
             Case 2
                 Return " " & desc(nr) & " "
             Case 3
-                Return desc(nr) & "  "
+                Return desc(nr) & " "
             Case Else
                 Return Right(desc(nr), 4)
         End Select
