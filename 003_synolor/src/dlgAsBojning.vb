@@ -162,7 +162,7 @@ Public Class dlgAsBojning
                         .ColMinTal = CSng(AsBending.BendingList.Area.MinTal * 1000000.0#)
                         .ColMaxTal = CSng(AsBending.BendingList.Area.MaxTal * 1000000.0#)
                         .ColFormat = AsBending.BendingList.Area.FormatTal
-                        .ToolTip = myDelningTip(enumInputCol.Area)
+                        If AsBending.ifShowSpacing.Value Then .ToolTip = myDelningTip(enumInputCol.Area - 1) Else .ToolTip = myDelningTip(enumInputCol.Area)
                         .ColWidth = 50
 
                     Case enumInputCol.Ref
@@ -191,7 +191,7 @@ Public Class dlgAsBojning
                         .ControlTyp = enumControlTyp.eEdittal
                         .ColMinTal = CSng(AsBending.BendingList.xEnd.MinTal)
                         .ColMaxTal = CSng(AsBending.BendingList.xEnd.MaxTal)
-                        .ColFormat = AsBending.BendingList.xBeg.FormatTal
+                        .ColFormat = AsBending.BendingList.xEnd.FormatTal
                         .ToolTip = myDelningTip(enumInputCol.xEnd)
                         .ColWidth = 40
 
