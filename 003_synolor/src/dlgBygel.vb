@@ -53,7 +53,13 @@ Public Class dlgBygel
 
     Private Sub edtArea_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtArea.Validating
         If ASSkjuvning.Data.omGeDelning.Value Then
-            ASSkjuvning.Data.Delning = CShort(edtArea.Text)
+            Try
+                ASSkjuvning.Data.Delning = CShort(edtArea.Text)
+            Catch ex As InvalidCastException
+                edtArea.Text = CStr(CInt(ASSkjuvning.Data.Delning))
+            Catch ex As OverflowException
+                edtArea.Text = CStr(CInt(ASSkjuvning.Data.Delning))
+            End Try
         Else
             edtArea.Text = ASSkjuvning.Data.Area.Validatebase(edtArea.Text, e.Cancel)
         End If
@@ -78,7 +84,13 @@ Public Class dlgBygel
     End Sub
 
     Private Sub edtTeta_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtTeta.Validating
-        ASSkjuvning.Data.Teta = CSng(edtTeta.Text)
+        Try
+            ASSkjuvning.Data.Teta = CSng(edtTeta.Text)
+        Catch ex As InvalidCastException
+            e.Cancel = True
+        Catch ex As OverflowException
+            e.Cancel = True
+        End Try
     End Sub
 
     Private Sub edtAntalSkar_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtAntalSkar.Validating
