@@ -85,6 +85,9 @@ Public Class dlgInstKlassning
     ''' </summary>
     Private Sub chkClassification_CheckedChanged(sender As Object, e As EventArgs) Handles chkClassification.Click
         cyraDex.Construction.Classification.Calc.Value = chkClassification.Checked
+        cyraDex.Construction.Classification.CalcAloadsComb.Value = chkALoadComb.Checked
+        cyraDex.Construction.Classification.CalcBLoadsComb.Value = chkBLoadComb.Checked
+        cyraDex.Construction.Classification.TrafficLoadsIncluded.Value = chkTrafficLoadsIncluded.Checked
         Skriv()
     End Sub
 
