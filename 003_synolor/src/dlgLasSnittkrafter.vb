@@ -40,8 +40,8 @@ Public Class dlgLasSnittkrafter
     Dim SectionFile As String
     Dim InputFiles As New List(Of String)
     ''' <summary>
-    ''' Only ever set to True, by a drop. After any drop, OK treats a root node as an input spec
-    ''' plus its first child.
+    ''' Set to True by a drop and cleared when the tree is rebuilt. After a drop, OK treats a root
+    ''' node with children as an input spec plus its first child.
     ''' </summary>
     Dim m_newSectionForcesFile As Boolean = False
     Dim m_readFile As FileInfo
@@ -118,7 +118,7 @@ Public Class dlgLasSnittkrafter
 
             cyraDex.Construction.GetResultFile(SelectedFile)
 
-        ElseIf m_newSectionForcesFile = True Then
+        ElseIf m_newSectionForcesFile = True AndAlso FileTree.SelectedNode.Nodes.Count > 0 Then
             cyraDex.GetInputDataSpec(SelectedFile)
             cyraDex.Construction.GetIndataParam(FileTree.SelectedNode.Nodes(0).Name)
         Else
@@ -190,6 +190,7 @@ Public Class dlgLasSnittkrafter
         FileTree.ShowNodeToolTips = True
 
         FileTree.Nodes.Clear()
+        m_newSectionForcesFile = False
 
         Dim Files As New List(Of String)
 
@@ -208,7 +209,7 @@ Public Class dlgLasSnittkrafter
 
                     InputFiles.Add(filename)
                     FileTree.Nodes.Add(InputFile, filename, "folder_open", "folder_open").ToolTipText = InputFile
-                    Dim file As StreamReader = New StreamReader(InputFile)
+                    Using file As StreamReader = New StreamReader(InputFile)
                     Do While file.EndOfStream <> True
                         Dim line As String = file.ReadLine()
                         ' The line must be exactly "<File>". Only the first one in each file is
@@ -228,6 +229,7 @@ Public Class dlgLasSnittkrafter
                             Exit Do
                         End If
                     Loop
+                    End Using
                 End If
             Next InputFile
         Catch ex As Exception
@@ -453,7 +455,7 @@ Public Class dlgLasSnittkrafter
         Dim currentPoint As Point = Me.FileTree.PointToClient(New Point(e.X, e.Y))
         If currentPoint.Y + 20 > FileTree.Height Then
             SendMessage(FileTree.Handle, 277, 1, 1)
-        ElseIf currentPoint.Y < FileTree.Top + 20 Then
+        ElseIf currentPoint.Y < 20 Then
             SendMessage(FileTree.Handle, 277, 0, 1)
         End If
 
@@ -473,16 +475,16 @@ Public Class dlgLasSnittkrafter
         Dim targetNode As TreeNode = CType(FileTree.GetNodeAt(currentPoint), TreeNode)
         Dim dragNode As TreeNode = CType(e.Data.GetData(GetType(TreeNode)), TreeNode)
 
-        If targetNode IsNot Nothing Then
+        If targetNode IsNot Nothing AndAlso dragNode IsNot Nothing Then
             ' Drops go only onto root nodes, never onto the dragged node itself or anything below
             ' it.
             If Not dragNode.Equals(targetNode) AndAlso Not ContainsNode(dragNode, targetNode) And targetNode.Level = 0 Then
                 If e.Effect = DragDropEffects.Move Then
                     ' Holds the parent of the dragged node, i.e. where it came from.
                     Dim targetParent As String = dragNode.Parent.Name
-                    ' A file taken from Default swaps with the target's existing file, which goes
-                    ' back to Default.
-                    If targetParent = defaultText And targetNode.Nodes.Count > 0 Then
+                    ' A file dropped on an input node swaps with the target's existing file, which
+                    ' goes back to where the dropped file came from.
+                    If targetNode.Name <> defaultText And targetNode.Nodes.Count > 0 Then
                         ' This means that a new section force file is dropped in default
                         ' folder and the a file in default folder is moved to its correct
                         ' folder
