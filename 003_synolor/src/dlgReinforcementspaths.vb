@@ -202,7 +202,7 @@ Public Class dlgReinforcementspaths
     End Sub
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
-        If listPaths.SelectedIndex <> -1 Then
+        If listPaths.SelectedIndex <> -1 And cyraDex.Construction.ListOfReinforcement.Count > 1 Then
             With cyraDex.Construction
                 ' Nothing is saved first, so edits shown for the removed path are dropped.
                 .ListOfReinforcement.RemoveAt(listPaths.SelectedIndex)
