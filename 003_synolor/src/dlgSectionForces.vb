@@ -19,8 +19,8 @@ Public Class dlgSectionForces
                               "MEd max",
                               "VEd max"}
 
-        Dim sCornerLabelSv As String = "Section"
-        Dim sCornerLabelEn As String = "Snitt"
+        Dim sCornerLabelSv As String = "Snitt"
+        Dim sCornerLabelEn As String = "Section"
 
         If clsfrm.CurrentLanguage = enumLanguage.Sv Then
             sCornerLabel = sCornerLabelSv
