@@ -148,12 +148,13 @@ Public Class dlgSheardim
         ' Ny skjuvmått
         ShearDim = Nothing
         ShearDim = New clsShearDim
-        ' The new item is appended to both lists at the same position. At -1 it is not selected,
-        ' so edits do not relabel any row.
+        ' The new item is appended to both lists at the same position. At -1 the selection change
+        ' below does not store the new item over the previously selected row.
         ShearDimIndex = -1
         ShearDimList.list.Add(ShearDim)
 
         listShearDim.Items.Add(ShearDim.Beskrivning)
+        listShearDim.SelectedIndex = listShearDim.Items.Count - 1
     End Sub
 
     ''' <summary>
