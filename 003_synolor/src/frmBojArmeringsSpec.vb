@@ -137,6 +137,7 @@ Public Class frmBojArmeringsSpec
         bmh = Picture1.Height
 
         ' Pan offsets are rounded to whole pixels and drawObjects is passed in to be filled.
+        cyraDex.Construction.Graphics.Diagram = enumGraphics.eBendingReinforcement
         cyraDex.Construction.Graphics.Create(bmw, bmh, CInt(Me.zoom.Imgx), CInt(Me.zoom.Imgy), Me.zoom.zoom, drawObjects, False)
 
     End Sub
