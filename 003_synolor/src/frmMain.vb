@@ -653,6 +653,20 @@ Public Class frmMain
                 old_y = e.Y
                 ToolTipText.SetToolTip(Me.pictGrafik, cyraDex.Construction.MouseMove(e.X, e.Y, drawObjects))
 
+                If eShowGraphics = enumShowGraphic.exz Then
+                    For i As Integer = drawObjects.Count - 1 To 0 Step -1
+                        Dim lx As Int32 = e.X / zoom.zoom - drawObjects.Item(i).lxstart
+                        Dim lz As Int32 = e.Y / zoom.zoom - drawObjects.Item(i).lzstart
+                        If drawObjects.Item(i).bTransform Then
+                            drawObjects.Item(i).TrnKrd.lTrnKrdGL(lx, lz)
+                        End If
+                        If drawObjects.Item(i).Klickad(lx, lz) Then
+                            found = drawObjects.Item(i).bArmJarn Or drawObjects.Item(i).bBygel Or drawObjects.Item(i).bGeometri
+                            Exit For
+                        End If
+                    Next
+                End If
+
                 If found Then
 
                     Me.Cursor = Cursors.Hand
