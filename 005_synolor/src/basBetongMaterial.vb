@@ -172,7 +172,7 @@ Public Module basBetongMaterial
             FCC = SPCBTG(3)
             ' Both FCC and FCT take SPCBTG(3), so with SFAKT 0 eFct and eFctk are equal.
             FCT = SPCBTG(3)
-            FBTG(eecu1) = SPCBTG(4)
+            ECU = SPCBTG(4)
         End If
         Dim GammaKls As Single = 1
         ' National-annex factor on design strengths: 0.85 for Norway, 1 for the other annexes.
