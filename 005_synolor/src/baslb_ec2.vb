@@ -99,7 +99,7 @@ Module baslb_ec2
 
         ' fFi is in metres; only bars thicker than 32 mm get a diameter-dependent factor.
         If fFi > 0.032 Then 'över 32 mm
-            Alfa3 = (0.132 - fFi) / fFi
+            Alfa3 = (0.132 - fFi) / 0.1
         Else
             Alfa3 = 1.0#
         End If
