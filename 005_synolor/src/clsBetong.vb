@@ -26,6 +26,7 @@ Public Class clsBetong
         Set(ByVal Value As Integer)
             If (Value = 0) Then
                 mfck = 0
+                mbModifierad = True
             Else
                 ' This goes through the Desc setter, so "C25" becomes fck 25 and the class is
                 ' marked as changed.
