@@ -138,6 +138,9 @@ Public Class clsBetongMaterial
              CmUk.Modifierad() Or _
              Dmax.Modifierad() Or _
              omlbd_lbrqd.Modifierad() Or _
+             omRotera180.Modifierad() Or _
+             ArmeringAvvikandeDiam.Modifierad() Or _
+             fywd.Modifierad() Or _
              omAl15d.Modifierad())
         Return (bModif)
 
