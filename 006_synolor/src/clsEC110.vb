@@ -629,7 +629,7 @@ Public Class clsTvarsnittMatt
         ' Both terms divide by xymax, so the larger of width and height fills Size of the smaller
         ' window side. Example: window 800 x 600, Size 0.65 and xymax 500 give a scale of 0.78, so
         ' 500 draws as 390.
-        m_scalexy = Math.Min((Size * xwindow) / xymax, (Size * zwindow) / xymax)
+        m_scalexy = If(xymax > 0, Math.Min((Size * xwindow) / xymax, (Size * zwindow) / xymax), 0.0F)
 
         cDrawObject = Nothing
         cDrawObject = New clsDrawObject
@@ -650,7 +650,7 @@ Public Class clsTvarsnittMatt
         cDrawObject = New clsDrawObject
 
         cDrawObject.xstartpaper = CInt((xwindow - bmax * m_scalexy) / 2)
-        cDrawObject.zstartpaper = CInt(zwindow * 0.15 + (h.nummm) * m_scalexy)
+        cDrawObject.zstartpaper = CInt(zwindow * (top() + 0.05) + (h.nummm) * m_scalexy)
         cDrawObject.Mattlinje(m_scalexy, bmax, True)
 
         drawObjects.Add(cDrawObject)
