@@ -32,10 +32,15 @@ Public Class clsSteelInputData
 
     ''' <summary>
     ''' Index 0 means "Automatiskt" only in the eBalkPelare list. For ePelare it is "Ändmoment", so
-    ''' this is then true for end moments.
+    ''' this is then always false.
     ''' </summary>
     Public Function MomentfordelningAutomatiskt() As Boolean
-        Return Me.MomentfordelningLista.Index = 0
+        Select Case Me.m_Konstruktion
+            Case enumKonstruktion.ePelare
+                Return False
+            Case Else
+                Return Me.MomentfordelningLista.Index = 0
+        End Select
     End Function
 
     ''' <summary>
@@ -162,7 +167,7 @@ Public Class clsSteelInputData
     End Sub
 
     ''' <summary>
-    ''' Kcr is not part of this check, so a change to Kcr alone does not trigger
+    ''' Kcr is part of this check, so a change to Kcr alone also triggers
     ''' Modifierad_SetIndataParam to save.
     ''' </summary>
     Public Function Modifierad() As Boolean
@@ -172,6 +177,7 @@ Public Class clsSteelInputData
                Me.Stagad_Kontinuerligt.Modifierad Or
                Me.L1Ok.Modifierad Or
                Me.L1Uk.Modifierad Or
+               Me.Kcr.Modifierad Or
                Me.Lky.Modifierad Or
                Me.Lkz.Modifierad Or
                Me.Rot90.Modifierad
