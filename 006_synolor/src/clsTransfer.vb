@@ -41,8 +41,9 @@ Public Class clsTransfer
             Me.m_Antal = value
             ' Room for every tag of every node, e.g. 4 nodes times 28 tags gives upper bound 112.
             ' Set this before storing or reading any row, because Vektor is Nothing until then.
-            ' ReDim without Preserve clears rows already held, but the row count is not reset.
+            ' ReDim without Preserve clears rows already held, so the row count is reset too.
             ReDim Vektor(Me.m_Antal * iAntalTransferDef)
+            Me.iNumberOfRowsInVektor = 0
         End Set
     End Property
     Private tal As New clsFlyttal
@@ -131,6 +132,7 @@ Public Class clsTransfer
         Next
         Call File.SetFinalTag("Transfer")
         Call File.WriteFile()
+        writefile = True
 
 
     End Function
@@ -192,6 +194,7 @@ Public Class clsTransfer
             Loop
 
         End If
+        readfile = bFound
     End Function
     Private Sub Class_Initialize_Renamed()
         File = New clsFileXMLBuffert
