@@ -106,16 +106,18 @@ Public Class clsTravers
         ' mxmax starts at 0, so it never drops below 0 even if all shifted loads lie left of the
         ' origin.
         mxmax = 0.0#
-        ' Shifts all loads so the first one sits one step before xstart, and the first MoveLoads
-        ' then puts it on xstart. The spacing between loads is kept, and at least one load is
-        ' needed. Example: xstart 0.5, first load at 3.0 and step 0.1 give fDeltax = -2.6, so that
-        ' load starts at 0.4.
+        ' Shifts the point loads so the first load sits one step before xstart, and the first
+        ' MoveLoads then puts it on xstart. The spacing between loads is kept, and at least one
+        ' load is needed. Example: xstart 0.5, first load at 3.0 and step 0.1 give fDeltax =
+        ' -2.6, so that load starts at 0.4.
         Dim fDeltax As Single = xstart.num - clsForceFile_bas.List(0).Start.num - mStep
         Dim lastcase As clsForce
 
         For Each lastcase In clsForceFile_bas.List
-            lastcase.Start.num += fDeltax
-            mxmax = Math.Max(mxmax, lastcase.Start.num)
+            If lastcase.Typ = clsForce_bas.enumForceType.Punktkraft Then
+                lastcase.Start.num += fDeltax
+                mxmax = Math.Max(mxmax, lastcase.Start.num)
+            End If
         Next
     End Function
     ''' <summary>
@@ -131,7 +133,9 @@ Public Class clsTravers
         Else
             MoveLoads = True
             For Each lastcase In clsForceFile_bas.List
-                lastcase.Start.num += mStep
+                If lastcase.Typ = clsForce_bas.enumForceType.Punktkraft Then
+                    lastcase.Start.num += mStep
+                End If
             Next
             mszPointLoadPos = Nothing
             For Each lastcase In clsForceFile_bas.List
