@@ -7,7 +7,7 @@ Public Class dlgSnittkrafter_skv
         Dim SectionForces As New clsSectionForcesSKV
         ' Only the first load is used, so the list must hold at least one load.
         With clsForceFile_bas.List(0)
-            ForceText = "P=" & .Vanster.num.ToString("0.##") & "x(1)=" & .Start.num.ToString("0.##")
+            ForceText = "P=" & .Vanster.num.ToString("0.##")
             ForceText = ForceText & "x(1)=" & .Start.num.ToString("0.##")
         End With
 
