@@ -10,7 +10,8 @@ Public Class dlgTravers
     Sub New()
         InitializeComponent()
     End Sub
-    Private Sub dlgTravers_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub dlgTravers_Shown(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Return
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
         skriv()
         ' Reset on every show, so closing the dialog any way other than the two buttons leaves
