@@ -156,10 +156,11 @@ Partial Class dlgValBetongDim
         'dlgValBetongDim
         '
         Me.BackColor = System.Drawing.SystemColors.Control
-        Me.CancelButton = Me.OKButton
+        Me.CancelButton = Me.betongCancelButton
         Me.ClientSize = New System.Drawing.Size(404, 292)
         Me.Controls.Add(Me.Frame4)
         Me.Controls.Add(Me.Frame1)
+        Me.Controls.Add(Me.betongCancelButton)
         Me.Controls.Add(Me.OKButton)
         Me.ForeColor = System.Drawing.SystemColors.ControlText
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
