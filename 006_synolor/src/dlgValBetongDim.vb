@@ -84,7 +84,7 @@ Public Class dlgValBetongDim
         Hide() ' Dialogen stängs i och med att OKButtonClick är i gång
 
         Dim sExe As String = "synolorEc210.exe"
-        sProcessInfo = Application.StartupPath & "\" + sExe + " " + sPath
+        sProcessInfo = """" & Application.StartupPath & "\" & sExe & """ """ & sPath & """"
         Try
             ' Shell does not wait here, so the dialog is already hidden while the design program
             ' runs.
