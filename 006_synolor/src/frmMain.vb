@@ -44,7 +44,7 @@ Public Class frmMain
         Me.Label1.ForeColor = System.Drawing.Color.DarkBlue
 
 
-        Label1.Font = New Font("Segoe UI, 9pt", 9, FontStyle.Regular)
+        Label1.Font = New Font("Segoe UI", 9, FontStyle.Regular)
         Label1.Text = ""
     End Sub
     Private Sub UpdateTextTooltip()
@@ -228,6 +228,7 @@ Public Class frmMain
     ''' End stops the process at once. FormClosed does not run on this path.
     ''' </summary>
     Private Sub mnuArkiv_Exit_Click(sender As Object, e As EventArgs) Handles mnuArkiv_Exit.Click
+        cyraDex.frm.MeSetSize(Me)
         End
     End Sub
 
