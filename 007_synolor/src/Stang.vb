@@ -315,7 +315,7 @@ Public Class clsStangTyp
     End Sub
 
     Public Sub SetInAktiv(ByVal StangTypeKey As Integer)
-        GetStangTyp(StangTypeKey).Aktiv = False
+        Lista(StangTypeKey).Aktiv = False
     End Sub
 
     Public Sub SetAktivAll()
