@@ -16,6 +16,7 @@ Public Class clsElement
         Insp = New clsAlternativLista({"++", "+0", "0+", "00"}, 0)
         KnutJ = New clsHelTal(1, 99, 0)
         KnutK = New clsHelTal(1, 99, 0)
+        Typ = New clsElementType
         m_Modifierad = False
     End Sub
     '
@@ -193,8 +194,11 @@ Public Class clsElementList
     '   ta bort
     '
     Public Sub Remove(p1 As Integer)
-        ' The ids of the remaining elements stay as they were.
+        ' The ids of the remaining elements are renumbered to match their positions.
         Items.RemoveAt(p1)
+        For i As Integer = 0 To Items.Count - 1
+            Items(i).id = i
+        Next
         m_Modifierad = True
     End Sub
 End Class
