@@ -209,10 +209,10 @@ Public Class clsFrameLoads_base
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eGravitation, d, d, 0, 0, lstTks2)
 
         End If
-        If fInstPunktLast > 0 Then
+        If fInstPunktLast > 0 And lstBjlk.Count > 0 Then
             ' A point load P at midspan is replaced by the uniform load q = 2P/L, which gives the
             ' same simply supported midspan moment (PL/4 = qL²/8). For example, P = 3 kN and L = 6
-            ' m give q = 1 kN/m. At least one floor member is needed, otherwise lstBjlk(0) throws.
+            ' m give q = 1 kN/m. Without a floor member there is no span, so the load is left out.
             d = 2 * fInstPunktLast / (Getxkrd_k(lstBjlk(lstBjlk.Count - 1)) - Getxkrd_j(lstBjlk(0)))
             jLast = clsLoadType.enumStandard.eInstallations
             GKRFIL(iLast, jLast, clsForce_bas.enumForceType.Jamtutbredd, clsForce_bas.enumRiktn.eZ_riktning, d, d, 0, 0, lstBjlk)
@@ -332,8 +332,8 @@ Public Class clsFrameLoads_base
             Call clsKnutFile.KNTFIL(iKnt, xv, zKrd, KODER, "LOAD")
             Call clsKnutFile.KNTFIL(iKntK, xh, zKrd, KODER, "LOAD")
             ' And binds tighter than Or, so a member gets a part load only when at least one of
-            ' its end nodes lies strictly inside the span fxv to fxh.
-            If xv > fxv And xv < fxh Or xh > fxv And xh < fxh Then
+            ' its end nodes lies strictly inside the span fxv to fxh, or it covers the whole span.
+            If xv > fxv And xv < fxh Or xh > fxv And xh < fxh Or xv <= fxv And xh >= fxh Then
                 'Dela
                 LstStgTrpts = New List(Of Integer)
                 lKnr = lKnr + 1
