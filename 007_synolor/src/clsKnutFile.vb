@@ -13,7 +13,7 @@ Public Class clsKnutFile
     End Sub
 
     ''' <summary>
-    ''' The new ID is the current count, so IDs are 0 to n-1 only while nothing has been deleted.
+    ''' The new ID is the current count; Delete renumbers the rest, so IDs stay 0 to n-1.
     ''' </summary>
     Public Sub Add(row As clsKnut)
         row.ID = List.Count
@@ -37,17 +37,16 @@ Public Class clsKnutFile
 
     Public Sub Delete(row As clsKnut)
         If row IsNot Nothing Then
-            ' Remaining IDs are not renumbered here, leaving a gap until UpdateSetIndataParam runs
-            ' RenumberKnutIds.
+            ' Remaining IDs are renumbered here so they match the row positions sent to the engine.
             List.Remove(row)
+            RenumberKnutIds()
             Modifierad = True
             Modifierad_SetIndataParam()
         End If
     End Sub
 
     ''' <summary>
-    ''' Rows are written by list position i, not by ID; these differ after a deletion until the
-    ''' nodes are renumbered.
+    ''' Rows are written by list position i, not by ID; Delete renumbers the IDs so they match.
     ''' </summary>
     Public Sub SetIndataParam()
 
