@@ -68,6 +68,7 @@ Public Class clsLoad
         comb.Add(clsLoadType.enumStandard.eDeadweight, Gamma_G * SafetyClass.Gammad, True)
         comb.Add(clsLoadType.enumStandard.eInstallations, Gamma_G * SafetyClass.Gammad, True)
         comb.Add(clsLoadType.enumStandard.eOverheadCrane, Gamma_Q1 * OverheadCrane_psi0 * SafetyClass.Gammad, True)
+        comb.Add(clsLoadType.enumStandard.eFloorLoad, Gamma_Q1 * FloorLoad_psi0 * SafetyClass.Gammad, True)
         comb.Add(clsLoadType.enumStandard.eSnowLoadLeft, Gamma_Q1 * Roof.Snow.psi0(False) * SafetyClass.Gammad, True)
         comb.Add(clsLoadType.enumStandard.eSnowLoadRight, Gamma_Q1 * Roof.Snow.psi0(False) * SafetyClass.Gammad, True)
         comb.Add(clsLoadType.enumStandard.eWindLoadLeft, Gamma_Q1 * Roof.Wind.psi0() * SafetyClass.Gammad, True)
