@@ -502,7 +502,7 @@ Public Class clsTvarsnittMatt
         dObject = Nothing
         dObject = New clsDrawObject
         dObject.xstartpaper = (xwindow - bmax * m_scalexy) / 2
-        dObject.zstartpaper = zwindow * 0.15 + h.nummm * m_scalexy
+        dObject.zstartpaper = zwindow * (top + 0.05) + h.nummm * m_scalexy
         dObject.Mattlinje(m_scalexy, bmax, True)
         drawObjects.Add(dObject)
 
