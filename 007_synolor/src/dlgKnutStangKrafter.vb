@@ -47,7 +47,7 @@ Public Class dlgKnutStangKrafter
 
     Private Sub TreeView1_KeyDown(sender As Object, e As KeyEventArgs) Handles TreeView1.KeyDown
         If e.KeyCode = Keys.Insert Then
-            buttonAdd_Click(sender, e)
+            If buttonAddEnabled Then buttonAdd_Click(sender, e)
         ElseIf e.KeyCode = Keys.Delete Then
             If IsNothing(TreeView1.SelectedNode) = False Then
                 Dim Node As TreeNode = TreeView1.SelectedNode
@@ -144,8 +144,10 @@ Public Class dlgKnutStangKrafter
                         Force.RemoveStang(nr)
                         dlgStangNr.nr = nr
                         cyraDex.frm.ShowDlgModal(Me, dlgStangNr)
+                        If dlgStangNr.nr < 0 Then dlgStangNr.nr = nr
                         Force.AddStang(dlgStangNr.nr)
                         TreeView1.SelectedNode.Text = GetChildForceDesc(dlgStangNr.nr)
+                        TreeView1.SelectedNode.Name = GetChildForceId(Force.id, dlgStangNr.nr)
                     Case enumKnutStangKrafterKeys.eParentNodeForce
                         dlgKnutKraft.NodeForce = clsNodeForceFile.List(GetRowNo(enumKnutStangKrafterKeys.eParentNodeForce, Node.Name))
                         dlgKnutKraft.DeleteButton_Visible = False
@@ -195,7 +197,7 @@ Public Class dlgKnutStangKrafter
                     cyraDex.frm.ShowDlgModal(Me, dlgKnutKraft)
                     If IsNothing(dlgKnutKraft.NodeForce) = False Then
                         cyraDex.Construction.Load.NodeForceList.Add(dlgKnutKraft.NodeForce)
-                        TreeView1.Nodes(szRoot_NodeForce).Nodes.Add(GetParentNodeForceId(dlgKnutKraft.NodeForce.id), GetNodeForceDesc(dlgKnutKraft.NodeForce), 1)
+                        TreeView1.Nodes(szRoot_NodeForce).Nodes.Add(GetParentNodeForceId(dlgKnutKraft.NodeForce.id), GetNodeForceDesc(dlgKnutKraft.NodeForce), 2)
                         IdNodeForceList += 1
                     Else
                         MsgBox("Inga knutkrafter hittades", MsgBoxStyle.Critical, Nothing)
