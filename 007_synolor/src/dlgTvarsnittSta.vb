@@ -65,6 +65,7 @@ Public Class dlgTvarsnittSta
 		Matt.Lista.Index = cmbTvrTyp.SelectedIndex
         e.Cancel = False
         Skriv()
+		DrawGraphics()
     End Sub
     Private Sub edtEmodul_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles edtEmodul.Validating
         ' e.Cancel is passed ByRef, so the validator can cancel and keep focus in the box. The
