@@ -156,6 +156,7 @@
         Me.ClientSize = New System.Drawing.Size(401, 288)
         Me.Controls.Add(Me.Frame1)
         Me.Controls.Add(Me.Frame4)
+        Me.Controls.Add(Me.CancelBtn)
         Me.Controls.Add(Me.OKButton)
         Me.ForeColor = System.Drawing.SystemColors.ControlText
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
