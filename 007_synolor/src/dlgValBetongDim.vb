@@ -61,6 +61,7 @@ Public Class dlgValBetongDim
 
                 Catch ex As System.ArgumentOutOfRangeException
                     ErrMess = ErrMess & "Kunde inte hitta Stången med id " & oStang.ID & vbCrLf
+                    Continue For
                 End Try
 
 
