@@ -83,12 +83,13 @@ Public Class clsEcNad
         End Get
         Set(ByVal Value As String)
             Dim v As String = Value
-            ' Nothing, or any text starting with "S", selects the default. Otherwise the text must
-            ' equal a NadList entry, and its position becomes the enum value.
+            ' Nothing, or any text starting with "S", selects the default. Otherwise the position of
+            ' the matching NadList entry becomes the enum value; unmatched text selects the default.
             If v = Nothing Or Left(v, 1) = "S" Then
                 eNad = eNadDefault
             Else
                 eNad = NadList.FindIndex(Function(x) x = v)
+                If eNad = -1 Then eNad = eNadDefault
             End If
         End Set
     End Property
