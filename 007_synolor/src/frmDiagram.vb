@@ -135,14 +135,13 @@ Public Class frmDiagram
                         DrawObject.DiagramTyp = enumDiagramTyp.eTvarkraft And bTvarkraft Or
                         DrawObject.DiagramTyp = enumDiagramTyp.eNedbojning And bNedbojning Then
                 If DrawObject.Klickad(lx, lz) Then
-                    ' The divisor is chosen by the first set flag (moment, shear, deflection), not
-                    ' by DrawObject.DiagramTyp, so with moment and shear both shown every value
-                    ' uses the moment scale.
-                    If bMoment Then
+                    ' The divisor is chosen by DrawObject.DiagramTyp, so each value uses the scale
+                    ' of its own diagram.
+                    If DrawObject.DiagramTyp = enumDiagramTyp.emoment Then
                         Return (DrawObject.zvalue(False) / cyraDex.Construction.Graphics.Snittkraft.Moment.Skala).ToString("#0.#")
-                    ElseIf bTvarkraft Then
+                    ElseIf DrawObject.DiagramTyp = enumDiagramTyp.eTvarkraft Then
                         Return (DrawObject.zvalue(False) / cyraDex.Construction.Graphics.Snittkraft.Tvarkraft.Skala).ToString("#0.#")
-                    ElseIf bNedbojning Then
+                    ElseIf DrawObject.DiagramTyp = enumDiagramTyp.eNedbojning Then
                         Return (DrawObject.zvalue(False) / cyraDex.Construction.Graphics.Snittkraft.Nebojning.Skala).ToString("#0.#")
                     End If
                 End If
