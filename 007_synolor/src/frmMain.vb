@@ -178,8 +178,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuArkiv_OpenFil_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArkiv_Open.Click
-        saveChanges()
-        OpenFile()
+        If saveChanges() Then OpenFile()
     End Sub
 
     Private Sub OpenFile()
@@ -311,8 +310,7 @@ Public Class frmMain
         ' Buttons are matched by Name, so every toolstrip item needs a unique name.
         Select Case e.ClickedItem.Name
             Case buttonOpen.Name
-                saveChanges()
-                OpenFile()
+                If saveChanges() Then OpenFile()
             Case buttonSave.Name
                 cyraDex.Construction.CheckModifierad(False)
                 SaveFile()
@@ -738,8 +736,7 @@ Public Class frmMain
     Private Sub mnuArkiv_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArkiv_Exit.Click
         ' End stops the process at once without raising FormClosing, so the save prompt here is
         ' the only one.
-        saveChanges()
-        End
+        If saveChanges() Then End
     End Sub
 
     Private Sub me_FormClosing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.FormClosing
