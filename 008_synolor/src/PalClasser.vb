@@ -337,6 +337,7 @@ Public Class clsPalDataFile
     End Function
     Public Sub Delete(ByVal row As clsPalData)
         List.Remove(row)
+        mModifierad = True
     End Sub
     Public Sub SetIndataParam()
         Dim irad As Integer = 0
