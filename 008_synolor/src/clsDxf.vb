@@ -476,13 +476,11 @@ Public Class clsDxf
             iymin = Math.Min(y(cnt1), iymin)
         Next
         'Kolla om något av kvadratens hörn finns innanför rektangeln
-        bValue = (ixmax > ixwmin - -0.001 And ixmax < ixwmax + -0.001) Or _
-            (ixmin > ixwmin - -0.001 And ixmin < ixwmax + -0.001) Or
-            (iymax > iywmin - -0.001 And iymax < iywmax + -0.001) Or
-            (iymin > iywmin - -0.001 And iymin < iywmax + -0.001)
+        bValue = (ixmax > ixwmin - -0.001 And ixmin < ixwmax + -0.001) And _
+            (iymax > iywmin - -0.001 And iymin < iywmax + -0.001)
         ' Each bound is moved 0.001 inward (ixwmin - -0.001 is ixwmin + 0.001), so a value counts
-        ' as inside only when it is inside by more than that. This is a per-axis pre-check on the
-        ' extremes; the vertex and crossing tests below decide what is written.
+        ' as inside only when it is inside by more than that. This is a pre-check that the extremes'
+        ' box overlaps the window; the vertex and crossing tests below decide what is written.
         If bValue = True Then
             'Finns minst 1 punkt innanför fönstret
             'Plotta till dess att sträckan ligger innanför fönstret
