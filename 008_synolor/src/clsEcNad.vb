@@ -22,7 +22,7 @@ Public Class clsEcNad
         Set(value As enumEcNad)
             ' The flag is raised only on a real change; Modifierad reports it once and then clears
             ' it.
-            mbModifierad = Not (value = eNad)
+            mbModifierad = mbModifierad Or Not (value = eNad)
             eNad = value
         End Set
     End Property
@@ -33,7 +33,7 @@ Public Class clsEcNad
             Return eNad = enumEcNad.eSweden_EKS9 Or eNad = enumEcNad.eSweden_EKS10 Or eNad = enumEcNad.eSweden_EKS11 Or eNad = enumEcNad.eSweden_EKS12 Or eNad = enumEcNad.eSweden_BFS2024_6
         End Get
         Set(value As Boolean)
-            mbModifierad = Not value = eNad
+            mbModifierad = mbModifierad Or Not (eNad = eNadDefault)
             ' Any assignment, True or False, resets the annex to the Swedish default.
             eNad = eNadDefault
         End Set
@@ -95,6 +95,7 @@ Public Class clsEcNad
                 eNad = eNadDefault
             Else
                 eNad = NadList.FindIndex(Function(ByVal x As String) x = szNad)
+                If (eNad = -1) Then eNad = eNadDefault
             End If
         End Set
     End Property
