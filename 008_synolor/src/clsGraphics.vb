@@ -516,7 +516,7 @@ Public Class clsGraphics
         Dim yorigopaper As Single
         Dim xorigopaper As Single
         Dim scalexy As Single
-        Dim delta As Single
+        Dim delta As Single = 1.5
         Dim iAntalKoordinater As Short
 
         Dim gm(1, 6) As Single
