@@ -106,6 +106,7 @@ Public Class clsLasterFile
     End Function
     Public Sub Delete(ByVal row As clsLast)
         List.Remove(row)
+        mModifierad = True
     End Sub
 
     Public Sub SetIndataParam()
