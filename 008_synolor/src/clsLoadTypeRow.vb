@@ -79,7 +79,7 @@ Public MustInherit Class clsLoadType_Base
         Set(ByVal value As Boolean)
             ' The free/bound flag is kept on the shared row, so setting it changes every load of
             ' this type.
-            mModifierad = Lista(Typ).Modifierad(value)
+            If Lista(Typ).Modifierad(value) Then mModifierad = True
         End Set
     End Property
 
@@ -173,8 +173,8 @@ Public MustInherit Class clsLoadType_Base
         End If
         Return False
     End Function
-    Public Shared Function Text_base_1(ByVal typ As Integer) As Boolean
-        If typ < Lista.Count Then
+    Public Shared Function Text_base_1(ByVal typ As Integer) As String
+        If typ <= Lista.Count Then
             Return Lista(typ - 1).Desc
         Else
             Return CStr(Nothing)
