@@ -113,7 +113,7 @@ Public Class clsMattLinje
             If Abs(mx2 - mx1) < 0.00001 Then
                 Angle = 90
             Else
-                Angle = System.Math.Atan((my2 - my1) / (mx2 - mx1)) * 180 / 3.141516
+                Angle = System.Math.Atan((my2 - my1) / (mx2 - mx1)) * 180 / System.Math.PI
             End If
         End Get
     End Property
@@ -272,7 +272,7 @@ Public Class clsMattLinje
                     dxf.Text.x = (xt1 + xt2) / 2 + dx
                     dxf.Text.y = (yt1 + yt2) / 2 + dy
                 Case enumHorizontalDxfText.eDxf_Right
-                    x(1) = xt2 + dxf.Text.GetTextLengd(Len(txtLangd) + 1)
+                    x(1) = x(1) + dxf.Text.GetTextLengd(Len(txtLangd) + 1)
                     dxf.Text.x = xt2 + dxf.Text.GetTextLengd(1)
                     dxf.Text.y = yt2 + dml + ldx
             End Select
