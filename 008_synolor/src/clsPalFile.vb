@@ -62,6 +62,7 @@ Public Class clsPalFile
     ''' </summary>
     Public Sub Delete(ByVal row As clsPale)
         List.Remove(row)
+        mModifierad = True
     End Sub
     ''' <summary>
     ''' Old items are deleted first so that a shorter list leaves no stale rows behind. Each row is
@@ -72,6 +73,7 @@ Public Class clsPalFile
 
 
         cyraDex.InputParam.DeleteIndataParamItems(enumInPar.ePale_Idx_typ)
+        cyraDex.InputParam.DeleteIndataParamItems(enumInPar.ePale_Idx_typtension)
         cyraDex.InputParam.DeleteIndataParamItems(enumInPar.ePale_Idx_alpha)
         cyraDex.InputParam.DeleteIndataParamItems(enumInPar.ePale_Idx_xkrd)
         cyraDex.InputParam.DeleteIndataParamItems(enumInPar.ePale_Idx_ykrd)
