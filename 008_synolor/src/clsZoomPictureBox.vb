@@ -178,8 +178,8 @@ Public Class clsZoomPictureBox
         pictGrafikHolderPanel.Height = pictGrafik.Height
         pictGrafik.Top = orgTop
         pictGrafik.Left = orgLeft
-        _imgx = orgTop
-        _imgy = orgLeft
+        _imgx = orgLeft
+        _imgy = orgTop
         ' When zoom is omitted, the starting zoom is restored.
         If zoom <> Single.MinValue Then
             Me.zoom = zoom
@@ -187,8 +187,8 @@ Public Class clsZoomPictureBox
             Me.zoom = _orgZoom
         End If
 
-        _imgx = orgTop
-        _imgy = orgLeft
+        _imgx = orgLeft
+        _imgy = orgTop
         pictGrafik.Invalidate()
     End Sub
 
@@ -204,16 +204,16 @@ Public Class clsZoomPictureBox
         pictGrafikHolderPanel.Height = pictGrafik.Height
         pictGrafik.Top = orgTop
         pictGrafik.Left = orgLeft
-        _imgx = orgTop
-        _imgy = orgLeft
+        _imgx = orgLeft
+        _imgy = orgTop
         If zoom <> Single.MinValue Then
-            Me.zoom = zoom
+            Me.zoom = _orgZoom
         Else
             Me.zoom = _orgZoom
         End If
 
-        _imgx = orgTop
-        _imgy = orgLeft
+        _imgx = orgLeft
+        _imgy = orgTop
         pictGrafik.Invalidate()
     End Sub
 
