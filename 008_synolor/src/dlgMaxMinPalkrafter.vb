@@ -99,7 +99,7 @@ Public Class dlgMaxMinPalkrafter
         ' the grid becomes 156.
         For i = 0 To gridResultat.RowCount - 1
             gridResultat.Rows(i).Height = 18
-            m_Height += gridResultat.Rows(i).Height
+            If i < nsynligaRader Then m_Height += gridResultat.Rows(i).Height
         Next i
 
         'avstånd mellan tabell, knapp och kanter
