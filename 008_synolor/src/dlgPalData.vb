@@ -33,7 +33,7 @@ Public Class dlgPalData
 			paldata = Nothing
 		End If
 		ToolTipText.SetToolTip(edtbaddmodul, "Bäddmodulen = 50*cu enligt TVRK bro")
-		Update_rbtn()
+		If paldata IsNot Nothing Then Update_rbtn()
 		' The status stays eBreak until Next or Previous is chosen; the caller reads it through
 		' Status.
 		m_Status = enumDialogStatus.eBreak
@@ -231,8 +231,12 @@ Public Class dlgPalData
 		If listPaltyper.SelectedIndex <> -1 Then
 			' The box entry and the stored pile type are removed together so both lists keep the
 			' shared order.
-			listPaltyper.Items.RemoveAt(listPaltyper.SelectedIndex)
+			Dim idx As Integer = listPaltyper.SelectedIndex
+			listPaltyper.Items.RemoveAt(idx)
 			cyraDex.Construction.Paldatafile.Delete(paldata)
+			If listPaltyper.Items.Count > 0 Then
+				listPaltyper.SelectedIndex = Math.Min(idx, listPaltyper.Items.Count - 1)
+			End If
 		End If
 	End Sub
 End Class
