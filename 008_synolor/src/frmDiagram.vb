@@ -148,7 +148,7 @@ Public Class frmDiagram
                 ' In the max view only geometry objects with Id below IdDiff are plotted.
                 If (myObject.Id < IdDiff) And bMax Then
                     myObject.Plot(e.Graphics, True, False)
-                ElseIf bMin Then
+                ElseIf (myObject.Id >= IdDiff) And bMin Then
                     myObject.Plot(e.Graphics, True, False)
                 End If
             Else
