@@ -68,10 +68,12 @@ Public Class clsGraphics : Inherits clsGraphics_bas
         ' and heights are negative z.
         Dim koord(1, 8) As Single
 
-        ' The wall fits in 80 % of the window in both directions, and the smaller factor keeps the
-        ' proportions. Example: a 1000 × 800 window with b = 4 and h = 5 gives min(200, 128) =
-        ' 128. b and h must be non-zero.
-        ScalaFaktor = Math.Min(0.8 * xwindow / cyraDex.Construction.Lasteffekt.Stodmur.b.num, 0.8 * zwindow / cyraDex.Construction.Lasteffekt.Stodmur.h.num)
+        ' The wall fits in the width right of the reference point at 30 %, the tass in the width
+        ' left of it, each less a 5 % margin, and the height in 80 %; the smallest factor keeps the
+        ' proportions. Example: a 1000 × 800 window with b = 4, h = 5 and no tass gives
+        ' min(162.5, 128) = 128. b and h must be non-zero.
+        ScalaFaktor = Math.Min(0.65 * xwindow / cyraDex.Construction.Lasteffekt.Stodmur.b.num, 0.8 * zwindow / cyraDex.Construction.Lasteffekt.Stodmur.h.num)
+        If cyraDex.Construction.Lasteffekt.Stodmur.b_tass.num > 0 Then ScalaFaktor = Math.Min(ScalaFaktor, 0.25 * xwindow / cyraDex.Construction.Lasteffekt.Stodmur.b_tass.num)
 
 
         '* Geometri
