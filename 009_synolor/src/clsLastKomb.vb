@@ -102,7 +102,7 @@ Public Class clsLastKomb
     ReadOnly Property Nyttiglast_ULS() As Single
         Get
             comb.SetCurrentIndex(clsLoadType.enumStandard.Trafik_LM1_UDL, clsLoadCombBridge.enumGrupp.eGrupp_grp_1a)
-            If comb.Last_Faktor_ULS_Ba_Max > 0 Then
+            If comb.Last_Faktor_ULS_Bb_da2_Max > 0 Then
                 Nyttiglast_ULS = comb.Last_Faktor_ULS_Bb_da2_Max
             Else
                 Nyttiglast_ULS = 1.5
