@@ -313,8 +313,8 @@ Public Class clsLasteffektStodMur
 
                         ' Example: q1 = q2 = 10, x2 = 4 and a section at x = 1 give q = 10, M =
                         ' −45, V = 30.
-                        mMEd(i) = (-(q - mq2) * (mx2 - mx(i)) ^ 2) / 3 - (mq2 * (mx2 - mx(i)) ^ 2) / 2
-                        mVEd(i) = (q - mq2) * (mx2 - mx(i)) + mq2 * (mx2 - mx(i))
+                        mMEd(i) = (-(q - mq2) * (mx2 - mx(i)) ^ 2) / 6 - (mq2 * (mx2 - mx(i)) ^ 2) / 2
+                        mVEd(i) = (q - mq2) * (mx2 - mx(i)) / 2 + mq2 * (mx2 - mx(i))
                     End If
                 Next
 
@@ -340,8 +340,8 @@ Public Class clsLasteffektStodMur
 
                         q = mq1 + (mq2 - mq1) * mx(j) / (mx2 - mx1)
 
-                        mMEd(j) = (-(q - mq2) * (mx2 - mx(j)) ^ 2) / 3 - (mq2 * (mx2 - mx(j)) ^ 2) / 2
-                        mVEd(j) = (q - mq2) * (mx2 - mx(j)) + mq2 * (mx2 - mx(j))
+                        mMEd(j) = (-(q - mq2) * (mx2 - mx(j)) ^ 2) / 6 - (mq2 * (mx2 - mx(j)) ^ 2) / 2
+                        mVEd(j) = (q - mq2) * (mx2 - mx(j)) / 2 + mq2 * (mx2 - mx(j))
                     End If
                 Next
 
