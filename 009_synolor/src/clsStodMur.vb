@@ -249,8 +249,8 @@ Public Class clsStodMur
             Laster(mAntalLaster).q1 = t_bpl_vk.num * (gamma_btg.num - 10)
             Laster(mAntalLaster).q2 = t_bpl_hk.num * (gamma_btg.num - 10)
         ElseIf Zgvy.num < 0 Then
-            Laster(mAntalLaster).q1 = t_bpl_vk.num * gamma_btg.num - Zgvy.num * 10
-            Laster(mAntalLaster).q2 = t_bpl_hk.num * gamma_btg.num - Zgvy.num * 10
+            Laster(mAntalLaster).q1 = t_bpl_vk.num * gamma_btg.num + Zgvy.num * 10
+            Laster(mAntalLaster).q2 = t_bpl_hk.num * gamma_btg.num + Zgvy.num * 10
         Else
             Laster(mAntalLaster).q1 = t_bpl_vk.num * gamma_btg.num
             Laster(mAntalLaster).q2 = t_bpl_hk.num * gamma_btg.num
