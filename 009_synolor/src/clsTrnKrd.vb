@@ -12,7 +12,7 @@ Public Class clsTrnKrd
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim rad As Double
 
-        rad = grad * 3.1415 / 180
+        rad = grad * Math.PI / 180
         ' Cosine and sine already form a unit vector, so TrnMat's normalisation leaves them
         ' unchanged.
         Call TrnMat(CSng(Math.Cos(rad)), CSng(Math.Sin(rad)))
