@@ -40,7 +40,8 @@ Public Class dlgGeometriLaster
 
     ''' <summary>
     ''' Shown fires only the first time a form instance is displayed, so re-showing this hidden
-    ''' instance does not run these steps again.
+    ''' instance does not run these steps again; VisibleChanged reloads the boxes and resets Status
+    ''' each time the instance becomes visible.
     ''' </summary>
     Private Sub dlgGeometriLaster_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
@@ -50,6 +51,13 @@ Public Class dlgGeometriLaster
         ' eBreak stays the result unless OK or Back is clicked, so closing the dialog any other
         ' way reports eBreak.
         Me.Status = enumDialogStatus.eBreak
+    End Sub
+
+    Private Sub dlgGeometriLaster_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Me.Visible Then
+            Skriv()
+            Me.Status = enumDialogStatus.eBreak
+        End If
     End Sub
 
     ''' <summary>
