@@ -63,7 +63,9 @@ Public Class dlgLastKombinationer
     Private Sub mnuArkiv_SparaLastkombinationsfilSom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuArkiv_SparaLastkombinationsfilSom.Click
         ' The grid is copied first so the file written under the new name holds the current edits.
         GetDataFromGrid()
-        cyraDex.Construction.Lasteffekt.LastKomb.comb.FilePath = cyraDex.stdfrmFileNameGet("Lastkombinationer", "Alla filer(*.csv)|*.csv")
+        Dim NewPath As String = cyraDex.stdfrmFileNameGet("Lastkombinationer", "Alla filer(*.csv)|*.csv")
+        If NewPath = "" Then Exit Sub
+        cyraDex.Construction.Lasteffekt.LastKomb.comb.FilePath = NewPath
         cyraDex.Construction.Lasteffekt.LastKomb.comb.SetValuesToCsvFile()
         lblFil.Text = cyraDex.Construction.Lasteffekt.LastKomb.comb.FilePath
 
