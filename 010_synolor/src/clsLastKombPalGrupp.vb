@@ -484,6 +484,7 @@ Public Class clslastKombPalGrupp
             Next
 
             'Kontrollera lastfaktorer kombinerarade
+            eGrupp_1a_Dom = clsLoadCombBridge.enumGrupp.eGrupp_okand
             If Rakna Then
                 'Loopa ut vilka permanenta lastfall som ej ingår i lastgruppen
                 IndexMax = -100000000
@@ -529,10 +530,10 @@ Public Class clslastKombPalGrupp
                         LogTabell.Pz = Palkrafter.PzPale(Kraft)
                     End If
                 Next
+                ' Result per force type is the permanent sum plus the dominating group's sum, e.g. 270
+                ' + 90 = 360.
+                Resultat(Kraft) = Resultat(Kraft) + GruppLastFaktor(eGrupp_1a_Dom)
             End If
-            ' Result per force type is the permanent sum plus the dominating group's sum, e.g. 270
-            ' + 90 = 360.
-            Resultat(Kraft) = Resultat(Kraft) + GruppLastFaktor(eGrupp_1a_Dom)
             LogTabell.Snittkraftstyp = Kraft
             LogTabell.PzM2Ordningen = Palkrafter.PzM2Ordningen(Kraft)
         Next
