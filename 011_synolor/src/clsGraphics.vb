@@ -126,7 +126,9 @@ Public Class clsGraphics
         P(1, np) = b
 
         ''Beräkning är symmetrisk
-        xmax = bottomlinewidth / 2 - (basCyraDex.cyraDex.Construction.PelarTopp.a.num - basCyraDex.cyraDex.Construction.PelarTopp.aprim)
+        If basCyraDex.cyraDex.Construction.PelarTopp.typ.Value <> "U" Then
+            xmax = bottomlinewidth / 2 - (basCyraDex.cyraDex.Construction.PelarTopp.a.num - basCyraDex.cyraDex.Construction.PelarTopp.aprim)
+        End If
         np = np + 1
 
         P(0, np) = xmax
