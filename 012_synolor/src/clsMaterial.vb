@@ -49,7 +49,6 @@ Public Class clsMaterial
                                             {AsTVR.Key, .typ, .Emodul * 0.000001, .h * 1000, .bw * 1000, .bfok * 1000, .tok * 1000, .tsok * 1000, .bfuk * 1000, .tuk * 1000, .tsuk * 1000, .IY * 100000000.0, .Area * 10000})
                     End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
             cyraDex.Doc.EndTable()
         Else
@@ -81,8 +80,8 @@ Public Class clsMaterial
 
 					End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
+            cyraDex.Doc.EndTable()
 
 
             sz = {"Tvärsnitt trä.@",
