@@ -275,6 +275,7 @@ Public Class clsConcreteMaterial
             CmOk.Modifierad() Or
             CmUk.Modifierad() Or
             Dmax.Modifierad() Or
+            omRotera180.Modifierad Or
             islbrqd.Modifierad
 
         If m_eAl_Modifierad Then
