@@ -6,9 +6,8 @@ Public Class clsTrnKrd
 
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim vinkel As Double
-        ' Degrees are turned into radians with pi taken as 3.1415. With this value, 90 degrees
-        ' gives a cosine of about 4.6e-5.
-        vinkel = grad * 3.1415 / 180
+        ' Degrees are turned into radians with pi taken as System.Math.PI.
+        vinkel = grad * System.Math.PI / 180
         TrnMat(System.Math.Cos(vinkel), System.Math.Sin(vinkel))
     End Sub
 
