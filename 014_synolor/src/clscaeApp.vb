@@ -26,9 +26,7 @@ Public Class clscaeApp
                 bRubrik = False
                 szRad = "Program för dimensionering av olika typer av tvärsnitt belastade " &
                   "med moment och normalkraft. Resultat är erforderlig drag-, tryckarmering " &
-                  "och effektiv höjd." &
-                  "Program för dimensionering av olika typer av tvärsnitt belastade med moment " &
-                  "och normalkraft. Resultat är erforderlig drag-, tryckarmering och effektiv höjd."
+                  "och effektiv höjd."
             Case 1
                 bRubrik = True
                 szRad = "Teknisk beskrivning"
