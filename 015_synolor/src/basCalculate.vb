@@ -109,7 +109,9 @@ ByVal expression As String) As Double
                                     prec_op = I
                                 End If
                         End Select
-
+                    Case "e", "E"
+                        ' An exponent mark lets the next "+" or "-" be read as a sign.
+                        new_sign_ok = True
                 End Select
             End If
             ' This character can be the beginning of a sign if
@@ -221,7 +223,7 @@ ByVal expression As String) As Double
         Dim BX(20)
         Dim FUNC As String
         Dim SIFFRA As String
-        FUNC = "()-+*/"
+        FUNC = "()-+*/ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         SIFFRA = "0123456789.,;"
         I = 1
         Do
