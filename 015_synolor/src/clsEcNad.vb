@@ -32,8 +32,9 @@ Public Class clsEcNad
             Return (eNad = enumEcNad.eSweden_EKS9 Or eNad = enumEcNad.eSweden_EKS10 Or eNad = enumEcNad.eSweden_EKS11 Or eNad = enumEcNad.eSweden_EKS12 Or eNad = enumEcNad.eSweden_BFS2024_6)
         End Get
         Set(ByVal Value As Boolean)
-            mbModifierad = (CInt(Value) <> eNad)
-            eNad = eNadDefault
+            Dim nyNad As enumEcNad = If(Value, eNadDefault, CType(NadList.IndexOf("std"), enumEcNad))
+            mbModifierad = (nyNad <> eNad)
+            eNad = nyNad
         End Set
     End Property
     Public Shared Function NadDenmark() As Boolean
@@ -91,6 +92,7 @@ Public Class clsEcNad
                 eNad = eNadDefault
             Else
                 eNad = NadList.FindIndex(Function(x) x = Value)
+                If eNad = -1 Then eNad = eNadDefault
             End If
         End Set
     End Property
