@@ -121,6 +121,7 @@ Public Class clsLastVaning
 
         'EgentyngdRad
         i = 0
+        m_AntalEgentyngdRader = -1
         With cyraDex.InputParam
             ' Rows are read from index 0 up while stored data exists. Setting the current index
             ' allocates each row before it is filled.
@@ -136,6 +137,7 @@ Public Class clsLastVaning
 
         'NyttgiLastRad
         i = 0
+        m_AntalNyttigLastRader = -1
         With cyraDex.InputParam
             Do While .GetOmIndataDefinierat(enumInPar.ePlan_Nyttig_Last_rad_Kol_Grp, iPlan, i)
                 NyttigLastRad_Current = i
@@ -415,12 +417,12 @@ Public Class clsNyttigLastRad
         Dim s As String
 
         'Avgör influens och beräknar last
-        If (Me.InfYta.Length > 0) Then
+        If (Not String.IsNullOrEmpty(Me.InfYta)) Then
             s = Me.InfYta
             InfYta = basCalculate.Calculate(s)
         Else : InfYta = 0
         End If
-        If (Me.BelYta.Length > 0) Then
+        If (Not String.IsNullOrEmpty(Me.BelYta)) Then
             s = Me.BelYta
             BelYta = basCalculate.Calculate(s)
         Else : BelYta = 0
