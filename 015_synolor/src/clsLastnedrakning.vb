@@ -167,10 +167,16 @@ Public Class clsLastnedrakning
         Dim j As Int16
         m_Antal -= 1
         ' Later floors shift down one slot over the deleted one. CurrentVaning keeps its index and
-        ' so now addresses the floor that followed.
+        ' so now addresses the floor that followed, or the new last floor if the last was deleted.
         For j = m_CurrentVaning To m_Antal
             m_pLastVaning(j) = m_pLastVaning(j + 1)
         Next
+        If m_CurrentVaning > m_Antal Then m_CurrentVaning = m_Antal
+        If m_CurrentVaning >= 0 Then
+            LastVaning = m_pLastVaning(m_CurrentVaning)
+        Else
+            LastVaning = Nothing
+        End If
 
     End Sub
     Public Sub Update()
