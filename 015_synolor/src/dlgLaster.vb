@@ -67,6 +67,10 @@ Public Class dlgLaster
 
     Private Sub edtBorttag_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles edtBorttag.Click
 
+        If Me.listVaningar.Items.Count = 0 Then
+            Exit Sub
+        End If
+
         ' The list item is removed while ListIndex still names the storey being deleted.
         Me.listVaningar.Items.RemoveAt(cyraDex.Construction.Lastnedrakning.ListIndex)
         cyraDex.Construction.Lastnedrakning.Delete()
@@ -75,8 +79,8 @@ Public Class dlgLaster
             ' Keeps the index inside the remaining storeys. Deleting index 2 of 3 leaves antal 2,
             ' so the index becomes Min(2, 1) = 1.
             cyraDex.Construction.Lastnedrakning.ListIndex = System.Math.Min(cyraDex.Construction.Lastnedrakning.ListIndex, cyraDex.Construction.Lastnedrakning.antal - 1)
-            listVaningar.SelectedIndex = cyraDex.Construction.Lastnedrakning.ListIndex
             LoadFromForToGrid()
+            listVaningar.SelectedIndex = cyraDex.Construction.Lastnedrakning.ListIndex
         Else
             ' No storey is left; the selection handler ignores -1.
             Me.listVaningar.SelectedIndex = -1
@@ -93,11 +97,15 @@ Public Class dlgLaster
         cyraDex.Construction.Lastnedrakning.LastVaning.text = Me.edtVaning.Text
         ' With nothing selected there is no old entry to remove, so the name is only inserted.
         ' Otherwise it is replaced at ListIndex.
+        Dim iSelected As Integer = Me.listVaningar.SelectedIndex
         If Me.listVaningar.SelectedIndex = -1 Then
         Else
             Me.listVaningar.Items.RemoveAt(cyraDex.Construction.Lastnedrakning.ListIndex)
         End If
         Me.listVaningar.Items.Insert(cyraDex.Construction.Lastnedrakning.ListIndex, cyraDex.Construction.Lastnedrakning.LastVaning.text)
+        If iSelected <> -1 Then
+            Me.listVaningar.SelectedIndex = cyraDex.Construction.Lastnedrakning.ListIndex
+        End If
 
     End Sub
 
@@ -226,10 +234,14 @@ Public Class dlgLaster
             'Beskrivning
             .CurrentRow = 0
             .CurrentCol = 0
-            .ToolTip = szYtaTxt
+            .ToolTip = szEgentviktTxt
+
+            'Influensarea
+            .CurrentCol = 1
+            .ToolTip = szInfluenceTxt
 
             'Egen vikt
-            .CurrentCol = 1
+            .CurrentCol = 2
             .ToolTip = szEgentyngdTxt
 
             .Adjust(20)
@@ -303,10 +315,10 @@ Public Class dlgLaster
             Next col
 
             .CurrentCol = 0
-            .ToolTip = szNyttiglastTxt
+            .ToolTip = szGruppTxt
 
             .CurrentCol = 1
-            .ToolTip = szYtaTxt
+            .ToolTip = szNyttiglastTxt
 
             .CurrentCol = 2
             .ToolTip = szInfluenceTxt
