@@ -119,8 +119,9 @@ Public Class frmMain
     End Sub
 
     Public Sub OpenRecentFile()
-        Modifierad()
         cyraDex.frm.SetCaptionAndStatusBar(Me, StatusStrip1, Nothing)
+        ' Nad
+        Nad_show()
     End Sub
 
     Private Sub Modifierad()
@@ -158,6 +159,7 @@ Public Class frmMain
 
     Private Sub mnuArkiv_Exit_Click(sender As Object, e As EventArgs) Handles mnuArkiv_Exit.Click
         ' Exit
+        cyraDex.frm.MeSetSize(Me)                    ' Save window size settings
         End
     End Sub
 
@@ -192,6 +194,9 @@ Public Class frmMain
 
     Protected Overrides Sub Finalize()
         MyBase.Finalize()
+    End Sub
+
+    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         cyraDex.frm.MeSetSize(Me)                    ' Save window size settings
     End Sub
 
