@@ -7,7 +7,7 @@ Public Class clsTrnKrd
     Dim m_TM(3, 3) As Double
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim rFI As Double
-        rFI = grad * 3.1415 / 180
+        rFI = grad * Math.PI / 180
         TrnMat(CSng(Math.Cos(rFI)), CSng(Math.Sin(rFI)))
     End Sub ' TrnMatGrad
     ''' <summary>
