@@ -25,7 +25,7 @@ Public Class clscaeApp
         Select Case r
             Case 0 ' Beskrivning
                 bRubrik = False
-                szRad = "Program för dimensionering av olika typer av tvärsnitt belastade med moment och normalkraft. Resultat är erforderlig drag-, tryckarmering och effektiv höjd.Program för dimensionering av olika typer av tvärsnitt belastade med moment och normalkraft. Resultat är erforderlig drag-, tryckarmering och effektiv höjd."
+                szRad = "Program för dimensionering av olika typer av tvärsnitt belastade med moment och normalkraft. Resultat är erforderlig drag-, tryckarmering och effektiv höjd."
             Case 1 ' Teknisk beskrivning 
                 bRubrik = True
                 szRad = "Teknisk beskrivning"
