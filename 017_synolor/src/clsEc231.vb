@@ -1245,7 +1245,7 @@ Public Class clsEc231
         ' Example: lCpel 1.0, Bx 0.5 and By 0.4 give 0.707 + 0.1 = 0.807.
         lSpanY = lCpel / System.Math.Sqrt(2) + Math.Max(BX - BY, 0)
         NSTDEL(FIOK, Math.Max(ASG + lLOS, ASBOK), lSpanY, lNST, lDEL)
-        txt = "Stödarmeringen fördelas på sträckan" + Math.Round(lSpanY * 1000.0).ToString("#") + " mm Lb =" + Math.Round(LBOK * 1000.0).ToString("#") + " mm"
+        FRAMST = "Stödarmeringen fördelas på sträckan" + Math.Round(lSpanY * 1000.0).ToString("#") + " mm Lb =" + Math.Round(LBOK * 1000.0).ToString("#") + " mm"
       ElseIf PPLASS = "H" Then
         lSpanY = Math.Max(ASG * lCpel, ASBOK * Math.Max(XF(1), XF(2))) / lCpel
         NSTDEL(FIOK, lSpanY, lCpel, lNST, lDEL)
@@ -1417,7 +1417,7 @@ Public Class clsEc231
             If lRiktning = enumStrimleRiktning.Xriktning Then
               DIMMV(ll, lRiktning, .Radx.num, XStrimlaItems.Item(.Radx.num - 1).Id, XStrimlaItems.Item(.Radx.num - 1).eInspanning)
             Else
-              DIMMV(ll, lRiktning, .Rady.num, YStrimlaItems.Item(.Rady.num - 1).Id, XStrimlaItems.Item(.Radx.num - 1).eInspanning)
+              DIMMV(ll, lRiktning, .Rady.num, YStrimlaItems.Item(.Rady.num - 1).Id, YStrimlaItems.Item(.Rady.num - 1).eInspanning)
             End If
           Next
         End If
