@@ -205,8 +205,8 @@ Public Class caeMath ' This is a dummy class in order to package several methods
             ' Roots of c*x^2 + b*x + a are -b/(2c) ± sqrt(BB). Example: 2 - 3x + x^2 gives BB =
             ' 2.25 - 2 = 0.25 and roots 1.5 ± 0.5, that is 2 and 1.
             BB = (COEF(2) ^ 2) / (4.0 * COEF(3) ^ 2) - COEF(1) / COEF(3)
-            ' A BB of exactly zero (a double root) is reported as no root.
-            If BB > 0.0# Then
+            ' A BB of exactly zero (a double root) is reported as two equal roots.
+            If BB >= 0.0# Then
                 BB = System.Math.Sqrt(BB)
                 NPOLY = 2
 
@@ -216,6 +216,7 @@ Public Class caeMath ' This is a dummy class in order to package several methods
                 NPOLY = 0
             End If
         Else
+            BB = 1.0!
             ZERPO3(COEF, 0.0001, 20, BB, NLOOP)
             ' Fewer than 20 passes counts as a converged root; hitting the limit reports none.
             If NLOOP < 20 Then
