@@ -126,7 +126,7 @@ Public Class clsSection
 
             Dim i As Integer
             For i = 0 To ndz - 1
-                dzs = (i - 0.5F) * dz
+                dzs = (i + 0.5F) * dz
                 If dzs < mMatt.tfok Then
                     Bredd(i) = mMatt.bfok
                 Else
@@ -783,7 +783,7 @@ Public Class clsSection
         clsSecType.Type = Typ
     End Sub
     Public Sub Report()
-        Dim Text(9) As String
+        Dim Text(10) As String
         Text(0) = "Rektangulärt tvärsnitt, mått i mm.............................@"
         Text(1) = "T-tvärsnitt, mått i mm........................................@"
         Text(2) = "Kant-balk, mått i mm..........................................@"
@@ -793,14 +793,14 @@ Public Class clsSection
         Text(6) = "Plattstrimla med bredden 1000, mått i mm......................@"
         Text(7) = "Trågbalk, mått i mm...........................................@"
         Text(8) = "Plattbalk, mått i mm..........................................@"
-
-        Text(9) = "    h      bw     bök    tök   tsök    buk    tuk   tsuk "
+        Text(9) = "I-tvärsnitt delta bf, mått i mm...............................@"
+        Text(10) = "    h      bw     bök    tök   tsök    buk    tuk   tsuk "
         cyraDex.Doc.AddRows(2)
         ' Indexed by Typ - 1, so this array follows the list order in SetLanguage.
         cyraDex.Doc.AddText(Text(Typ - 1))
         cyraDex.Doc.AddRows(1)
 
-        cyraDex.Doc.AddText(Text(9))
+        cyraDex.Doc.AddText(Text(10))
         ' Eight values in the header's column order, each seven wide with no decimals.
         cyraDex.Doc.AddWrite(New String() {"F7.0", "F7.0", "F7.0", "F7.0", "F7.0", "F7.0", "F7.0", "F7.0"}, _
                             New Object() {h.nummm, bw.nummm, bfok.nummm, tfok.nummm, tsok.nummm, bfuk.nummm, tfuk.nummm, tsuk.nummm})
