@@ -1,14 +1,15 @@
 Public Class dlgArmeringsmangd
 
     ''' <summary>
-    ''' Shown fires only on the first display of this form instance. The tooltips, the field texts
-    ''' and eBreak are therefore set once, even if the form is hidden and shown again.
+    ''' This runs each time the form becomes visible. The tooltips, the field texts and eBreak are
+    ''' therefore set again whenever the form is hidden and shown again.
     ''' </summary>
-    Private Sub dlgArmeringsmangd_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub dlgArmeringsmangd_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Exit Sub
         ' Sätter default-knapp och ESC-knapp
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
 
-        Dim toolTip1 As New ToolTip()
+        Static toolTip1 As New ToolTip()
         ' AutomaticDelay also derives the other delays: 250 ms gives InitialDelay 250,
         ' AutoPopDelay 2500 and ReshowDelay 50.
         toolTip1.AutomaticDelay = 250
@@ -25,6 +26,7 @@ Public Class dlgArmeringsmangd
             toolTip1.SetToolTip(edtArmOkLager7, "Delning lager 7 överkant")
             toolTip1.SetToolTip(edtArmOkLager8, "Delning lager 8 överkant")
             toolTip1.SetToolTip(edtArmOkLager9, "Delning lager 9 överkant")
+            toolTip1.SetToolTip(edtArmOkLager10, "Delning lager 10 överkant")
 
             toolTip1.SetToolTip(edtArmUkLager1, "Delning lager 1 underkant")
             toolTip1.SetToolTip(edtArmUkLager2, "Delning lager 2 underkant")
@@ -35,6 +37,7 @@ Public Class dlgArmeringsmangd
             toolTip1.SetToolTip(edtArmUkLager7, "Delning lager 7 underkant")
             toolTip1.SetToolTip(edtArmUkLager8, "Delning lager 8 underkant")
             toolTip1.SetToolTip(edtArmUkLager9, "Delning lager 9 underkant")
+            toolTip1.SetToolTip(edtArmUkLager10, "Delning lager 10 underkant")
         Else
             toolTip1.SetToolTip(edtArmOkLager1, "Antal järn överkant lager 1")
             toolTip1.SetToolTip(edtArmOkLager2, "Antal järn överkant lager 2")
@@ -45,6 +48,7 @@ Public Class dlgArmeringsmangd
             toolTip1.SetToolTip(edtArmOkLager7, "Antal järn överkant lager 7")
             toolTip1.SetToolTip(edtArmOkLager8, "Antal järn överkant lager 8")
             toolTip1.SetToolTip(edtArmOkLager9, "Antal järn överkant lager 9")
+            toolTip1.SetToolTip(edtArmOkLager10, "Antal järn överkant lager 10")
 
             toolTip1.SetToolTip(edtArmUkLager1, "Antal järn underkant lager 1")
             toolTip1.SetToolTip(edtArmUkLager2, "Antal järn underkant lager 2")
@@ -55,6 +59,7 @@ Public Class dlgArmeringsmangd
             toolTip1.SetToolTip(edtArmUkLager7, "Antal järn underkant lager 7")
             toolTip1.SetToolTip(edtArmUkLager8, "Antal järn underkant lager 8")
             toolTip1.SetToolTip(edtArmUkLager9, "Antal järn underkant lager 9")
+            toolTip1.SetToolTip(edtArmUkLager10, "Antal järn underkant lager 10")
         End If
 
         ' This fills the fields and builds the drawing before m_Status is set, so the fields show
