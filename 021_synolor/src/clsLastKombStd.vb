@@ -501,7 +501,7 @@ Public Class clsLastKombStd
                     PL(huvudGrupp, idxKraft).Initialize()
                 Next
 
-                If Comb.GruppIngar(clsLoadCombBridge.enumGrupp.eGrupp_grp_1a) Then
+                If Comb.GruppIngar(huvudGrupp) Then
 
                     ' 7b.     Enveloppa lastvektor Pz med Mx eller My max eller min beroende på SnittkraftTyp och huvudlast
                     For q = 0 To 5 '       nollställ maxlasten för aktuell huvudlast
@@ -617,9 +617,10 @@ Public Class clsLastKombStd
             Else
                 SigmaMNExt = +100000000.0F
             End If
+            zHuvudgrupp = CType(0, clsLoadCombBridge.enumGrupp)
 
             For huvudGrupp As clsLoadCombBridge.enumGrupp = clsLoadCombBridge.enumGrupp.eGrupp_grp_1a To clsLoadCombBridge.enumGrupp.eGrupp_grp_2
-                If Comb.GruppIngar(clsLoadCombBridge.enumGrupp.eGrupp_grp_1a) Then
+                If Comb.GruppIngar(huvudGrupp) Then
 
                     For q = 0 To 5
                         Laster(q) = Laster_Huvudlast_1a(huvudGrupp, q)
