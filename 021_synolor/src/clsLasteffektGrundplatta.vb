@@ -145,7 +145,7 @@ Public Class clsLasteffektGrundplatta
         Else
             ' The right cantilever is longer, so it gets the dense points from xright out to xend.
             Mx(0) = xbeg
-            Mx(1) = (xleft - xbeg) / 2
+            Mx(1) = (xbeg + xleft) / 2
             Mx(2) = xleft
             Mx(3) = xright
             Mx(4) = xright + (xend - xright) * 0.1
