@@ -160,7 +160,7 @@ Public Class clsLasteffekt_bas
             .Last = clsLoadType.enumStandard.Egentyngd_d
             .PlusHojd = Snittkrafter.AktuellPlusHojd.num
             .Envelop = enumEnvelop.envelop_perm
-            .Pz = BY.num * (xpc.num - t_mur.num / 2) * Grundplatta.h_jord_left.num
+            .Pz = BY.num * (xpc.num - t_mur.num / 2) * Grundplatta.h_jord_left.num * Grundplatta.gamma_jord.num
             .My_ = .Pz * (((xpc.num - t_mur.num / 2) / 2) + t_mur.num / 2)
         End With
         snvalue = snvalue + 1
@@ -171,8 +171,8 @@ Public Class clsLasteffekt_bas
             .Last = clsLoadType.enumStandard.Egentyngd_jord
             .PlusHojd = Snittkrafter.AktuellPlusHojd.num
             .Envelop = enumEnvelop.envelop_Alter
-            .Pz = BY.num * (BX.num - (xpc.num + t_mur.num / 2)) * Grundplatta.h_jord_right.num
-            .My_ = .Pz * (BX.num - (xpc.num + t_mur.num / 2) + t_mur.num / 2)
+            .Pz = BY.num * (BX.num - (xpc.num + t_mur.num / 2)) * Grundplatta.h_jord_right.num * Grundplatta.gamma_jord.num
+            .My_ = .Pz * (((BX.num - (xpc.num + t_mur.num / 2)) / 2) + t_mur.num / 2)
         End With
         snvalue = snvalue + 1
 
@@ -222,7 +222,7 @@ Public Class clsLasteffekt_bas
                 ' xpc=2 and t_mur=0.8 it is 1.6.
                 Qh = (xpc.num - t_mur.num / 2)
                 .Pz = BY.num * Qh * Grundplatta.qoverlast.num
-                .My_ = .Pz * ((Qh / 2) - (t_mur.num / 2))
+                .My_ = .Pz * ((Qh / 2) + (t_mur.num / 2))
             End With
             snvalue = snvalue + 1
 
@@ -236,7 +236,7 @@ Public Class clsLasteffekt_bas
                 .Envelop = enumEnvelop.envelop_Alter
                 Qh = (BX.num - (xpc.num + t_mur.num / 2))
                 .Pz = BY.num * Qh * Grundplatta.qoverlast.num
-                .My_ = (-.Pz * (xpc.num + (t_mur.num / 2))) + (Qh / 2)
+                .My_ = -.Pz * ((Qh / 2) + (t_mur.num / 2))
             End With
             snvalue = snvalue + 1
 
