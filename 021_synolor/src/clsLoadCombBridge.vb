@@ -242,7 +242,7 @@ Public Class clsLoadCombBridge
         mNoLoadCombRows += 1
         Index(mNoLoadCombRows).Grupp = enumGrupp.eGrupp_grp_1b
         Index(mNoLoadCombRows).Last = enumStandard.Trafik_LM2
-        Index(mNoLoadCombRows).Huvudlast = enumHuvudLast.eHuvudLast_grp_2
+        Index(mNoLoadCombRows).Huvudlast = enumHuvudLast.eHuvudLast_grp_1b
         Index(mNoLoadCombRows).text = "gr1b Trafik_LM2"
         ' Grupp 2
         mNoLoadCombRows += 1
