@@ -70,9 +70,9 @@ Public MustInherit Class clsLoadType_Base
 			Return (Lista.Item(CType(Typ, Integer)).fri)
 		End Get
 		Set(ByVal Value As Boolean)
-			' This changes the shared row for this type and replaces any pending modified flag
-			' with whether the row's flag actually changed.
-			Me.mModifierad = Lista.Item(CType(Typ, Integer)).Modifierad(Value)
+			' This changes the shared row for this type and keeps any pending modified flag,
+			' also setting it when the row's flag actually changed.
+			Me.mModifierad = Lista.Item(CType(Typ, Integer)).Modifierad(Value) Or Me.mModifierad
 		End Set
 	End Property
 	Public ReadOnly Property Beskrivning() As String
