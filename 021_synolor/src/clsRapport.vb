@@ -261,7 +261,7 @@ Public Class clsRapport
 
                     ' Each eccentricity is divided by its own fraction of the plate width, and the
                     ' two ratios are combined as a vector length.
-                    Dim eccentricitet As Single = System.Math.Sqrt((e1 / (3 * .BX.num / 10)) ^ 2 + (e2 / (3 * .BY.num / 5)) ^ 2)
+                    Dim eccentricitet As Single = System.Math.Sqrt((e1 / (3 * .BX.num / 5)) ^ 2 + (e2 / (3 * .BY.num / 5)) ^ 2)
 
                     cyraDex.Doc.AddWrite(New String() {"A", "T18", "F8.2", "F8.2", "F8.2", "F8.2", "F8.1", "F8.1", "F8.1"}, New Object() {szText(enumSnittkraftTyp), Pz, e1, e2, q1, q2, qmax, eccentricitet})
                     Pzmax = System.Math.Max(Pz, Pzmax)
@@ -366,7 +366,7 @@ Public Class clsRapport
                     ' From here e1, e2 and q1 are reused to hold MEd,xmh, VEd,xmh and VEd,xvh.
                     ' This works only because ex_xm, qv1, qv2 and alfa were already derived from
                     ' their earlier values, so these steps must stay after that derivation.
-                    If cyraDex.Construction.Lasteffekt.xv_left.num > qv1 Then
+                    If cyraDex.Construction.Lasteffekt.xm_left.num > qv1 Then
                         xmax = MEdx(.xm_left.num, ex_xm, qv1, qv2, alfa, True) 'MEd,xmv
                         xmin = VEdx(.xm_left.num, ex_xm, qv1, qv2, alfa, True) 'VEd,xmv
                     Else
