@@ -162,6 +162,7 @@ Public Class clsReadBrigadeOutputFile
                         envelop = enumEnvelop.envelop_alter
                     Case "Earth Pressure"
                         LoadID = clsLoadType.enumStandard.Jordtryck_a
+                        envelop = enumEnvelop.envelop_perm
                     Case "Support Yielding"
                         LoadID = clsLoadType.enumStandard.Stodforskjutning
                         envelop = enumEnvelop.envelop_alter
