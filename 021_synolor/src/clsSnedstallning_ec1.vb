@@ -69,7 +69,7 @@ Public Class clsSnedstallning_ec1
         Dim n As Single
         Dim zeta As Single
         Dim beta As Single
-        n = AntalPelare.num
+        n = Math.Max(AntalPelare.num, 1)
         zeta = Math.Min(Math.Max(2.0# / Math.Sqrt(PelarLangd.num), 2 / 3), 1)
         ' beta falls as columns are added, so n = 4 gives sqrt(0.625) = 0.79.
         beta = Math.Sqrt(0.5 * (1 + 1 / n))
