@@ -33,9 +33,9 @@ Public Class dlgLastKombinationer
     End Sub
     Private Sub mnuArkiv_KopplaLastkombinationsfil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArkiv_KopplaLastkombinationsfil.Click
         cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath = cyraDex.stdfrmFileNameSet("Lastkombinationer", "Alla filer(*.csv)|*.csv")
-        cyraDex.Construction.Lasteffekt.LastKomb.Comb.GetValuesFromCsvFile()
         ' The label, the grid and m_FileRead are updated only when a path was chosen.
         If cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath <> "" Then
+            cyraDex.Construction.Lasteffekt.LastKomb.Comb.GetValuesFromCsvFile()
             ' Init
             lblFil.Text = cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath
 
@@ -53,9 +53,12 @@ Public Class dlgLastKombinationer
     Private Sub mnuArkiv_SparaLastkombinationsfilSom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArkiv_SparaLastkombinationsfilSom.Click
         ' Set current values in LastKomb kl
         GetDataFromGrid()
-        cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath = cyraDex.stdfrmFileNameGet("Lastkombinationer", "Alla filer(*.csv)|*.csv")
-        cyraDex.Construction.Lasteffekt.LastKomb.Comb.SetValuesToCsvFile()
-        lblFil.Text = cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath
+        Dim sPath As String = cyraDex.stdfrmFileNameGet("Lastkombinationer", "Alla filer(*.csv)|*.csv")
+        If sPath <> "" Then
+            cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath = sPath
+            cyraDex.Construction.Lasteffekt.LastKomb.Comb.SetValuesToCsvFile()
+            lblFil.Text = cyraDex.Construction.Lasteffekt.LastKomb.Comb.FilePath
+        End If
     End Sub
     Private Sub mnuArkiv_SkrivUt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuArkiv_SkrivUt.Click
         cyraDex.Construction.ReportType = enumReportType.eLastkombinationer
