@@ -6,6 +6,7 @@ Imports System.Windows.Forms
 Public Class dlgLasteffekt
     Private m_Status As enumDialogStatus
     Private m_FileRead As Boolean = False
+    Private m_GridLoaded As Boolean = False
 
     ''' <summary>
     ''' Every finished cell edit writes the whole grid back into Snittkrafter, so Antal can change
@@ -17,11 +18,13 @@ Public Class dlgLasteffekt
     End Sub
 
     ''' <summary>
-    ''' This also handles Activated, so it runs every time the form regains focus, including after
-    ''' the modal dialog opened from the file menu. Each run rebuilds the grid and reloads it from
-    ''' Snittkrafter.
+    ''' This also handles Activated, but it runs only on the first activation after the form is
+    ''' shown, and again after the modal dialog opened from the file menu. Each run rebuilds the
+    ''' grid and reloads it from Snittkrafter.
     ''' </summary>
     Private Sub dlgMd2ordning_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
+        If m_GridLoaded Then Return
+        m_GridLoaded = True
         Grid_Init()
         ' m_Status initieras innan formen visas
         m_Status = enumDialogStatus.eBreak
@@ -32,12 +35,18 @@ Public Class dlgLasteffekt
         SetDataToGridEdit()
     End Sub
 
+    Private Sub dlgLasteffekt_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then m_GridLoaded = False
+    End Sub
+
     Private Sub mnuArkiv_KopplaFil_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuArkiv_KopplaFil.Click
         cyraDex.Construction.Lasteffekt.Brigade.FilePath = cyraDex.stdfrmFileNameSet("Lasteffekter", "Alla filer(*.*)|*.*")
         ' An empty path means no file was chosen, and the earlier data is left as it is.
         If cyraDex.Construction.Lasteffekt.Brigade.FilePath <> "" Then
             cyraDex.Construction.Lasteffekt.Brigade.ReadBearing()
+            m_GridLoaded = False
             cyraDex.frm.ShowDlgModal(Me, dlgLasteffektOppna)
+            dlgMd2ordning_Shown(Me, EventArgs.Empty)
             ' FileRead becomes true only after a path was chosen, the result file was read and the
             ' dialog closed. Nothing resets it to false.
             m_FileRead = True
