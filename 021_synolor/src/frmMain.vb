@@ -189,6 +189,9 @@ Public Class frmMain
         'Markera modellen som modifierad och vad som ska uppdaters
         Call Modifierad()
 
+        'Aktivera menyer
+        Call EnableMenus()
+
         'Sätt formens caption
         cyraDex.frm.SetCaptionAndStatusBar(Me, StatusStrip1, Nothing)
     End Sub
