@@ -64,7 +64,7 @@ JordLoop:
 
 ExitJordLoop:
 		' An empty sublayer ends the list, so sublayers of a removed layer are not read again.
-		If NS < 20 Then Call FSATT(NS + 1, 0, 0, 0, "SAVE")
+		If NS < 100 Then Call FSATT(NS + 1, 0, 0, 0, "SAVE")
 
 		'BÄRANDE MARKKONSTRUKTION:
 
@@ -323,8 +323,8 @@ ExitJordLoop:
 		'INCLUDE MANIPULATION OF THE SETTLEMENTS FOR THE DIFFERENT LAYERS
 		'----------------------------------------------------------------------
 		Dim its As Integer = 2
-		Static IJORDV(20) As Integer
-		Static SATTV(20, its) As Single
+		Static IJORDV(100) As Integer
+		Static SATTV(100, its) As Single
 		If COMND = "SAVE" Then
 			IJORDV(NR) = IJORD
 			SATTV(NR, 1) = DZ
@@ -334,7 +334,7 @@ ExitJordLoop:
 			DZ = SATTV(NR, 1)
 			DSIGMA = SATTV(NR, 2)
 		ElseIf COMND = "DELE" Then
-			For i As Integer = NR To 19
+			For i As Integer = NR To 99
 				IJORDV(i) = IJORDV(i + 1)
 				For j As Integer = 1 To its
 					SATTV(i, j) = SATTV(i + 1, j)
