@@ -141,7 +141,7 @@ Module basEGVKT
 
 
         If ZGVY < 0 Then
-            ZGVK1 = Math.Min(-ZGVY - ZHK - Z0, 0)
+            ZGVK1 = Math.Min(Math.Max(-ZGVY - Z0, 0), ZHK)
         Else
             ZGVK1 = 0
         End If
