@@ -236,7 +236,7 @@ Public Class clsGraphics
     With drawobj
       .xstartpaper = xwindow / 2
       .zstartpaper = zwindow * 0.2 + zwindow * 0.12
-      .xstartgeom = -(x2 - Zskal) / 2 * Scale
+      .xstartgeom = -(y - Zskal) * Scale
       .zstartgeom = Zdjup * Scale
       .Mattlinje(Scale, x2 - Zskal, False)
       .FillColour = enumFarg.eGrey
