@@ -257,7 +257,7 @@ Public Class clsLaster
     objFileXMLBuffert.Reset()
 
     ' A value of -1 means the header has not been read yet. The first row goes to Init and sets
-    ' the count to 0, so an empty file leaves Antal at -1.
+    ' the count to 0. An empty file gets the count 0 after the loop.
     Me.m_Antal = -1
 
     Do While (objFileXMLBuffert.GetRow(szBuffRad))
@@ -283,6 +283,12 @@ Public Class clsLaster
       End If
 
     Loop
+
+    If Me.m_Antal = -1 Then
+      Me.m_Antal = 0
+    End If
+
+    Call SetEof()
 
   End Sub
 
