@@ -26,7 +26,7 @@ Public Class clsSattning
     Eta.MinTal = 0
     Eta.MaxTal = 1
     Eta.FormatTal = "0.0"
-    Eta.num = 1.2
+    Eta.num = Eta.MaxTal
 
   End Sub
 
