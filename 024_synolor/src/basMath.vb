@@ -183,7 +183,7 @@ Public Module basMath
         szRad = ftal.ToString(szFormatString)
         ' Right-aligns the text in a field as wide as the format string. "#####0.0" with 12.3
         ' gives four spaces then "12.3". The decimal separator follows the current culture.
-        Tal2RitningsText = Space(Len(szFormatString) - Len(szRad)) & szRad
+        Tal2RitningsText = Space(Math.Max(0, Len(szFormatString) - Len(szRad))) & szRad
     End Function
 
     Public Function pi() As Single
@@ -257,7 +257,7 @@ Public Class clsTrnKrd
     Private m_TM(3, 3) As Double 'Transformationsmatrisen
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim rad As Double
-        rad = grad * 3.1415 / 180
+        rad = grad * Math.PI / 180
         TrnMat(CSng(Math.Cos(rad)), CSng(Math.Sin(rad)))
     End Sub
 
