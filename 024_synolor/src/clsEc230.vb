@@ -131,9 +131,9 @@ Public Class clsEc230
         Else
             Punching.Dim_Gen(fVEd / 1000, fMEdx / 1000, fMEdy / 1000, fq / 1000, raax, raay, d, raa, u0, u1, beta, Asw_sr, uoutef, vEd, vRdc, vEdmax, vRdmax)
         End If
-        ' CInt rounds half to even. An Asw_sr of 8.0e-4 with the leg area above gives 10.19, so 10
+        ' The count is rounded up. An Asw_sr of 8.0e-4 with the leg area above gives 10.19, so 11
         ' legs.
-        antalskar = CInt(Asw_sr / Fi)
+        antalskar = CInt(Math.Ceiling(Asw_sr / Fi))
     End Function
 
     Public Sub report()
@@ -263,8 +263,8 @@ Public Class clsEc230
         cyraDex.Doc.AddWrite(New String() {"A", "T52", "F6.0"}, New Object() {T1(3), (vRdc * u1 * d / beta) * 1000.0})
         cyraDex.Doc.AddWrite(New String() {"A", "T52", "F6.3"}, New Object() {T1(4), vEdmax})
         cyraDex.Doc.AddWrite(New String() {"A", "T52", "F6.3"}, New Object() {T1(5), vRdmax})
-        ' Unlike the u1 capacity, this one is not divided by beta.
-        cyraDex.Doc.AddWrite(New String() {"A", "T52", "F6.0"}, New Object() {T1(6), (vRdmax * u0 * d) * 1000.0})
+        ' Like the u1 capacity, this one is divided by beta.
+        cyraDex.Doc.AddWrite(New String() {"A", "T52", "F6.0"}, New Object() {T1(6), (vRdmax * u0 * d / beta) * 1000.0})
 
         cyraDex.Doc.AddRows(1)
         cyraDex.Doc.AddWrite(New String() {"A", "F6.3", "A", "F7.5", "A", "F7.5", "A", "F7.5"}, New Object() {"d  (m)=", d, " ρx=", raax, " ρy=", raay, " ρ=", raa})
