@@ -88,13 +88,13 @@ Public Class clsGraphics
           If basCyraDex.cyraDex.Construction.Punching.Pelare.Typ.Value = "C" Then
             ' With xmax 5, ydim 0.2 and KantAvstY 0 the shift is 0.5 * 4.8 = 2.4 units. That puts
             ' the centre 0.1 from the slab edge, so the column face lies on the edge.
-            zc = z0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.ydim * 2 - basCyraDex.cyraDex.Construction.Punching.KantAvstY.num) * skala
+            zc = z0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.ydim - basCyraDex.cyraDex.Construction.Punching.KantAvstY.num) * skala
           Else
             zc = z0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.ydim - basCyraDex.cyraDex.Construction.Punching.KantAvstY.num) * skala
           End If
         Else
           If basCyraDex.cyraDex.Construction.Punching.Pelare.Typ.Value = "C" Then
-            xc = x0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.bx.num * 2 - basCyraDex.cyraDex.Construction.Punching.KantAvstX.num) * skala
+            xc = x0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.bx.num - basCyraDex.cyraDex.Construction.Punching.KantAvstX.num) * skala
           Else
             xc = x0 - 0.5 * (xmax - basCyraDex.cyraDex.Construction.Punching.Pelare.bx.num - basCyraDex.cyraDex.Construction.Punching.KantAvstX.num) * skala
           End If
