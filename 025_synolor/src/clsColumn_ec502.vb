@@ -100,8 +100,8 @@ Public Class clsColumn_ec502
                 Load.FormfaktorVindSug.num = -0.3F
 
             Case "D"
-                Load.Bjl_bx.num = Delning_x.num * 2.0F
-                Load.Bjl_by.num = Delning_y.num * 2.0F
+                Load.FormfaktorVindTryck.num = 0.3F
+                Load.FormfaktorVindSug.num = -0.3F
         End Select
         Load.Stagn_Vind_hb.num = Langd.num / Delning_x.num
         Load.Stagn_Vind_bxby.num = Load.Stagn_Tak_bx.num
