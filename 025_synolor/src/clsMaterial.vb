@@ -43,7 +43,6 @@ Public Class clsMaterial
                                             (.IY * 100000000.0), (.Area * 10000.0F))
                     End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
             cyraDex.Doc.EndTable()
 
@@ -73,8 +72,9 @@ Public Class clsMaterial
                                 (.h * 1000.0F), (.bw * 1000.0F), (.bfok * 1000.0F), (.tok * 1000.0F), (.tsok * 1000.0F), (.bfuk * 1000.0F), (.tuk * 1000.0F), (.tsuk * 1000.0F))
                     End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
+
+            cyraDex.Doc.EndTable()
 
             Dim lradTra() As String = {"Tvärsnitt trä.@", _
             "Tvärsnitt.................. E-modul    h    bw  ", _
