@@ -21,7 +21,7 @@ Public Class clsEcNad
         Set(ByVal Value As synolor.enumEcNad)
             ' Flagged only when the value actually changes; Modifierad reports and clears the
             ' flag.
-            mbModifierad = (Value <> eNad)
+            mbModifierad = mbModifierad Or (Value <> eNad)
             eNad = Value
         End Set
     End Property
@@ -33,7 +33,7 @@ Public Class clsEcNad
         End Get
         Set(ByVal Value As Boolean)
             ' Any assignment, True or False, resets the annex to eNadDefault.
-            mbModifierad = CInt(Value) <> eNad
+            mbModifierad = mbModifierad Or (eNadDefault <> eNad)
             eNad = eNadDefault
         End Set
     End Property
@@ -86,6 +86,9 @@ Public Class clsEcNad
                 eNad = eNadDefault
             Else
                 eNad = CType(NadList.FindIndex(Function(x) x = Value), enumEcNad)
+                If eNad = -1 Then
+                    eNad = eNadDefault
+                End If
             End If
         End Set
     End Property
