@@ -221,7 +221,7 @@ Public Class clsFireSteel4251
         Dim calccptp, calcdt As Single
         Dim phic As Single = 0
         Dim phir As Single = 0
-        tetam = 0
+        tetam = 20
         Dim t As Single
         With Me
             'g-kurvs ekvationer
