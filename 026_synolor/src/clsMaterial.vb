@@ -42,7 +42,6 @@ Public Class clsMaterial
                                             kvp.Key, .typ, .Emodul * 1e-6, .h * 1000, .bw * 1000, .bfok * 1000, .tok * 1000, .tsok * 1000, .bfuk * 1000, .tuk * 1000, .tsuk * 1000, .IY * 1E+08, .Area * 10000)
                     End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
             cyraDex.Doc.EndTable()
         Else
@@ -64,8 +63,8 @@ Public Class clsMaterial
                                                                 kvp.Key, .typ, .Emodul * 1e-6, .h * 1000, .bw * 1000, .bfok * 1000, .tok * 1000, .tsok * 1000, .bfuk * 1000, .tuk * 1000, .tsuk * 1000)
                     End If
                 End With
-                cyraDex.Doc.EndTable()
             Next
+            cyraDex.Doc.EndTable()
             Dim sHead_1() As String = {"Tvärsnitt trä.@", "Tvärsnitt.................. E-modul    h    bw  ", "  nr                            GPa    mm   mm "}
             cyraDex.Doc.BeginTable(10)
             For Each kvp As KeyValuePair(Of Integer, clsMaterialRow) In buffer
