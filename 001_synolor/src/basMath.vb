@@ -1230,7 +1230,7 @@ Public Class clsTrnKrd
     ''' </summary>
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim rad As Double
-        rad = grad * 3.1415 / 180
+        rad = grad * Math.PI / 180
         TrnMat(CType(Math.Cos(rad), Single), CType(Math.Sin(rad), Single))
     End Sub
 

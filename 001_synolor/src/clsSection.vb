@@ -1191,7 +1191,11 @@ Public Class clsSection
         For pn As Integer = 1 To lAntalArmKrd
             flamen2 = fArmYkrd(pn) - fytp
             fzlam = fArmZkrd(pn) - fztp
-            fAk = fArmArea(pn) * fAlpha
+            If fArmZkrd(pn) > fZ Then
+                fAk = fArmArea(pn) * fAlpha
+            Else
+                fAk = fArmArea(pn) * (fAlpha - 1)
+            End If
             fIyz -= flamen2 * fzlam * fAk
         Next
 

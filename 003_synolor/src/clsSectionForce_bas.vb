@@ -171,6 +171,7 @@ Public Class clsSectionForce_bas
         m_SectionForceList.Clear()
         CountList.Clear()
         For i As Integer = 0 To NoOfSections - 1
+            SectionForce = New structSectionForce_NMV
             SectionForce.MEdmax = 0.1
             keySectionForce.Line = 0 : keySectionForce.Section = i
             m_SectionForceList.Add(keySectionForce, SectionForce)
@@ -180,6 +181,7 @@ Public Class clsSectionForce_bas
     End Sub
     Public Sub Add(ByVal NoOfSections As Integer)
         For i As Integer = Count(0) To NoOfSections - 1
+            SectionForce = New structSectionForce_NMV
             SectionForce.MEdmax = 0.1
             keySectionForce.Line = 0 : keySectionForce.Section = i
             m_SectionForceList.Add(keySectionForce, SectionForce)

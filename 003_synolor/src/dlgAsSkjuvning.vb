@@ -117,7 +117,7 @@ Public Class dlgAsSkjuvning
                         .ControlTyp = enumControlTyp.eEdittal
                         .ColMinTal = CSng(AsSkjuvning.Data.xEnd.MinTal)
                         .ColMaxTal = CSng(AsSkjuvning.Data.xEnd.MaxTal)
-                        .ColFormat = AsSkjuvning.Data.xBeg.FormatTal
+                        .ColFormat = AsSkjuvning.Data.xEnd.FormatTal
 
                     Case CType(enumInputCol.Diam, Short)
                         .ToolTip = ToolTip(col)

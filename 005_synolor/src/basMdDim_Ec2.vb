@@ -344,7 +344,7 @@ Module basMdDim_Ec2
         If szComnd = "G" Then
             ' "G" takes NJTK as a given bar count and turns it into an area before the layout.
             ASTK = NJTK * Math.Pow(FITK, 2) * Math.PI / 4
-            Call INLAS(BALK, NJTAX, Z2, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, esc)
+            Call INLAS(BALK, NJTAX, Z2, FITK, CMTK, ASTK, NJTK, NLTK, JILTK, eStatusCode)
             If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then Exit Sub
             Call DEFF(H, ECT, ECC, Z2, NJTK, JILTK, NLTK, NFSTK, FSTK, DTK, FST)
             ETLAG = True          'Tension arms calculated
@@ -623,7 +623,7 @@ SOKNING:
                         'then ASTK probably was negative.
                         ASDK = Math.Max((-NBTG - FCT + NDIM) / FCC, 0)
                     End If
-                    Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, esc)
+                    Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, eStatusCode)
                     If eStatusCode = enumRebarStatusCode_ec225.GT_10Layers Then
                         ' Force exit from routine
                         Exit Sub

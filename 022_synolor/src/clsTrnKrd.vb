@@ -14,7 +14,7 @@ Public Class clsTrnKrd
 
         Dim r As Double
 
-        r = grad * 3.1415 / 180.0#
+        r = grad * Math.PI / 180.0#
         Call TrnMat(Math.Cos(r), Math.Sin(r))
 
     End Sub

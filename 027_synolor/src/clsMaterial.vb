@@ -37,7 +37,6 @@ Public Class clsMaterial
                     End If
                 End With
                 vMt = Nothing
-                cyraDex.Doc.EndTable()
             Next
             cyraDex.Doc.EndTable()
         Else
@@ -59,8 +58,8 @@ Public Class clsMaterial
                     End If
                 End With
                 vMt = Nothing 'Frigör minne
-                cyraDex.Doc.EndTable()
             Next
+            cyraDex.Doc.EndTable()
 
             Rubrik = {"Tvärsnitt trä.@",
                   "Tvärsnitt.................. E-modul    h    bw  ",
