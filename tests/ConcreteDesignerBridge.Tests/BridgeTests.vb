@@ -211,6 +211,20 @@ Public Class BridgeTests
     End Sub
 
     <Fact>
+    Public Sub NewSectionsDoNotTakeTheForcesOfTheLastEditedSection()
+        Dim c = Start()
+        c.CheckModifierad(True)
+        c.ULSBending.Force.Load(2) : c.ULSBending.Force.MEdmin.num = -200 : c.ULSBending.Force.Save(2)
+        c.NoOfSections.num = 5 : c.initialize()
+        Assert.Equal(-200, c.ULSBending.Force.GetForce(0, 2).MEdmin)
+        Assert.Equal(0, c.ULSBending.Force.GetForce(0, 4).MEdmin)
+        c.ULSBending.Force.Load(2) : c.ULSBending.Force.Save(2)
+        c.NoOfSections.num = 2 : c.initialize()
+        Assert.Equal(0, c.ULSBending.Force.GetForce(0, 0).MEdmin)
+        Assert.Equal(100, c.ULSBending.Force.GetForce(0, 0).MEdmax)
+    End Sub
+
+    <Fact>
     Public Sub ParametersSetTheAnchorageSwitch()
         Dim c = Start(Fil)
         Dim dlg As New dlgParam
@@ -434,6 +448,19 @@ Public Class BridgeTests
     End Sub
 
     <Fact>
+    Public Sub AnchorageTableCallsTheBarsOverTheSupportTopBars()
+        ' The extra bars over the middle support (x 10) take the hogging moment: they lie in the
+        ' top (the min envelope), so their row in the report's anchorage table reads ök.
+        Dim c = Start(Fil)
+        cyraDex.Doc.Dispose()
+        c.Report()
+        Dim rader = Enumerable.Range(1, cyraDex.Doc.AntalSidor).SelectMany(Function(i) cyraDex.Doc.Sida(i)).Select(Function(r) r.Text).ToList()
+        Dim i0 As Integer = rader.FindIndex(Function(r) r.StartsWith("Förankringslängd"))
+        Dim stod = rader.Skip(i0 + 4).TakeWhile(Function(r) r.Trim() <> "").Select(Function(r) r.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).Single(Function(t) CSng(t(2)) > 5)
+        Assert.Equal("ök", stod(0))
+    End Sub
+
+    <Fact>
     Public Sub PlateNormalFromTheElementNodes()
         Dim noder As New Dictionary(Of Integer, structNodeCoord)
         For Each n In {New structNodeCoord With {.Label = 1, .XCoord = 0}, New structNodeCoord With {.Label = 2, .XCoord = 2},
@@ -489,5 +516,35 @@ Public Class BridgeTests
         c.CheckModifierad()
         Assert.True(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5) < fore * 0.75!)
     End Sub
-End Class
 
+    <Fact>
+    Public Sub AShearRangeAddedByMistakeIsDeletedAtOnce()
+        Dim c = Start(Fil)
+        Dim dlg As New dlgSheardim
+        dlg.ShearDimList = c.CurrentReinforcment.ShearDimList
+        AddHandler dlg.Shown, Sub()
+                                  dlg.btnAdd.PerformClick()
+                                  dlg.btnAdd.PerformClick()
+                                  dlg.btnDelete.PerformClick()
+                                  dlg.OKButton.PerformClick()
+                              End Sub
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        Assert.Single(c.CurrentReinforcment.ShearDimList.list)
+        Assert.Equal(1, dlg.listShearDim.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GeneratedTopBarsOverTheSupportCoverTheCrackWidthSteel()
+        ' Over the middle support (x 10) the crack width asks for more top steel than ULS bending.
+        Dim c = Start(Fil)
+        Dim As5 As Single = c.SLSCrackWidth.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
+        Assert.True(As5 > c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5))
+        Dim bl = c.CurrentReinforcment.AsBending.BendingList
+        Dim topp As Single = 0
+        For i As Integer = 0 To bl.count() - 1
+            bl.Load(i)
+            If bl.Envelope = enumEnvelope.min AndAlso bl.xBeg.num <= 10 AndAlso bl.xEnd.num >= 10 Then topp += bl.Area.num * 1000000.0!
+        Next
+        Assert.True(topp >= As5)
+    End Sub
+End Class

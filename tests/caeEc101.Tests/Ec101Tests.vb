@@ -185,6 +185,41 @@ Public Class Ec101Tests
     End Sub
 
     <Fact>
+    Public Sub TaBortSistaVaningenLamnarKvarvarandeVaningsRaderOrorda()
+        Dim l As clsLastnedrakning = Ny()
+        Dim dlg As New dlgLaster
+        Visa(dlg, Sub()
+                      dlg.edtVaning.Text = "Plan 1"
+                      dlg.btnNy.PerformClick()
+                      With dlg.gridEgenvikt
+                          .CurrentRow = 0
+                          .CurrentCol = 0 : .Txt = "Bjälklag"
+                          .CurrentCol = 1 : .Txt = "5*6"
+                          .CurrentCol = 2 : .Txt = "0.25*24"
+                      End With
+                      CellEndEdit(dlg.gridEgenvikt)
+                      dlg.edtVaning.Text = "Tak"
+                      dlg.btnNy.PerformClick()
+                      With dlg.gridEgenvikt
+                          .CurrentRow = 0
+                          .CurrentCol = 0 : .Txt = "Tak"
+                          .CurrentCol = 1 : .Txt = "2"
+                          .CurrentCol = 2 : .Txt = "10"
+                      End With
+                      CellEndEdit(dlg.gridEgenvikt)
+                      ' Ta bort on the last storey: its rows must not be written into Plan 1.
+                      dlg.edtBorttag.PerformClick()
+                      Assert.Equal({"Plan 1"}, dlg.listVaningar.Items.Cast(Of String)())
+                      dlg.btnStang.PerformClick()
+                  End Sub)
+        cyraDex.Construction.Modifierad()
+        Assert.Equal(1S, l.antal)
+        l.CurrentVaning = 0
+        Assert.Equal({"Plan 1", "5*6", "0.25*24"}, {l.LastVaning.text, l.LastVaning.EgentyngdRad.InfYta, l.LastVaning.EgentyngdRad.Qinp})
+        Assert.Equal(180, l.Gk)
+    End Sub
+
+    <Fact>
     Public Sub ListanVisarVarjeNyttigLastMedQOchPsi()
         Ny()
         Dim dlg As New lstNyttigaLaster

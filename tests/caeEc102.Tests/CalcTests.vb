@@ -62,7 +62,12 @@ Public Class CalcTests
     Public Sub HuvudlastAvstangdTarBortTrafiken()
         Dim c As clsEc102 = NyModell("Trafik_LM1_TS", 0, 0, 100)
         Assert.Equal(112.5!, Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
+        ' Without group 1a the traffic still comes through group 2 with its own factor.
         c.Lasteffekt.LastKomb.Comb.HuvudLast_grp_1a = False
+        c.Modifierad()
+        Assert.Equal(84.38!, Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
+        c.Lasteffekt.LastKomb.Comb.HuvudLast_grp_1b = False
+        c.Lasteffekt.LastKomb.Comb.HuvudLast_grp_2 = False
         c.Modifierad()
         Assert.Equal(0, Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)(4))
     End Sub

@@ -50,6 +50,25 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub LandfastetsJordtyngdOchOverlastPaOstsidan()
+        cyraDex = New clscaeApp
+        With cyraDex.Construction.Lasteffekt
+            ' Defaults: BX 4, BY 7,5, xpc 2, wall 0,8, soil 1 m of 18 kN/m³, surcharge 20 kN/m².
+            .Landfaste(-1)
+            Assert.Equal(8S, .Snittkrafter.Antal)
+            ' Soil west and east of the wall: 7,5 · 1,6 · 1 · 18 = 216 kN, 1,2 m from the wall centre.
+            .Snittkrafter.Current = 2
+            Assert.Equal({216.0!, 259.2!}, {.Snittkrafter.Pz, .Snittkrafter.My_}.Select(Function(v) CSng(Math.Round(v, 2))))
+            .Snittkrafter.Current = 3
+            Assert.Equal(216, .Snittkrafter.Pz, 2)
+            Assert.Equal(259.2, Math.Abs(.Snittkrafter.My_), 2)
+            ' Surcharge on the east soil: 7,5 · 1,6 · 20 = 240 kN at the same 1,2 m on the other side.
+            .Snittkrafter.Current = 6
+            Assert.Equal({240.0!, -288.0!}, {.Snittkrafter.Pz, .Snittkrafter.My_}.Select(Function(v) CSng(Math.Round(v, 2))))
+        End With
+    End Sub
+
+    <Fact>
     Public Sub LastkombinationsfaktorerSparasOchKopplas()
         Dim path As String = IO.Path.GetTempFileName()
         cyraDex = New clscaeApp

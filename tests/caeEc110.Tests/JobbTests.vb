@@ -95,6 +95,20 @@ Public Class JobbTests
         Assert.Equal(5, r.Length)
     End Sub
 
+    ''' <summary>Travers > Upplagsreaktioner with a line load q from 2 to 4 m: only the wheel moves, the line load adds 1.5·2q·2/5 and stays put.</summary>
+    <Fact>
+    Public Sub TraversFlyttarBaraPunktlasterna()
+        Dim b As clsBeam = BalkTests.NyBalk(enumBeamLoadTypes.Travers, {5})
+        BalkTests.Last(clsForce_bas.enumForceType.Punktkraft, 50, 2)
+        Dim q As clsForce = BalkTests.Last(clsForce_bas.enumForceType.Trapets, 10, 2, 1, 10, 2)
+        b.Travers.xstart.num = 0.5 : b.Travers.xStop.num = 4.5
+        cyraDex.Info.FilePath = TempFil("kran.xml")
+        b.Travers.Reactions2csv()
+        Dim r() As String = Rader(TempFil("kran_Rmax.csv"))
+        Assert.Equal(67.5 + 1.5 * 10 * 2 * 2 / 5, CDbl(r(1).Split(";"c)(2)), 1)
+        Assert.Equal(2.0!, q.Start.num)
+    End Sub
+
     ''' <summary>Travers > Snittkrafter max/min: the moment at midspan peaks at 1.5·PL/4; x runs on over the next span.</summary>
     <Fact>
     Public Sub TraversSnittkrafterMaxMin()

@@ -127,6 +127,34 @@ Public Class Ec120Tests
     End Sub
 
     <Fact>
+    Public Sub MultiSpanRoofWithoutFloorBarsGetsTheSnowRampOnEachOneBarSlope()
+        Dim m As clsEc120 = Ny()
+        Knut(m, 0, 6, "XZY") : Knut(m, 0, 0) : Knut(m, 5, -1.5) : Knut(m, 10, 0) : Knut(m, 10, 6, "XZY")
+        Stang(m, 1, 2, enumStangTypLista.ePelarea) : Stang(m, 2, 3, enumStangTypLista.eTaksidaa)
+        Stang(m, 3, 4, enumStangTypLista.eTaksidab) : Stang(m, 4, 5, enumStangTypLista.ePelareb)
+        m.Load.Roof.Snow.Finns.Value = True
+        m.Load.Roof.Snow.GenLastTakTyp.Value = True
+        m.Load.Roof.Type.Lista.Index = 2
+        ' An installation point load with no floor bar to carry it.
+        m.Load.Floor.InstPunktLast.num = 3
+        m.GenLastTakstol()
+        ' The valley ramp of figure 5.3 spans the whole slope, here a single bar on each side.
+        Dim ramp = clsForceFile_bas.List.FindAll(Function(f) f.Typ = clsForce_bas.enumForceType.Trapets)
+        Assert.Equal({1, 2}, ramp.Select(Function(f) f.StangList(0)))
+    End Sub
+
+    <Fact>
+    Public Sub FloorLoadIsAccompanyingWithPsi0InEquation610a()
+        Dim m As clsEc120 = Ny()
+        Knut(m, 0, 0, "XZ") : Knut(m, 6, 0, "Z")
+        Stang(m, 1, 2)
+        m.Load.Floor.Q.num = 2.5!
+        m.GenLastTakstol()
+        Assert.EndsWith("6.10a", clsLoadCombFile.list(3).desc)
+        Assert.Equal(1.5 * 0.7 * m.Load.SafetyClass.Gammad, clsLoadCombFile.LoadFaktors(4)(clsLoadType.enumStandard.eFloorLoad), 2)
+    End Sub
+
+    <Fact>
     Public Sub MinBandBreddRenumbersNodesToANarrowerBand()
         Dim m As clsEc120 = Ny()
         For i As Integer = 0 To 4

@@ -137,6 +137,28 @@ Public Class Ec204Tests
     End Sub
 
     <Fact>
+    Public Sub ArmeringsmangdShownAgainShowsTheBarsChangedSinceAndKeepsThem()
+        ' The guide hides the same dialog and shows it again after the bars have changed.
+        Dim c = Start()
+        Dim dlg As New dlgArmeringsmangd
+        Visa(dlg, Sub() dlg.OKButton.PerformClick())
+        c.AsBottom.Jarn(0).num = 6
+        Dim sText As String = ""
+        Dim t As New Timer With {.Interval = 150}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               sText = dlg.edtArmUkLager1.Text
+                               dlg.ValidateChildren()
+                               dlg.OKButton.PerformClick()
+                           End Sub
+        t.Start()
+        cyraDex.frm.ShowDlgModal(Nothing, dlg)
+        t.Dispose()
+        Assert.Equal("6", sText)
+        Assert.Equal(6, c.AsBottom.Jarn(0).num)
+    End Sub
+
+    <Fact>
     Public Sub SnittkrafterDialogOutsideTheGuideClosesAndStores()
         Dim c = Start()
         Dim dlg As New dlgSnittKrafter

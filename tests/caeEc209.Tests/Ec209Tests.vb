@@ -109,14 +109,14 @@ Public Class Ec209Tests
     End Sub
 
     <Fact>
-    Public Sub TypeUKeepsTheFullWidthOnTheLeftOnly()
+    Public Sub TypeUKeepsTheFullWidthOnBothSides()
         Dim c = Start()
         c.PelarTopp.typ.Value = "U"
         Dim objs = Ritning(c, enumGraphics.ePaintMain, 800, 600)
         Dim s As Single = 0.5! * 600 / 0.53!
         Assert.Equal(6, objs.Count)
         Assert.True(Inne(objs(0), s, -0.14!, 0.45!))
-        Assert.False(Inne(objs(0), s, 0.14!, 0.45!))
+        Assert.True(Inne(objs(0), s, 0.14!, 0.45!))
         Assert.True(Inne(objs(0), s, 0.09!, 0.45!))
     End Sub
 

@@ -161,6 +161,20 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
+    Public Sub Job08_ExposureClassX0GivesTheToleranceCoverAndTheCrackWidthOfXC1()
+        Dim c = Starta()
+        Dim dlg As New dlgMiljo
+        Visa(dlg, Sub()
+                      dlg.cmbEponeringsklassOk.SelectedIndex = 0
+                      Skriv(dlg, dlg.cmbEponeringsklassOk, "X0")
+                      dlg.OKButton.PerformClick()
+                  End Sub)
+        ' X0 asks no cover beyond the 10 mm tolerance; its crack width row is that of XC1 (L100).
+        Assert.Equal(0.01!, c.BetongMaterial.CmOk.num)
+        Assert.Equal({0.45!, 0.9!}, {c.OkMiljo.wk, c.OkMiljo.zeta})
+    End Sub
+
+    <Fact>
     Public Sub Job10_ForceGridSetsTheSections()
         Dim c = Starta()
         Dim fore = Resultat(c)
@@ -287,6 +301,22 @@ Public Class Ec225Tests
         ' Tension only: the bars' capacity.
         c = Balk(804, 200, 0, 0, 80)
         Assert.Equal(0.2 / F, Resultat(c)(0), 2)
+    End Sub
+
+    <Fact>
+    Public Sub SpecialConcreteUsesItsOwnUltimateStrain()
+        ' A heavily reinforced beam of special concrete: its ultimate strain decides the
+        ' compression zone, so 2.0 per mille carries less than the default 3.5.
+        Dim c = Balk(4000, 0, 300, 0, 80)
+        With c.BetongMaterial.Betong
+            .Index = 0
+            .NonStd.fcc.num = 30 : .NonStd.fct.num = 2.0 : .NonStd.Eck.num = 33
+        End With
+        Modifierad()
+        Dim utn35 = Resultat(c)(0)
+        c.BetongMaterial.Betong.NonStd.ecu.num = 2.0
+        Modifierad()
+        Assert.True(Resultat(c)(0) > utn35 * 1.05)
     End Sub
 
     <Fact>

@@ -76,6 +76,25 @@ Public Class Ec230Tests
     End Sub
 
     <Fact>
+    Public Sub EdgeColumnRoundsTheStirrupLegsUpAndDividesTheU0CapacityByBeta()
+        Dim c = Start()
+        c.Punching.Analys.Value = True
+        c.Punching.Delningx.num = 300
+        c.Punching.Delningy.num = 300
+        c.Punching.Pelare.Plassering.Value = "K"
+        c.Punching.VEd.num = 400
+        c.Punching.MEdx.num = 30
+        c.Modifierad()
+        Dim s = Rapport(c)
+        ' 728 mm² over 78.5 mm² legs is 9.27: ten legs.
+        Assert.Contains("Asw     728 mm²", s)
+        Assert.Contains("      10 skär", s)
+        ' vRd,max u0 d / beta = 2.031 * 0.90 * 0.262 / 1.13, as vEd,max = beta VEd / (u0 d).
+        Assert.Contains("β=   1,13", s)
+        Assert.Contains("VRdc,max     422 kN", s)
+    End Sub
+
+    <Fact>
     Public Sub PerimetersAndBetaByPlacement()
         Dim p As New clsConcreteULSPunching
         Dim u0, u1, beta As Single

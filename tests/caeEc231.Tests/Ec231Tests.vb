@@ -101,6 +101,19 @@ Public Class Ec231Tests
     End Sub
 
     <Fact>
+    Public Sub EdgeColumnMomentInYFollowsTheFixityOfItsYLine()
+        Dim m As clsEc231 = Ny()
+        ' The edge Y line 1 is a column line fixed downward only; X line 2 keeps its default.
+        m.Ystrimlalista.Items(0).Id = "P"
+        m.Ystrimlalista.Items(0).eInspanning = enumInspanning.eFastNertil
+        Pelare(m, 2, 1)
+        Dim y() As Single = Statik(m, enumStrimleRiktning.Yriktning)
+        ' The column at the edge takes half the support moment.
+        Assert.True(y(1) < -0.1)
+        Assert.Equal(-y(1) / 2, y(6), 3)
+    End Sub
+
+    <Fact>
     Public Sub ThickerTopCoverNeedsMoreSupportReinforcement()
         Dim m As clsEc231 = Ny()
         Pelare(m, 2, 2)

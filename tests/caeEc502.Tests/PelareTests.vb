@@ -140,6 +140,21 @@ Public Class PelareTests
         Assert.Equal("B", h.Pelare.Halltyp.Value)
     End Sub
 
+    ''' <summary>Hall type D, an inner column chosen first: Rapport vindlaster gives it the form factors 0.3 and -0.3 over its 1.2 m.</summary>
+    <Fact>
+    Public Sub HalltypDInnerpelareFarVindensFormfaktorer()
+        Dim h As clsEc502 = NyHall()
+        h.Pelare.Halltyp.Value = "D"
+        h.CheckModifierad()
+        Using f As New frmMain
+            f.ValjPelare(Index("I1"))
+        End Using
+        Dim r As List(Of String) = Rapport(clsEc502.enumRapportTyp.eRapport_Vindlaster)
+        Assert.Contains(r, Function(s) s.StartsWith("Formfaktor tryck") And s.EndsWith((0.3).ToString("0.00")))
+        Assert.Contains(r, Function(s) s.StartsWith("Formfaktor sug") And s.EndsWith((-0.3).ToString("0.00")))
+        Assert.Contains(r, Function(s) s.StartsWith("Vindlast tryck per m pelare") And s.EndsWith((0.36).ToString("0.00") & " · qp kN/m"))
+    End Sub
+
     ''' <summary>A hall with floor loads: the chosen column carries a floor 1.2 x 3.6 m and no roof.</summary>
     <Fact>
     Public Sub BjalklagsPelare()

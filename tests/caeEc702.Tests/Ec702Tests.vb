@@ -224,4 +224,20 @@ Public Class Ec702Tests
                       "  9  Trafik_LM1_TS                 -20     1,13      -22",
                       "  9  Trafik_LM1_TS                 -21     1,13      -24"}, Trafik)
     End Sub
+
+    ''' <summary>A pile type added by Ny and removed again: the remaining type is selected, so the next edit lands on it.</summary>
+    <Fact>
+    Public Sub BorttagenPaltypValjerKvarvarandeTypForNastaAndring()
+        Start(False)
+        Dim d As New dlgPalData
+        Visa(d, d.OKButton, Sub()
+                                d.btnNy.PerformClick()
+                                d.btnDelete.PerformClick()
+                                d.edtLengd.Focus()
+                                d.edtLengd.Text = "12"
+                                d.OKButton.Focus()
+                            End Sub)
+        Assert.Equal(1, clsPalDataFile.List.Count)
+        Assert.Equal(12.0!, clsPalDataFile.List(0).lengd.num)
+    End Sub
 End Class

@@ -100,4 +100,32 @@ Public Class CalcTests
         Assert.Equal("Egentyngd bottenplatta", c.Lasteffekt.Stodmur.Beskrivning)
         Assert.Equal(51.3!, c.Lasteffekt.Stodmur.PEdz, 3)
     End Sub
+
+    <Fact>
+    Public Sub GrundvattenIPlattanLyfterBaraDenNedsanktaDelen()
+        Dim c As clsEc710 = NyModell()
+        ' Water 0.5 m up into the 0.9 m slab: (0.9 * 25 - 0.5 * 10) * 3.8 m = 66.5 kN.
+        c.Lasteffekt.Stodmur.Zgvy.num = -0.5!
+        c.CheckModifierad()
+        c.Lasteffekt.Stodmur.InitListaKrafter()
+        c.Lasteffekt.Stodmur.ListaKrafter()
+        Assert.Equal("Egentyngd bottenplatta", c.Lasteffekt.Stodmur.Beskrivning)
+        Assert.Equal(66.5!, c.Lasteffekt.Stodmur.PEdz, 3)
+    End Sub
+
+    <Fact>
+    Public Sub SmalnandeBottenplattaGerTriangeldelensMomentOchTvarkraft()
+        ' Set up as clsStodMur.Calc does the slab self-weight: 20 kN/m at the wall, 10 at the free
+        ' end 3 m away. Uniform 10: M = -45, V = 30; triangle 10 to 0: M = -10 * 3² / 6 = -15,
+        ' V = 10 * 3 / 2 = 15.
+        Dim last As New clsLasteffektStodMur
+        last.Last = enumLaster.eEgentyngd_bpl
+        last.q1 = 20 : last.q2 = 10
+        last.X1 = 0 : last.X2 = 3 : last.xm = 0 : last.xtass = 0
+        last.Genx(0, 3)
+        last.Calc()
+        last.CurrentSnitt = enumSnitt.eSnitt_bpl_0
+        Assert.Equal(-60.0!, last.MEd, 3)
+        Assert.Equal(45.0!, last.VEd, 3)
+    End Sub
 End Class

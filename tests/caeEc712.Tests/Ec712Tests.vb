@@ -127,6 +127,21 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
+    Public Sub Job04_GroundwaterAboveTheBaseLiftsOnlyTheSubmergedConcrete()
+        Starta()
+        Dim dlg As New dlgGrunddata
+        Visa(dlg, Sub()
+                      Skriv(dlg, dlg.chkCalcEgvJordtryck, "True")
+                      Skriv(dlg, dlg.edtZgvy, (-1).ToString())
+                      dlg.OKButton.PerformClick()
+                  End Sub)
+        Modifierad()
+        ' Water 1 m above the base: the 0.5 m slab (2.4 x 1) and the lowest 0.5 m of the column
+        ' (0.6 x 1) lose 10 kN/m³: 46.8 - 12 - 3.
+        Assert.Equal(31.8, Tabell("Egenvikt betong")(0).Last())
+    End Sub
+
+    <Fact>
     Public Sub Job05_UntickedStripShowsLyAndTickingSetsTheStrip()
         Dim c = Starta()
         Dim dlg As New dlgGrunddata
@@ -155,7 +170,7 @@ Public Class Ec712Tests
     <Fact>
     Public Sub Job06_GeometriRefusesLx120AndTheDrawingFollows()
         Dim c = Starta()
-        Dim matt = Ritning()(5).lxstart
+        Dim platta = Ritning()(2)
         Dim dlg As New dlgGeometri, bOk120, bOk36 As Boolean
         Visa(dlg, Sub()
                       bOk120 = Skriv(dlg, dlg.edtLx, "120")
@@ -166,7 +181,12 @@ Public Class Ec712Tests
         Assert.True(bOk36)
         Assert.True(c.CheckModifierad(False))
         Assert.Equal(3.6!, c.Geometri.lx.num)
-        Assert.NotEqual(matt, Ritning()(5).lxstart)
+        ' The slab reaches 3 m from its left edge (411 px at 240/1.75 px per m) only with lx 3.6,
+        ' and its width line starts at that edge.
+        Dim rit = Ritning()
+        Assert.False(platta.Klickad(411, 206))
+        Assert.True(rit(2).Klickad(411, 206))
+        Assert.Equal(rit(2).lxstart, rit(5).lxstart)
     End Sub
 
     <Fact>
