@@ -43,6 +43,18 @@ Public Class Ec101Tests
         GetType(DataGridView).GetMethod("OnCellEndEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, 0)})
     End Sub
 
+    ''' <summary>Ny in the load dialog: a new storey with its first dead-weight row typed in.</summary>
+    Private Shared Sub NyVaning(dlg As dlgLaster, namn As String, text As String, InfYta As String, Qinp As String)
+        dlg.edtVaning.Text = namn
+        dlg.btnNy.PerformClick()
+        With dlg.gridEgenvikt
+            .CurrentRow = 0
+            .CurrentCol = 0 : .Txt = text
+            .CurrentCol = 1 : .Txt = InfYta
+            .CurrentCol = 2 : .Txt = Qinp
+        End With
+    End Sub
+
     ''' <summary>Shows dlg modally and runs jobb once it is up.</summary>
     Private Shared Sub Visa(dlg As Form, jobb As Action)
         Dim timer As New Timer With {.Interval = 300}
@@ -145,14 +157,7 @@ Public Class Ec101Tests
         Dim l As clsLastnedrakning = Ny()
         Dim dlg As New dlgLaster
         Visa(dlg, Sub()
-                      dlg.edtVaning.Text = "Plan 1"
-                      dlg.btnNy.PerformClick()
-                      With dlg.gridEgenvikt
-                          .CurrentRow = 0
-                          .CurrentCol = 0 : .Txt = "Bjälklag"
-                          .CurrentCol = 1 : .Txt = "5*6"
-                          .CurrentCol = 2 : .Txt = "0.25*24"
-                      End With
+                      NyVaning(dlg, "Plan 1", "Bjälklag", "5*6", "0.25*24")
                       With dlg.gridNyttiglast
                           .CurrentRow = 0
                           .CurrentCol = 0 : .Num = 1
@@ -189,23 +194,9 @@ Public Class Ec101Tests
         Dim l As clsLastnedrakning = Ny()
         Dim dlg As New dlgLaster
         Visa(dlg, Sub()
-                      dlg.edtVaning.Text = "Plan 1"
-                      dlg.btnNy.PerformClick()
-                      With dlg.gridEgenvikt
-                          .CurrentRow = 0
-                          .CurrentCol = 0 : .Txt = "Bjälklag"
-                          .CurrentCol = 1 : .Txt = "5*6"
-                          .CurrentCol = 2 : .Txt = "0.25*24"
-                      End With
+                      NyVaning(dlg, "Plan 1", "Bjälklag", "5*6", "0.25*24")
                       CellEndEdit(dlg.gridEgenvikt)
-                      dlg.edtVaning.Text = "Tak"
-                      dlg.btnNy.PerformClick()
-                      With dlg.gridEgenvikt
-                          .CurrentRow = 0
-                          .CurrentCol = 0 : .Txt = "Tak"
-                          .CurrentCol = 1 : .Txt = "2"
-                          .CurrentCol = 2 : .Txt = "10"
-                      End With
+                      NyVaning(dlg, "Tak", "Tak", "2", "10")
                       CellEndEdit(dlg.gridEgenvikt)
                       ' Ta bort on the last storey: its rows must not be written into Plan 1.
                       dlg.edtBorttag.PerformClick()

@@ -34,6 +34,12 @@ Public Class Ec120Tests
         f.AddStangRange(stanger)
         m.Load.ForceList.Add(f)
     End Sub
+    ''' <summary>A roof truss on two 6 m columns: 10 m span, ridge 1.5 m above the column tops.</summary>
+    Private Shared Sub Takstol(m As clsEc120)
+        Knut(m, 0, 6, "XZY") : Knut(m, 0, 0) : Knut(m, 5, -1.5) : Knut(m, 10, 0) : Knut(m, 10, 6, "XZY")
+        Stang(m, 1, 2, enumStangTypLista.ePelarea) : Stang(m, 2, 3, enumStangTypLista.eTaksidaa)
+        Stang(m, 3, 4, enumStangTypLista.eTaksidab) : Stang(m, 4, 5, enumStangTypLista.ePelareb)
+    End Sub
     Private Shared Sub Komb(typ As clsLoadType.enumStandard)
         Dim c As New clsLoadComb(clsLoadComb.enumType.ULS, "ULS")
         c.Add(typ, 1)
@@ -108,9 +114,7 @@ Public Class Ec120Tests
     <Fact>
     Public Sub TrussLoadsAndCombinationsFromRoofAndFloor()
         Dim m As clsEc120 = Ny()
-        Knut(m, 0, 6, "XZY") : Knut(m, 0, 0) : Knut(m, 5, -1.5) : Knut(m, 10, 0) : Knut(m, 10, 6, "XZY")
-        Stang(m, 1, 2, enumStangTypLista.ePelarea) : Stang(m, 2, 3, enumStangTypLista.eTaksidaa)
-        Stang(m, 3, 4, enumStangTypLista.eTaksidab) : Stang(m, 4, 5, enumStangTypLista.ePelareb)
+        Takstol(m)
         m.Load.Roof.Snow.Finns.Value = True
         m.GenLastTakstol()
         m.CheckModifierad(False)
@@ -129,9 +133,7 @@ Public Class Ec120Tests
     <Fact>
     Public Sub MultiSpanRoofWithoutFloorBarsGetsTheSnowRampOnEachOneBarSlope()
         Dim m As clsEc120 = Ny()
-        Knut(m, 0, 6, "XZY") : Knut(m, 0, 0) : Knut(m, 5, -1.5) : Knut(m, 10, 0) : Knut(m, 10, 6, "XZY")
-        Stang(m, 1, 2, enumStangTypLista.ePelarea) : Stang(m, 2, 3, enumStangTypLista.eTaksidaa)
-        Stang(m, 3, 4, enumStangTypLista.eTaksidab) : Stang(m, 4, 5, enumStangTypLista.ePelareb)
+        Takstol(m)
         m.Load.Roof.Snow.Finns.Value = True
         m.Load.Roof.Snow.GenLastTakTyp.Value = True
         m.Load.Roof.Type.Lista.Index = 2

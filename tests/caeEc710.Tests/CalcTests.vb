@@ -92,25 +92,16 @@ Public Class CalcTests
     <Fact>
     Public Sub GrundvattenUnderPlattanGerLyftkraft()
         Dim c As clsEc710 = NyModell()
-        ' Below the slab the concrete weighs 25 - 10 kN/m³: 0.9 * 15 * 3.8 m = 51.3 kN.
-        c.Lasteffekt.Stodmur.Zgvy.num = -1
-        c.CheckModifierad()
-        c.Lasteffekt.Stodmur.InitListaKrafter()
-        c.Lasteffekt.Stodmur.ListaKrafter()
-        Assert.Equal("Egentyngd bottenplatta", c.Lasteffekt.Stodmur.Beskrivning)
-        Assert.Equal(51.3!, c.Lasteffekt.Stodmur.PEdz, 3)
-    End Sub
-
-    <Fact>
-    Public Sub GrundvattenIPlattanLyfterBaraDenNedsanktaDelen()
-        Dim c As clsEc710 = NyModell()
-        ' Water 0.5 m up into the 0.9 m slab: (0.9 * 25 - 0.5 * 10) * 3.8 m = 66.5 kN.
-        c.Lasteffekt.Stodmur.Zgvy.num = -0.5!
-        c.CheckModifierad()
-        c.Lasteffekt.Stodmur.InitListaKrafter()
-        c.Lasteffekt.Stodmur.ListaKrafter()
-        Assert.Equal("Egentyngd bottenplatta", c.Lasteffekt.Stodmur.Beskrivning)
-        Assert.Equal(66.5!, c.Lasteffekt.Stodmur.PEdz, 3)
+        ' Below the slab the concrete weighs 25 - 10 kN/m³: 0.9 * 15 * 3.8 m = 51.3 kN. Water 0.5 m
+        ' up into the 0.9 m slab lifts only that part: (0.9 * 25 - 0.5 * 10) * 3.8 m = 66.5 kN.
+        For Each fall In {({-1, 51.3!}), ({-0.5!, 66.5!})}
+            c.Lasteffekt.Stodmur.Zgvy.num = fall(0)
+            c.CheckModifierad()
+            c.Lasteffekt.Stodmur.InitListaKrafter()
+            c.Lasteffekt.Stodmur.ListaKrafter()
+            Assert.Equal("Egentyngd bottenplatta", c.Lasteffekt.Stodmur.Beskrivning)
+            Assert.Equal(fall(1), c.Lasteffekt.Stodmur.PEdz, 3)
+        Next
     End Sub
 
     <Fact>
