@@ -183,19 +183,18 @@ Public Class dlgFire
 
         Dim bitmap1 As Bitmap
         ' The bitmap has the same size as Picture1, so objects laid out for the screen fit the
-        ' copy.
+        ' copy. The clipboard keeps the bitmap, so it is not disposed here.
         bitmap1 = New Bitmap(Picture1.Width, Picture1.Height)
 
-        Dim graphics1 As Graphics
-        graphics1 = Graphics.FromImage(bitmap1)
-        graphics1.Clear(Color.White)
+        Using graphics1 As Graphics = Graphics.FromImage(bitmap1)
+            graphics1.Clear(Color.White)
 
-        For Each objitem As clsDrawObject In DrawObjects
-            objitem.Plot(graphics1, True, False)
-        Next
+            For Each objitem As clsDrawObject In DrawObjects
+                objitem.Plot(graphics1, True, False)
+            Next
+        End Using
 
         Clipboard.SetImage(bitmap1)
-        graphics1.Dispose()
 
     End Sub
 
