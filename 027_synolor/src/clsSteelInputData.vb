@@ -35,7 +35,7 @@ Public Class clsSteelInputData
     ''' "Ändmoment".
     ''' </summary>
     Function MomentfordelningAutomatiskt() As Boolean
-        Return MomentfordelningLista.Index = 0
+        Return m_Konstruktion <> enumKonstruktion.ePelare AndAlso MomentfordelningLista.Index = 0
     End Function
 
     ''' <summary>
@@ -176,6 +176,7 @@ Public Class clsSteelInputData
             Stagad_Kontinuerligt.Modifierad() Or
             L1Ok.Modifierad() Or
             L1Uk.Modifierad() Or
+            Kcr.Modifierad() Or
             Lky.Modifierad() Or
             Lkz.Modifierad() Or
             Rot90.Modifierad()
