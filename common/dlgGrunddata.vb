@@ -25,9 +25,9 @@ Public Class dlgGrunddata
             If kv.Value.Visible And kv.Key > enumBeamLoadTypes.FloorBeam Then n += 1
         Next
         frameBalktyp.Height = 28 + 26 * n
-        OKButton.Top = frameBalktyp.Bottom + 12
+        OKButton.Top = frameBalktyp.Bottom + caeFrmSize.marg
         btnBacka.Top = OKButton.Top
-        ClientSize = New Size(ClientSize.Width, OKButton.Bottom + 12)
+        ClientSize = New Size(ClientSize.Width, OKButton.Bottom + caeFrmSize.marg)
         rbBjalklag.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.FloorBeam
         rbBro.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.Bridge
         rbTravers.Checked = cyraDex.Construction.Load.BeamLoadTypes = enumBeamLoadTypes.Travers
