@@ -11,7 +11,7 @@ Public Class synolorPrintPreviewDialog
 
     ' An A4 page in 1/100 inch, and the area within its margins.
     Private Shared ReadOnly Sidstorlek As New Size(827, 1169)
-    Private Shared ReadOnly Ruta As Rectangle = Rectangle.FromLTRB(80, 90, 827 - 50, 1169 - 50)
+    Private Shared ReadOnly Ruta As Rectangle = Rectangle.FromLTRB(80, 90, Sidstorlek.Width - 50, Sidstorlek.Height - 50)
 
     Private m_bRapport As Boolean
     Private m_GrafikSidor As New List(Of Integer)
