@@ -711,7 +711,7 @@ Sub STDII2ax(ByRef fM As Single, ByRef fN As Single, ByRef fNp As Single, _
     Dim fAs As Double = 0, fAsz As Double = 0, zmax As Double = 0
     fAz0 = 0
     For j = 1 To iAntPkt
-        fAz0 = fAz0 + fBz(j) * CSng(Math.Max(0, Math.Min(fDz, fAredc - (j - 1) * fDz)))
+        fAz0 = fAz0 + fBz(j) * Math.Max(0, Math.Min(fDz, fAredc - (j - 1) * fDz))
     Next
     For j = 1 To lAntalArmKrd
         If fzArm(j) > x Then fAs += fAsArm(j) : fAsz += fAsArm(j) * fzArm(j)

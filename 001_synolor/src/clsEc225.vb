@@ -479,7 +479,7 @@ Public Class clsEc225
 
         Public Function Utnyttjande(ByVal NEd As Single, ByVal MyEd As Single, ByVal MzEd As Single) As Single
             Const NVINKEL As Integer = 36
-            Dim MEd As Double = Sqrt(CDbl(MyEd) ^ 2 + CDbl(MzEd) ^ 2)
+            Dim MEd As Double = Sqrt(MyEd ^ 2 + MzEd ^ 2)
             Dim MyR, MzR, NRgrans As Double
             Dim t0, t1, tm, k0, k1, km As Double
             Dim bFunnen As Boolean = False

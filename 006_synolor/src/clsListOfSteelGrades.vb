@@ -229,7 +229,7 @@ Public Class clsListOfSteelGrades
         szSteelGrade = temp(0)
         szStandard = temp(1)
         For Each SteelGrade In clsListOfSteelGrades.ListOfSteelGrades
-            If SteelGrade.Contains(szSteelGrade) = True AndAlso CStr(SteelGrade.Standard()) = szStandard Then
+            If SteelGrade.Contains(szSteelGrade) = True AndAlso SteelGrade.Standard() = szStandard Then
                 pSteelGrade = SteelGrade
                 pSteelGrade.Modifierad = True
                 Exit For
