@@ -10,7 +10,7 @@ Public Class dlgTravers
     Sub New()
         InitializeComponent()
     End Sub
-    Private Sub dlgTravers_Shown(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+    Private Sub dlgTravers_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
         If Not Me.Visible Then Return
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)
         skriv()
