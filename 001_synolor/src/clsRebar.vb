@@ -30,7 +30,7 @@ Public Class clsRebar
     Public fctd As Single
     ''' <summary>
     ''' True (default): the design anchorage length lbd is lb,rqd itself (tension across the bar).
-    ''' False: lbd = α2·lb,rqd, Ec2 8.4.4 (set by 003 from BetongMaterial.islbrqd).
+    ''' False: lbd = α2·lb,rqd, Ec2 8.4.4 (clsConcreteDesigner_bas sets it from BetongMaterial.islbrqd).
     ''' </summary>
     Public islbrqd As Boolean = True
     Public Sub New()
