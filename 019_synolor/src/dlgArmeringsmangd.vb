@@ -4,7 +4,7 @@ Public Class dlgArmeringsmangd
     ''' This runs each time the form becomes visible. The tooltips, the field texts and eBreak are
     ''' therefore set again whenever the form is hidden and shown again.
     ''' </summary>
-    Private Sub dlgArmeringsmangd_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub dlgArmeringsmangd_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         If Not Me.Visible Then Exit Sub
         ' Sätter default-knapp och ESC-knapp
         cyraDex.frm.SetOkAndBackaButton(OKButton, btnBacka, Nothing)

@@ -22,7 +22,7 @@ Public Class dlgLasteffekt
     ''' shown, and again after the modal dialog opened from the file menu. Each run rebuilds the
     ''' grid and reloads it from Snittkrafter.
     ''' </summary>
-    Private Sub dlgMd2ordning_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
+    Private Sub dlgLasteffekt_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
         If m_GridLoaded Then Return
         m_GridLoaded = True
         Grid_Init()
@@ -46,7 +46,7 @@ Public Class dlgLasteffekt
             cyraDex.Construction.Lasteffekt.Brigade.ReadBearing()
             m_GridLoaded = False
             cyraDex.frm.ShowDlgModal(Me, dlgLasteffektOppna)
-            dlgMd2ordning_Shown(Me, EventArgs.Empty)
+            dlgLasteffekt_Shown(Me, EventArgs.Empty)
             ' FileRead becomes true only after a path was chosen, the result file was read and the
             ' dialog closed. Nothing resets it to false.
             m_FileRead = True
