@@ -6,7 +6,7 @@ Public Class clsTrnKrd
 
     Public Sub TrnMatGrad(ByVal grad As Single)
         Dim vinkel As Double
-        ' Degrees are turned into radians with pi taken as System.Math.PI.
+        ' Degrees are turned into radians.
         vinkel = grad * System.Math.PI / 180
         TrnMat(System.Math.Cos(vinkel), System.Math.Sin(vinkel))
     End Sub
