@@ -49,7 +49,7 @@ Public Class DialogTests
                     ' Row 0 is Egentyngd a (eDeadweight, permanent), column 2 ULS Ba max.
                     d.GridEdit.CurrentRow = 0
                     d.GridEdit.CurrentCol = 2
-                    Assert.Equal(1.35!, CSng(d.GridEdit.Num), 3)
+                    Assert.Equal(1.35!, d.GridEdit.Num, 3)
                     d.GridEdit.Num = 1.5
                     d.OKButton.PerformClick()
                 End Sub)

@@ -95,7 +95,7 @@ Public Class Ec712Tests
     Public Sub Job01_StartDrawsTheExampleSection()
         Starta()
         Dim geo = Ritning().Where(Function(o) o.bGeometri).ToList()
-        Assert.Equal({0, 0, 2, 100}, geo.Select(Function(o) CInt(o.Id)))
+        Assert.Equal({0, 0, 2, 100}, geo.Select(Function(o) o.Id))
         Assert.Equal({"eLGrey", "eLGrey", "eGreen", "eLera"}, geo.Select(Function(o) o.FillColour.ToString()))
         Assert.Equal(8, Ritning().Count)
     End Sub
@@ -275,7 +275,7 @@ Public Class Ec712Tests
         Assert.Equal({"Mark", "Grundplatta", "Jordlager", "Mark", Nothing},
                      {c.MouseMove(60, 200, objekt), c.MouseMove(480, 250, objekt), c.MouseMove(480, 420, objekt), c.MouseMove(900, 200, objekt), c.MouseMove(480, 590, objekt)})
         Dim platta = objekt.Last(Function(o) o.Klickad(480 - o.lxstart, 250 - o.lzstart))
-        Assert.Equal(2, CInt(platta.Id))
+        Assert.Equal(2, platta.Id)
     End Sub
 
     <Fact>
@@ -365,7 +365,7 @@ Public Class Ec712Tests
         Assert.Equal(30.14, NC, 2)
         Assert.Equal(2.0, BEF, 3)
         Assert.Equal(16.0, Q, 3)
-        Assert.Equal(CDbl(Q * NQ * XIQ + 0.5 * YPR * BEF * NY * XIY), QB, 2)
+        Assert.Equal(Q * NQ * XIQ + 0.5 * YPR * BEF * NY * XIY, QB, 2)
     End Sub
 
     <Fact>
