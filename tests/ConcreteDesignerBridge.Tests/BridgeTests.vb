@@ -72,11 +72,11 @@ Public Class BridgeTests
         Assert.Contains(objs, Function(o) o.bArmJarn)
         Assert.Equal(3, objs.Where(Function(o) o.bUpplag).Count)
         ' A file with a second line (the same nodes under another id): both lines are read and listed.
-        Dim x As String = Kopia()
-        Dim t As String = IO.File.ReadAllText(x)
+        Dim sFil As String = Kopia()
+        Dim t As String = IO.File.ReadAllText(sFil)
         Dim linje As String = t.Substring(t.IndexOf("<ResultNodeLine>"), t.IndexOf("</Input>") - t.IndexOf("<ResultNodeLine>"))
-        IO.File.WriteAllText(x, t.Replace("</Input>", linje.Replace("Linje 1", "Linje 2") & "</Input>"))
-        c = Start(x)
+        IO.File.WriteAllText(sFil, t.Replace("</Input>", linje.Replace("Linje 1", "Linje 2") & "</Input>"))
+        c = Start(sFil)
         Assert.Equal(2, clsLines.Count)
         Assert.Equal({"Linje 1", "Linje 2"}, clsLines.desc.Take(2))
         Assert.Equal(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 1, 5))
@@ -146,16 +146,16 @@ Public Class BridgeTests
 
     <Fact>
     Public Sub SaveWritesTheResultFileBackAndSaveAsAsNumberedCopy()
-        Dim x As String = Kopia()
-        Dim c = Start(x)
+        Dim sFil As String = Kopia()
+        Dim c = Start(sFil)
         Dim As5 As Single = c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5)
         c.bSaveBrigadeFile = True
-        cyraDex.InputParam.SetIndataFileName(IO.Path.Combine(IO.Path.GetDirectoryName(x), "proj.xml"))
+        cyraDex.InputParam.SetIndataFileName(IO.Path.Combine(IO.Path.GetDirectoryName(sFil), "proj.xml"))
         Assert.True(cyraDex.SaveInputfile())
         c.SaveBrigadeFile(True)
-        Dim sKopia As String = IO.Path.Combine(IO.Path.GetDirectoryName(x), "bro_#00.xml")
+        Dim sKopia As String = IO.Path.Combine(IO.Path.GetDirectoryName(sFil), "bro_#00.xml")
         Assert.Equal(sKopia, c.ReadBrigadeFile.FileName)
-        For Each f As String In {x, sKopia}
+        For Each f As String In {sFil, sKopia}
             c = Start(f)
             Assert.Equal(As5, c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), 0)
         Next
@@ -163,15 +163,15 @@ Public Class BridgeTests
 
     <Fact>
     Public Sub OpenDialogListsInputFilesAndRestoresTheChosenOne()
-        Dim x As String = Kopia()
-        Dim dir As String = IO.Path.GetDirectoryName(x)
-        Dim c = Start(x)
+        Dim sFil As String = Kopia()
+        Dim dir As String = IO.Path.GetDirectoryName(sFil)
+        Dim c = Start(sFil)
         c.BetongMaterial.CmUk.num = 0.045!
         cyraDex.InputParam.SetIndataFileName(IO.Path.Combine(dir, "proj.xml"))
         cyraDex.SaveInputfile()
         c = Start()
         synolor.My.MySettings.Default.InputFilesPath = dir
-        c.ReadBrigadeFile.FileName = x
+        c.ReadBrigadeFile.FileName = sFil
         Dim dlg As New dlgLasSnittkrafter
         Dim rot As Windows.Forms.TreeNode = Nothing
         AddHandler dlg.Shown, Sub()
@@ -181,7 +181,7 @@ Public Class BridgeTests
                               End Sub
         cyraDex.frm.ShowDlgModal(Nothing, dlg)
         ' The input file's result file hangs under it, not under Default.
-        Assert.Equal(x, rot.Nodes(0).Name)
+        Assert.Equal(sFil, rot.Nodes(0).Name)
         Assert.Equal(0, dlg.FileTree.Nodes("Default").Nodes.Count)
         c = cyraDex.Construction
         Assert.True(c.Valid)

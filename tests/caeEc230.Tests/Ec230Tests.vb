@@ -109,11 +109,11 @@ Public Class Ec230Tests
         Assert.Equal(1.4854!, u1, 3)
         Assert.Equal(0.7!, u0, 3)
         ' A circular edge column uses its diameter bx at either edge (by is hidden in the dialog).
-        Dim bx As Single
+        Dim betaX As Single
         p.Param_gen("C", "K", "X", 0.4!, 0.9!, 0, 0, 0, 0.1!, d, u0, u1, beta)
-        bx = beta
+        betaX = beta
         p.Param_gen("C", "K", "Y", 0.4!, 0.2!, 0, 0, 0.1!, 0, d, u0, u1, beta)
-        Assert.Equal(bx, beta)
+        Assert.Equal(betaX, beta)
         Assert.True(beta > 1)
     End Sub
 

@@ -24,7 +24,7 @@ Public Class Ec701Tests
         Return rader
     End Function
 
-    Private Shared Function N(iPale As Integer) As Integer
+    Private Shared Function Palkraft(iPale As Integer) As Integer
         Dim f As Single
         cyraDex.Construction.PalKraft(1, iPale, f)
         Return CInt(Math.Round(f))
@@ -33,7 +33,7 @@ Public Class Ec701Tests
     <Fact>
     Public Sub CalcGivesTheAxialForcesAndMaxMinOfTheExample()
         Start()
-        Assert.Equal({-24, 72, 260, 275, 77, 306, 188, 91, 370, 369}, Enumerable.Range(1, 10).Select(Function(i) N(i)))
+        Assert.Equal({-24, 72, 260, 275, 77, 306, 188, 91, 370, 369}, Enumerable.Range(1, 10).Select(Function(i) Palkraft(i)))
         With cyraDex.Construction
             Assert.Equal(370, CInt(.MaxMaxKraft))
             Assert.Equal(-24, CInt(.MinMaxKraft))
@@ -104,7 +104,7 @@ Public Class Ec701Tests
         Next
         cyraDex.Construction.DifferentStiffnes.Value = True
         cyraDex.Construction.Calc(True)
-        Assert.True(N(1) < 0)
+        Assert.True(Palkraft(1) < 0)
         Assert.Same(cyraDex.Construction.PalTypDataFile(1), cyraDex.Construction.GetPalTypData(1, 1))
         Assert.Same(cyraDex.Construction.PalTypDataFile(0), cyraDex.Construction.GetPalTypData(9, 1))
     End Sub
@@ -178,12 +178,12 @@ Public Class Ec701Tests
         cyraDex.Construction.IndataModifierad = enumPalGruppData.ePalar
         Assert.True(cyraDex.SaveInputfile())
         cyraDex.Construction.Calc(True)
-        Dim N1 As Integer = N(1)
+        Dim N1 As Integer = Palkraft(1)
         clsPalFile.List(0).xcrd.num = 2.0F
         cyraDex.GetInputDataStd(sFil)
         Assert.Equal(1.0!, clsPalFile.List(0).xcrd.num)
         Assert.Equal(10, clsPalFile.List.Count)
-        Assert.Equal(N1, N(1))
+        Assert.Equal(N1, Palkraft(1))
         Assert.NotEqual(-24, N1)
         IO.File.Delete(sFil)
     End Sub

@@ -45,7 +45,7 @@ Public Class Ec702Tests
         timer.Dispose()
     End Sub
 
-    Private Shared Function N(ByVal iLast As Integer, ByVal iPale As Integer) As Integer
+    Private Shared Function Palkraft(ByVal iLast As Integer, ByVal iPale As Integer) As Integer
         Dim f As Single
         cyraDex.Construction.PalKraft(iLast, iPale, f)
         Return CInt(Math.Round(f))
@@ -70,7 +70,7 @@ Public Class Ec702Tests
         Assert.Equal(2.0!, clsPalFile.List(0).xcrd.num)
         cyraDex.Construction.IndataModifierad = enumPalGruppData.ePalar
         Assert.True(cyraDex.Construction.Modifierad(True))
-        Assert.NotEqual(-24, N(1, 1))
+        Assert.NotEqual(-24, Palkraft(1, 1))
     End Sub
 
     <Fact>
@@ -93,7 +93,7 @@ Public Class Ec702Tests
         Assert.True(cyraDex.Construction.Calculated)
         ' The load effects first, then the eight unit cases (friction, second order, inclination).
         Assert.Equal(11, clsLasterFile.List.Count)
-        Assert.Equal({-24, 10, 23}, {N(1, 1), N(2, 1), N(3, 1)})
+        Assert.Equal({-24, 10, 23}, {Palkraft(1, 1), Palkraft(2, 1), Palkraft(3, 1)})
         Assert.Equal(1000.0!, clsLasterFile.List(3).NEdx.num)
         ' frmMain.Modifierad after the step: the Max/Min list and graphic keep the combined forces (pile 9 as in the table).
         cyraDex.Construction.Modifierad(True)
@@ -166,7 +166,7 @@ Public Class Ec702Tests
         cyraDex.Construction.LasteffektModifierad() : cyraDex.Construction.Modifierad(True) ' as frmMain
         Assert.False(cyraDex.Construction.Calculated)
         ' G: 3000/6 - 360x/(4*1,5²) at x -1,5, 0, 1,5; Q: 600/6 + 150y/(6*1²) at y -1, 1; Pz 300/6.
-        Assert.Equal({560, 500, 440, 75, 125, 50}, {N(1, 1), N(1, 2), N(1, 3), N(2, 1), N(2, 4), N(4, 1)})
+        Assert.Equal({560, 500, 440, 75, 125, 50}, {Palkraft(1, 1), Palkraft(1, 2), Palkraft(1, 3), Palkraft(2, 1), Palkraft(2, 4), Palkraft(4, 1)})
         Using Lista As New dlgMaxMinPalkrafter
             Lista.SkrivTab()
             Assert.Equal({"560", "-167"}, {CStr(Lista.gridResultat.Item(0, 2).Value), CStr(Lista.gridResultat.Item(1, 2).Value)})
