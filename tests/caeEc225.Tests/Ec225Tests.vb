@@ -95,7 +95,7 @@ Public Class Ec225Tests
 
 #Region "Jobb"
     <Fact>
-    Public Sub Job01_StartCalculatesAndDrawsTheDefaultSection()
+    Public Sub StartCalculatesAndDrawsTheDefaultSection()
         Dim c = Starta()
         Dim r = Resultat(c)
         Assert.True(r(0) > 0 And r(1) < 0 And r(2) > 0 And r(3) > 0)
@@ -106,7 +106,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job02_04_SavedFileReopensWithTheSameInputs()
+    Public Sub SavedFileReopensWithTheSameInputs()
         Dim c = Starta()
         c.Tvarsnitt.Typ = enumTvarSnittsTyper.eT_tvarsnitt
         c.Tvarsnitt.h.num = 0.6 : c.Tvarsnitt.bfok.num = 1.2 : c.Tvarsnitt.tfok.num = 0.15 : c.Tvarsnitt.bw.num = 0.3
@@ -139,7 +139,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_ConcreteClassGivesItsDesignValues()
+    Public Sub ConcreteClassGivesItsDesignValues()
         Dim c = Starta()
         Dim fore = Resultat(c)
         Dim dlg As New dlgBetong
@@ -161,7 +161,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job08_ExposureClassX0GivesTheToleranceCoverAndTheCrackWidthOfXC1()
+    Public Sub ExposureClassX0GivesTheToleranceCoverAndTheCrackWidthOfXC1()
         Dim c = Starta()
         Dim dlg As New dlgMiljo
         Visa(dlg, Sub()
@@ -175,7 +175,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job10_ForceGridSetsTheSections()
+    Public Sub ForceGridSetsTheSections()
         Dim c = Starta()
         Dim fore = Resultat(c)
         Dim dlg As New dlgSnittkrafter
@@ -198,7 +198,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job11_GivenAefAndAsAreUsedForTheCrackWidth()
+    Public Sub GivenAefAndAsAreUsedForTheCrackWidth()
         Dim c = Balk(804, 0, 100, 0, 80)
         Dim wk = Resultat(c)(3)
         Dim dlg As New dlgParametrar, bSynlig As Boolean
@@ -215,7 +215,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job14_ArrangementLimitsTheBarsOfALayer()
+    Public Sub ArrangementLimitsTheBarsOfALayer()
         Dim c = Balk(1000, 0, 150, 0, 100)
         Dim zUk = Jarn(c).Max(Function(p) p.Y)
         Assert.Equal(4, Jarn(c).Where(Function(p) p.Y = zUk).Count())
@@ -230,7 +230,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job15_DeviatingDiameterIsUsedInTheSecondLayer()
+    Public Sub DeviatingDiameterIsUsedInTheSecondLayer()
         Dim c = Balk(1000, 0, 150, 0, 100)
         Dim fore = Resultat(c)
         Dim dlg As New dlgAvvikandeArmDim
@@ -247,7 +247,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job16_RecalculationAndOkUseTheEditedArea()
+    Public Sub RecalculationAndOkUseTheEditedArea()
         Dim c = Balk(804, 0, 100, 0, 80)
         Dim dlg As New dlgDimensionera, fore, efter As String
         Visa(dlg, Sub()
@@ -271,7 +271,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job17_ReportListsInputSectionDataAndStresses()
+    Public Sub ReportListsInputSectionDataAndStresses()
         Dim c = Balk(804, 0, 100, 0, 80)
         Dim lista = Rader()
         Assert.Contains(lista, Function(r) r.StartsWith("Snittkrafter/armeringsmängd bruksstadie"))
@@ -283,7 +283,7 @@ Public Class Ec225Tests
     End Sub
 
     <Fact>
-    Public Sub Job18_DiagramFillsTheCompressionZone()
+    Public Sub DiagramFillsTheCompressionZone()
         Starta()
         Assert.Contains(Ritning(enumGraphics.eTvarsnittDiagram), Function(o) o.FillColour = enumFarg.eLGrey)
     End Sub

@@ -92,7 +92,7 @@ Public Class Ec712Tests
 
 #Region "Jobb"
     <Fact>
-    Public Sub Job01_StartDrawsTheExampleSection()
+    Public Sub StartDrawsTheExampleSection()
         Starta()
         Dim geo = Ritning().Where(Function(o) o.bGeometri).ToList()
         Assert.Equal({0, 0, 2, 100}, geo.Select(Function(o) o.Id))
@@ -101,7 +101,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job03_ReportOfTheExample()
+    Public Sub ReportOfTheExample()
         Starta()
         Assert.All(Tabell("Egenvikt betong"), Sub(r) Assert.Equal(0.0, r.Last()))
         Dim bar = Tabell("Resultat allmänna")
@@ -111,7 +111,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job04_GrunddataCalculatesSelfWeightAndEarthPressure()
+    Public Sub GrunddataCalculatesSelfWeightAndEarthPressure()
         Starta()
         Dim dlg As New dlgGrunddata
         Visa(dlg, Sub()
@@ -127,7 +127,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job04_GroundwaterAboveTheBaseLiftsOnlyTheSubmergedConcrete()
+    Public Sub GroundwaterAboveTheBaseLiftsOnlyTheSubmergedConcrete()
         Starta()
         Dim dlg As New dlgGrunddata
         Visa(dlg, Sub()
@@ -142,7 +142,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job05_UntickedStripShowsLyAndTickingSetsTheStrip()
+    Public Sub UntickedStripShowsLyAndTickingSetsTheStrip()
         Dim c = Starta()
         Dim dlg As New dlgGrunddata
         Visa(dlg, Sub()
@@ -168,7 +168,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job06_GeometriRefusesLx120AndTheDrawingFollows()
+    Public Sub GeometriRefusesLx120AndTheDrawingFollows()
         Dim c = Starta()
         Dim platta = Ritning()(2)
         Dim dlg As New dlgGeometri, bOk120, bOk36 As Boolean
@@ -190,7 +190,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job07_SattningLoadInTheGridGivesTheSettlement()
+    Public Sub SattningLoadInTheGridGivesTheSettlement()
         Dim c = Starta()
         Dim dlg As New dlgLaster
         Visa(dlg, Sub()
@@ -209,7 +209,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job08_JordEditIsSavedToTheLayer()
+    Public Sub JordEditIsSavedToTheLayer()
         Dim c = Starta()
         Sattningslast(c)
         Ritning()
@@ -225,7 +225,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job09_NewLayerIsDrawnAndEntersTheBearingTable()
+    Public Sub NewLayerIsDrawnAndEntersTheBearingTable()
         Dim c = Starta()
         c.Jord.Add()
         c.Jord.Load(CShort(c.Jord.Antal - 1))
@@ -243,7 +243,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job10_RightClickDeletesTheLayerAndItsSublayers()
+    Public Sub RightClickDeletesTheLayerAndItsSublayers()
         Dim c = Starta()
         Sattningslast(c)
         c.Jord.Add()
@@ -269,7 +269,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job11_12_MouseFindsGroundSlabAndLayer()
+    Public Sub MouseFindsGroundSlabAndLayer()
         Dim c = Starta()
         Dim objekt = Ritning()
         Assert.Equal({"Mark", "Grundplatta", "Jordlager", "Mark", Nothing},
@@ -279,7 +279,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job13_GuideLeadsThroughTheFourDialogs()
+    Public Sub GuideLeadsThroughTheFourDialogs()
         Starta()
         Dim steg() As Form = {New dlgGrunddata, New dlgGeometri, New dlgLaster, New dlgJord}
         cyraDex.frm.BeginGuide()
@@ -297,7 +297,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job14_15_FileSavedAtStartReopensWithTheExample()
+    Public Sub FileSavedAtStartReopensWithTheExample()
         Dim sFil As String = IO.Path.GetTempFileName()
         Starta()
         cyraDex.InputParam.SetIndataFileName(sFil)
@@ -314,7 +314,7 @@ Public Class Ec712Tests
     End Sub
 
     <Fact>
-    Public Sub Job16_AboutTextHasFourHeadings()
+    Public Sub AboutTextHasFourHeadings()
         Starta()
         Dim rubriker As New List(Of Integer), s As String = Nothing, b As Boolean
         Dim r As Integer = 0
