@@ -33,6 +33,7 @@ Public Class clsBrigadeReader
         cyraDex.Construction.Clear()
         Geometry.Clear()
         clsLines.desc.Clear()
+        bSetTvarsnitt = True
         ' -1 remains, and is returned, when the file holds no result node line.
         NoOfLines = -1
         NoOfSections = -1
@@ -472,10 +473,9 @@ Public Class clsBrigadeReader
                         If .bwSpecified = True Then
                             bw = CSng(.bw)
                         End If
-                        ' bSetTvarsnitt starts True and is only ever set to False. Section
-                        ' type, h and bw therefore come from the first node this instance
-                        ' reads. Later nodes and later Read calls on the same instance leave
-                        ' them unchanged.
+                        ' bSetTvarsnitt is set True by each Read and False here. Section
+                        ' type, h and bw therefore come from the first node of each file read.
+                        ' Later nodes leave them unchanged.
                         If bSetTvarsnitt Then
                             ' A missing type is treated as 7, which maps to eplatta.
                             If .typeSpecified = True Then

@@ -127,9 +127,9 @@ Public Class clsSLSCrackControl
                             Debug.Print("Sigmact=" & mSigmact & vbTab & "Sigmacc=" & mSigmacc & vbTab & "Sigmast=" & mSigmast & vbTab & "Z=" & mZ & vbTab & "Areaid=" & mAID & vbTab & "IID=" & mIID)
                             '
                             ThisStressLimitationType = clsSLSTensionBuffer.enumStressLimitation.ok
-                            ' Concrete compression check. For example, with k1_72 = 0.6 and fcd =
-                            ' 20 the limit is 12.
-                            If mSigmacc > (DimConcreteSLS.k1_72 * DimConcreteSLS.Concrete.fcd) Then ThisStressLimitationType = clsSLSTensionBuffer.enumStressLimitation.k1_72
+                            ' Concrete compression check; compression is negative. For example,
+                            ' with k1_72 = 0.6 and fck = 30 the limit is 18.
+                            If -mSigmacc > (DimConcreteSLS.k1_72 * DimConcreteSLS.Concrete.fck) Then ThisStressLimitationType = clsSLSTensionBuffer.enumStressLimitation.k1_72
                             ' The steel check runs last and on the tension side's reinforcement,
                             ' so when both limits are exceeded only k3_72 is stored.
                             If pTensionSide = enumSectionTensionSide.eTop Then

@@ -80,6 +80,26 @@ Public Class BridgeTests
         Assert.Equal(2, clsLines.Count)
         Assert.Equal({"Linje 1", "Linje 2"}, clsLines.desc.Take(2))
         Assert.Equal(c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 0, 5), c.ULSBending.AsCalc.Amountmm2(enumEnvelope.min, 1, 5))
+        ' A second file read into the same program takes its own section height.
+        IO.File.WriteAllText(sFil, t.Replace("<h>0.6</h>", "<h>0.8</h>"))
+        c.GetResultFile(sFil)
+        Assert.Equal(0.8!, c.Tvarsnitt.h.num)
+    End Sub
+
+    <Fact>
+    Public Sub CrackControlFlagsConcreteStressAbove06Fck()
+        ' Support section 6, min curve, C40: 7.2(2) limits the compression to 0.6 fck = 24 MPa.
+        ' -900 kNm gives -18.8 MPa (within it), -1200 kNm with N -4000 kN gives -32 MPa.
+        For Each mn In {({-900.0!, 0.0!}), ({-1200.0!, -4000.0!})}
+            Dim c = Start(Fil)
+            c.omSLSCrackControl.Value = True
+            c.SLSCrackControl.Force.Load(5) : c.SLSCrackControl.Force.MEdmin.num = mn(0) : c.SLSCrackControl.Force.NEdmin.num = mn(1) : c.SLSCrackControl.Force.Save(5)
+            c.CheckModifierad(True)
+            cyraDex.Doc.Dispose()
+            c.SLSCrackControl.Report(New List(Of Integer) From {0}, CInt(c.NoOfSections.num))
+            Dim rad As String = cyraDex.Doc.Sida(1).Select(Function(r) r.Text).First(Function(r) r.StartsWith("je 1    6"))
+            Assert.Equal(mn(1) < 0, rad.TrimEnd().EndsWith("7.2(2)"))
+        Next
     End Sub
 
     <Fact>
