@@ -493,6 +493,7 @@ Partial Public Class clsInputParam
             New typeInParDef(enumInPar.ePelarDack_Ytlast_rad_Nyttig_Bunden, enumDataTyper.eflyttal, "PelarDack_Ytlast_Rad##_Nyttig_Bunden"),
             New typeInParDef(enumInPar.ePelarDack_Ytlast_rad_Nyttig_Fri, enumDataTyper.eflyttal, "PelarDack_Ytlast_Rad##_Nyttig_Fri"),
             New typeInParDef(enumInPar.ePelare_euler, enumDataTyper.eheltal, "Pelare_euler"),
+            New typeInParDef(enumInPar.ePelare_AntalPelare, enumDataTyper.eflyttal, "Pelare_AntalPelare"),
             New typeInParDef(enumInPar.ePelartopp_a, enumDataTyper.eflyttal, "Pelartopp_a"),
             New typeInParDef(enumInPar.ePelartopp_a1, enumDataTyper.eflyttal, "Pelartopp_a1"),
             New typeInParDef(enumInPar.ePelartopp_apr, enumDataTyper.eflyttal, "Pelartopp_apr"),

@@ -201,6 +201,7 @@ Public Class clsPelare
         cyraDex.InputParam.SetIndataParamInteger(enumInPar.eLastKomb_MEd2_Randvillkor, Krokningsfordelning.Index, 0, 0)
 
         cyraDex.InputParam.SetIndataParamInteger(enumInPar.ePelare_euler, Euler.Index, 0, 0)
+        cyraDex.InputParam.SetIndataParamSingle(enumInPar.ePelare_AntalPelare, AntalPelare.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eSnittkraft_Bruks_rad_SNd, NEd_SLS.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eSnittkraft_bruks_rad_Smdy, MEd_SLS.num, 0, 0)
     End Sub
@@ -209,6 +210,7 @@ Public Class clsPelare
         Kryptal.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eLastKomb_MEd2_FI_betong, 0, 0)
         Krokningsfordelning.Index = CInt(cyraDex.InputParam.GetIndataParamInteger(enumInPar.eLastKomb_MEd2_Randvillkor, 0, 0))
         Euler.Index = cyraDex.InputParam.GetIndataParamInteger(enumInPar.ePelare_euler, 0, 0)
+        AntalPelare.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.ePelare_AntalPelare, 0, 0)
         NEd_SLS.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_Bruks_rad_SNd, 0, 0)
         MEd_SLS.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_bruks_rad_Smdy, 0, 0)
     End Sub

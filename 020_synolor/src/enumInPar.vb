@@ -330,6 +330,7 @@ Public Enum enumInPar
     ePelarDack_Ytlast_rad_Nyttig_Bunden
     ePelarDack_Ytlast_rad_Nyttig_Fri
     ePelare_euler
+    ePelare_AntalPelare
     ePelartopp_a
     ePelartopp_a1
     ePelartopp_apr

@@ -61,6 +61,7 @@ Public Class Ec220Tests
         c.Pelare.PelarLangd.num = 7.5!
         c.Pelare.Kryptal.num = 2.2!
         c.Pelare.Euler.Index = 1
+        c.Pelare.AntalPelare.num = 4
         c.Pelare.Krokningsfordelning.Index = 3
         c.Pelare.NEd_SLS.num = -400
         c.Pelare.MEd_SLS.num = 30
@@ -76,6 +77,7 @@ Public Class Ec220Tests
         With c.Pelare
             Assert.Equal({7.5!, 2.2!, -400, 30}, {.PelarLangd.num, .Kryptal.num, .NEd_SLS.num, .MEd_SLS.num})
             Assert.Equal({1, 3}, {.Euler.Index, .Krokningsfordelning.Index})
+            Assert.Equal(4.0!, .AntalPelare.num)
         End With
         Assert.Equal(enumSecDimMethod.Given, c.DimMetod.eSecDimMethod)
         Assert.Equal(70.0!, c.Snittkrafter.SMdBrott.num)
