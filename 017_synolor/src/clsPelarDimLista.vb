@@ -194,10 +194,10 @@ Public Class clsPelarDimLista
         Items.Add(row.Radx.num * 100 + row.Rady.num, row)
     End Sub
     Public Sub Add(ByVal rad As Integer, ByVal row As clsPelarDim)
-        ' Rows with no lines set, such as the templates, are kept under the caller's row number
-        ' instead of a grid key.
+        ' Rows with no lines set, the templates, are kept under their template's key (-1, -2 or -3
+        ' by their place) instead of a grid key.
         If row.Radx.num = 0 And row.Rady.num = 0 Then
-            Items.Add(rad, row)
+            Items.Add(KeyInnerPelare - row.ePlass, row)
         Else
             Items.Add(row.Radx.num * 100 + row.Rady.num, row)
         End If

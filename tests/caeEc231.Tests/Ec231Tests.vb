@@ -255,6 +255,7 @@ Public Class Ec231Tests
         Pelare(m, 3, 2)
         m.Plattjocklek.num = 0.3
         m.Load.YtlastList.Items(0).Gk.num = 7.5
+        m.PelarDimLista.GetDefaultPelare(enumStdPelare.eStdKantPelare).Bx.num = 0.55
         m.CheckModifierad(True)
         Dim fil As String = IO.Path.Combine(IO.Path.GetTempPath(), "caeEc231_test.xml")
         cyraDex.InputParam.SetIndataFileName(fil)
@@ -265,6 +266,9 @@ Public Class Ec231Tests
         Assert.Equal(0.3, m2.Plattjocklek.num, 3)
         Assert.Equal(7.5, m2.Load.YtlastList.Items.Single.Gk.num)
         Assert.True(m2.PelarDimLista.Fetch(3, 2).bCalc)
+        ' The three templates come back as themselves, once each.
+        Assert.Equal(4, m2.PelarDimLista.Items.Count)
+        Assert.Equal(0.55, m2.PelarDimLista.GetDefaultPelare(enumStdPelare.eStdKantPelare).Bx.num, 3)
         Assert.Equal(5, m2.Xstrimlalista.Items.Count)
         IO.File.Delete(fil)
     End Sub
