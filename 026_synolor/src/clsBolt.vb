@@ -450,7 +450,7 @@ Public Class clsBolt
                 m_Areas = 0.000058 ' As = 58 mm2
                 Span_size = 0.016
                 Top_height = 0.0064
-                Top_diam = 0.0016
+                Top_diam = 0.01777
                 Mutter_height = 0.0064
                 socket_size = Span_size + 0.006
                 Price = 20.0

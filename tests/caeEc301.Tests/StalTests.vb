@@ -201,6 +201,14 @@ Public Class StalTests
         Visa(dlg, Sub() dlg.OK_Button.PerformClick())
         Assert.Contains("Ft,rd=" & Chr(9) & "94 kN", dlg.listResult.Items.Cast(Of String))
         Assert.Contains("As=" & Chr(9) & "157 mm2", dlg.listResult.Items.Cast(Of String))
+        ' M10 (s = 16 mm): the head measures about 17.8 mm across its corners.
+        dlg = New dlgSkruvDim
+        Visa(dlg, Sub()
+                      dlg.cmbSkruvDimension.SelectedIndex = 0
+                      dlg.ValidateChildren()
+                      dlg.OK_Button.PerformClick()
+                  End Sub)
+        Assert.Contains("s=" & Chr(9) & "18 mm", dlg.listResult.Items.Cast(Of String))
     End Sub
 
     ''' <summary>Bucklingsförhindrad gives class 1; a slender IPE web in compression is class 4 (effective area).</summary>
