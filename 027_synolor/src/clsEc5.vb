@@ -936,6 +936,7 @@ Public MustInherit Class clsEc5
         t.G005 = 0.54
         t.E0mean = 14.2
         t.Gmean = 0.65
+        TraDataLista.Add(t)
 
         t.Kvalite = "L40s"
         t.eTvarsnitt = enumTvarsnittEc5.eLimtra

@@ -127,6 +127,7 @@ Public Class BalkTests
         b.Load.Floor.Nyttig.num = 2.5!
         b.Load.Roof.Beamweight.num = 0.2!
         b.Section.Height.num = 0.27!
+        b.Section.Material.text = "GL32h"
         b.Section.SviktStyvhet.SetStyvhet(4)
         b.CheckModifierad(False)
         cyraDex.InputParam.SetIndataFileName(path)
@@ -138,6 +139,7 @@ Public Class BalkTests
         Assert.Equal(enumNodeType.eFastinspänd, clsNodeFile.List(0).Typ)
         Assert.Equal({2.5!, 0.2!, 4.6!}, {b.Load.Floor.Nyttig.num, b.Load.Roof.Beamweight.num, b.Section.SviktStyvhet.Styvhet.num})
         Assert.Equal(270, b.Section.Height.nummm, 3)
+        Assert.Equal("GL32h", b.Section.Material.text)
         Assert.True(b.CheckModifierad(False))
         IO.File.Delete(path)
     End Sub
