@@ -188,10 +188,10 @@ Module basUtMatrl_Ec2
         '
         Dim MUTMATR() As String
         Dim mUtMatrl1() As String = {"Material properties SLS .....................................@", _
-                                        "Concrete..........  fcm        fctk0,05     Ecm  @", _
+                                        "Concrete..........  fctm       fctk0,05     Ecm  @", _
                                         "                    MPa          MPa        GPa "}
         Dim mUtMatrl1Se() As String = {"Materialparametrar bruksstadie...............................@", _
-                                        "Betong ...........  fcm        fctk0,05     Ecm @", _
+                                        "Betong ...........  fctm       fctk0,05     Ecm @", _
                                         "                    MPa          MPa        GPa"}
         Dim szBetongKlass As String
 

@@ -155,6 +155,8 @@ Module baslb_ec2
             fLbreq = CSng(fLbRqd * (fAlfa2 * fAlfa3_1 * Math.Max(fAlfa4 * fAlfa5, 0.7)))
         End If
 
+        ' Minimum anchorage length: the largest of 0.3 lbrqd, 10 bar diameters and 0.1 m.
+        fLbMin = CSng(Math.Max(Math.Max(0.3 * fLbRqd, 10 * fFi), 0.1))
         fLbreq = CSng(Math.Max(fLbreq, fLbMin))
 
         LB = fLbreq                  'in metres

@@ -161,8 +161,8 @@ Public MustInherit Class clsLoadType_Base
         If typ < Lista.Count Then Return Lista(typ - 1).fri
         Return False
     End Function
-    Shared Function Text_base_1(ByVal typ As Integer) As Boolean
-        If typ < Lista.Count Then Return Lista(typ - 1).Desc
+    Shared Function Text_base_1(ByVal typ As Integer) As String
+        If typ <= Lista.Count Then Return Lista(typ - 1).Desc
         Return vbNullString
     End Function
     Shared Sub Report(List As List(Of Integer))

@@ -151,8 +151,8 @@ Public MustInherit Class clsLoadType_Base
 			Return Nothing
 		End If
 	End Function
-	Public Shared Function Text_base_1(ByVal typ As Integer) As Boolean
-		If typ < Lista.Count Then
+	Public Shared Function Text_base_1(ByVal typ As Integer) As String
+		If typ <= Lista.Count Then
 			Return Lista(typ - 1).Desc
 		Else
 			Return CStr(Nothing)
