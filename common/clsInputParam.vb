@@ -282,6 +282,7 @@ Partial Public Class clsInputParam
             New typeInParDef(enumInPar.ecdb_Reinforcement_sheardim_rad_kol_value, enumDataTyper.eflyttal, "cdb_Reinforcement_sheardim_Rad##_Kol##_value"),
             New typeInParDef(enumInPar.eGrund_platta_b, enumDataTyper.eflyttal, "Grund_platta_b"),
             New typeInParDef(enumInPar.eGrund_platta_btass, enumDataTyper.eflyttal, "Grund_platta_btass"),
+            New typeInParDef(enumInPar.eGrund_platta_bymur, enumDataTyper.eflyttal, "Grund_platta_bymur"),
             New typeInParDef(enumInPar.eGrund_platta_CalcEgvJordtryck, enumDataTyper.estrang, "Grund_platta_CalcEgvJordtryck"),
             New typeInParDef(enumInPar.eGrund_platta_glidning_Tbdmax, enumDataTyper.eflyttal, "Grund_platta_glidning_Tbdmax"),
             New typeInParDef(enumInPar.eGrund_platta_glidning_yrd, enumDataTyper.eflyttal, "Grund_platta_glidning_yrd"),

@@ -642,6 +642,8 @@ KONTROLL:
             ' concrete does not, at the stress of the last curve sector.
             ASDK = -(NDIM - NBTG) / FSDK(4, NFSDK)
             INLAS(BALK, NDSDK, ZTPTK, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, RET)
+        Else
+            eStatusCode = enumRebarStatusCode_ec225.eSectionError
         End If
     End Sub
 

@@ -15,12 +15,12 @@ Public Class clsStirrup
     End Sub
 
     ''' <summary>
-    ''' When the limit is switched on, its value replaces fyd outright, whether higher or lower.
+    ''' When the limit is switched on, fyd is limited to its value.
     ''' </summary>
     Public Overloads ReadOnly Property fywd() As Single
         Get
             If clsfywdmax.om.Value Then
-                Return clsfywdmax.value.num
+                Return Math.Min(clsfywdmax.value.num, fyd)
             Else
                 Return fyd
             End If

@@ -651,10 +651,10 @@ Public Class clsEc241
         cyraDex.Doc.AddText(res(irow(rowIndex)))
 
         cyraDex.Doc.AddRows(1)
-        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_0 / 1000), Betongmaterial.Betong.SigmaRdMax_k4()})
-        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_1 / 1000), Betongmaterial.Betong.SigmaRdMax_k4()})
-        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_2 / 1000), Betongmaterial.Betong.SigmaRdMax()})
-        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_3 / 1000), Betongmaterial.Betong.SigmaRdMax()})
+        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_0 / 1000, 1), Betongmaterial.Betong.SigmaRdMax_k4()})
+        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_1 / 1000, 1), Betongmaterial.Betong.SigmaRdMax_k4()})
+        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_2 / 1000, 1), Betongmaterial.Betong.SigmaRdMax()})
+        cyraDex.Doc.AddWrite({"A", "T54", "F5.1", "T62", "F5.1"}, {res(irow(rowIndex)), Round(Sigma_c_3 / 1000, 1), Betongmaterial.Betong.SigmaRdMax()})
 
         cyraDex.Doc.MakeNewPage()
 

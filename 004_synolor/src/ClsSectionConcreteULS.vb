@@ -746,9 +746,9 @@ Public Class clsStirrup
 
 	Public ReadOnly Property fywd() As Single
 		Get
-			' When the limit option is on, its value replaces fyd.
+			' When the limit option is on, fyd is limited to its value.
 			If clsfywdmax.om.Value Then
-				Return clsfywdmax.value.num
+				Return Math.Min(clsfywdmax.value.num, fyd)
 			Else
 				Return fyd
 			End If

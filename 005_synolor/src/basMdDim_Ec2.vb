@@ -698,6 +698,7 @@ SOKNING:
             Call INLAS(BALK, NJDAX, EC, FIDK, CMDK, ASDK, NJDK, NLDK, JILDK, esc)
         Else
             'Required strain c.o. 'extra reinforcement' not outside of data tabele
+            eStatusCode = enumRebarStatusCode_ec225.eSectionError
         End If
     End Sub
     Public Sub DASB1(ByRef szComnd As String, ByRef ZMAX As Single, ByRef MY As Single, ByRef MOLD As Single, ByRef MI As Single, ByRef Z As Single, ByRef Steg As Single, ByRef NLOOP As Integer, ByRef BALANS As Boolean, ByRef SLUT As Boolean)

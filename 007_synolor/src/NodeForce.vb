@@ -112,7 +112,7 @@ Public Class clsNodeForceFile
     Public Shared List As New Generic.List(Of clsNodeForce)
 
     Function Sort() As Object
-        List.Sort(AddressOf Compare)
+        List.Sort(Function(a, b) If(Compare(a, b), -1, If(Compare(b, a), 1, 0)))
         Return True
     End Function
     ''' <summary>
@@ -493,7 +493,7 @@ Public Class clsRoofLoad
     End Sub
     Function Modifierad() As Boolean
         With Me
-            Return .Snow.Modifierad Or .SnowLocal.Modifierad Or .Wind.Modifierad Or .Type.Modifierad Or .Delning.Modifierad Or .Egentyngd.Modifierad Or .Beamweight.Modifierad Or .AutoBeamweight.Modifierad
+            Return .Snow.Modifierad Or .SnowLocal.Modifierad Or .Wind.Modifierad Or .Type.Modifierad Or .Delning.Modifierad Or .Egentyngd.Modifierad Or .Beamweight.Modifierad Or .BeamLength.Modifierad Or .Beamweightsec.Modifierad Or .AutoBeamweight.Modifierad
         End With
     End Function
 

@@ -928,9 +928,8 @@ Public Class clsFrame
             PZN = PZV - PZQ
             ' PMJ is negated only after it has been used in the balance above.
             PMJ = -PMJ
-            PXN = PXV * A / L
-            If PXV < 0 Then PXN *= -1
-            PXQ = PXV - PXN
+            PXQ = PXV * A / L
+            PXN = PXV - PXQ
 
             'Utl3ngdslast
         ElseIf LSTTYP = 2 Then

@@ -508,11 +508,11 @@ Public Class clsConcreteMaterial
         Dim szKant() As String
 
         Dim sz_Mat_BS_t() As String = {"Material properties SLS .....................................@",
-                                     "Concrete..........  fcm        fctk0,05     Ecm  @",
+                                     "Concrete..........  fctm       fctk0,05     Ecm  @",
                                      "                    MPa          MPa        GPa "}
 
         Dim sz_Mat_BS_s() As String = {"Materialparametrar bruksstadie...............................@",
-                                     "Betong ...........  fcm        fctk0,05     Ecm @",
+                                     "Betong ...........  fctm       fctk0,05     Ecm @",
                                      "                    MPa          MPa        GPa"}
 
  

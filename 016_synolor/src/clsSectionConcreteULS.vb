@@ -183,13 +183,12 @@ Public Class clsSectionConcreteULS : Inherits clsSectionConcrete
         End Select
         Call Me.SetSectionTensionSide(eSectionTension)
 
-        ' The compression layer is fixed at NoOfBars bars. Any failure of the sub-calculation
-        ' is reported as SectionError.
+        ' The compression layer is fixed at NoOfBars bars. Bars that do not fit, and any failure
+        ' of the sub-calculation, are reported as SectionError.
         Asc.Area = Math.PI * Asc.fi ^ 2 / 4 * NoOfBars
-        Call Asc.GenerateBars(Section)
+        Dim ErrCode As enumRebarStatusCode = Asc.GenerateBars(Section)
 
-        Dim ErrCode As enumRebarStatusCode
-        ErrCode = DoublyReinforcedSub(h, MEd, NEd, en)
+        If ErrCode = enumRebarStatusCode.Ok Then ErrCode = DoublyReinforcedSub(h, MEd, NEd, en)
         If ErrCode = enumRebarStatusCode.Ok Then
             Call SetSectionTensionSide(enumSectionTensionSide.eBottom)
             Return enumRebarStatusCode.Ok
@@ -467,7 +466,8 @@ ByVal h As Single, ByVal en As Single, _
             Call SetSectionTensionSide(eSectionTension)
 
             Asc.Area = Math.PI * Asc.fi ^ 2 / 4 * NoOfBars
-            Call Asc.GenerateBars(Section)
+            CompressionBarsGiven = Asc.GenerateBars(Section)
+            If CompressionBarsGiven <> enumRebarStatusCode.Ok Then Call SetSectionTensionSide(enumSectionTensionSide.eBottom) : Return CompressionBarsGiven
 
             ' The concrete section properties are set before CalcIs adds the steel.
             Pelare.Ic = Section.Icon
@@ -515,7 +515,7 @@ ByVal h As Single, ByVal en As Single, _
         Dim Asold As Single
         ' Tries equal bar counts of 2 to 50 per layer. It exits at the first count whose
         ' required tension area is below that count's nominal area, which is taken before
-        ' GenerateBars. If no count passes, ErrCode holds the last result.
+        ' GenerateBars. If no count passes, ErrCode holds the last failure, or SectionError.
         For i As Integer = 2 To 50
             Asc.Area = Math.PI * Asc.fi ^ 2 / 4 * i
             Code1 = Asc.GenerateBars(Section)
@@ -547,7 +547,7 @@ ByVal h As Single, ByVal en As Single, _
                 End If
             End If
         Next
-
+        If ErrCode = enumRebarStatusCode.Ok And Ast.Area >= Asold Then ErrCode = enumRebarStatusCode.SectionError
 
         If ErrCode = enumRebarStatusCode.Ok Then
             ' Makes both layers equal to the compression layer's area.
@@ -606,9 +606,8 @@ Public Class clsStirrup : Inherits clsRebar_bas
 
     Public ReadOnly Property fywd() As Single
         Get
-            ' When the cap option is on, the capped value replaces fyd regardless of which is
-            ' smaller.
-            If (clsfywdmax.om.Value) Then Return clsfywdmax.value.num
+            ' When the cap option is on, fyd is limited to the capped value.
+            If (clsfywdmax.om.Value) Then Return Math.Min(clsfywdmax.value.num, Me.fyd)
             Return Me.fyd
         End Get
     End Property

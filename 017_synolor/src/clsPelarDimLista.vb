@@ -130,20 +130,26 @@ Public Class clsPelarDimLista
         Dim yyy As Boolean = (Rady = 1 Or Rady = ycount)
         Dim xxx As Boolean = (Radx = 1 Or Radx = xcount)
         Dim Std As New clsPelarDim
+        Dim Mall As clsPelarDim = Std
 
-        ' Std then refers to the stored template, not a new object. The assignments below change
-        ' that template for every caller holding it.
+        ' Std is a new column that takes the stored template's values, so the template itself
+        ' is left unchanged.
         Select Case GetPelarPlassering(Radx, Rady, xcount, ycount)
             Case enumPelarPlacering.eInnerpelare
-                Std = Items(KeyInnerPelare)
+                Mall = Items(KeyInnerPelare)
 
             Case enumPelarPlacering.eKantPelare
-                Std = Items(KeyKantPelare)
+                Mall = Items(KeyKantPelare)
 
             Case enumPelarPlacering.eHornPelare
-                Std = Items(KeyHornPelare)
+                Mall = Items(KeyHornPelare)
 
         End Select
+        Std.Skjuv.Index = Mall.Skjuv.Index
+        Std.Typ.Value = Mall.Typ.Value
+        Std.Bx.num = Mall.Bx.num
+        Std.By.num = Mall.By.num
+        Std.Du.num = Mall.Du.num
 
         If yyy And xxx Then
             Std.Plass.Value = "H"

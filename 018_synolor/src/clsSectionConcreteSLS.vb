@@ -277,7 +277,8 @@ Public Class clsSectionConcreteSLS
     End Function
     ''' <summary>
     ''' Sizes a tie in pure tension. It adds one bar area while wk is too large. On undershoot it
-    ''' steps back and divides the step by 10. It succeeds when wk is within 1e-6 of wkmaxbottom and
+    ''' goes back to a tenth of the step past the last area that was too small (or zero), and
+    ''' divides the step by 10. It succeeds when wk is within 1e-6 of wkmaxbottom and
     ''' gives up after 200 iterations. wk_res keeps the last computed width.
     ''' </summary>
     Public Function DimwkTie(h As Single, d As Single, z As Single, T1 As Single, ByRef wk_res As Single) As Boolean
@@ -301,7 +302,7 @@ Public Class clsSectionConcreteSLS
             If wk_res > wkmaxbottom Then
                 As1 = As1 + deltaAs1
             Else
-                As1 = As1 - deltaAs1
+                As1 = As1 - 0.9 * deltaAs1
                 deltaAs1 = deltaAs1 / 10
             End If
         Loop Until n >= 200
@@ -560,7 +561,7 @@ Public Class clsSectionConcreteSLS
         Dim NEdAc As Single, kc As Single, MEdAc As Single, knm As Single, fct As Single
         NEdAc = (NEd - Ep * Es * Ast.Area)
         NEdAc = NEdAc / StdI.Areaid
-        MEdAc = (MEd - NEd * (en + StdI.ztpid) - Ep * Es * Ast.d * (Ast.d - StdI.ztpid)) / StdI.Iyid * (h - StdI.ztpid)
+        MEdAc = (MEd - NEd * (en + StdI.ztpid) - Ep * Es * Ast.Area * (Ast.d - StdI.ztpid)) / StdI.Iyid * (h - StdI.ztpid)
 
         If Abs(Zeta) < 0.0001 Then
             fct = Concrete.fctm : knm = 1

@@ -119,6 +119,7 @@ Public Enum enumInPar
     ecdb_Reinforcement_sheardim_rad_kol_value
     eGrund_platta_b
     eGrund_platta_btass
+    eGrund_platta_bymur
     eGrund_platta_CalcEgvJordtryck
     eGrund_platta_glidning_Tbdmax
     eGrund_platta_glidning_yrd

@@ -75,6 +75,8 @@ Public Class clsLasteffekt_bas
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eGrund_platta_ly, BY.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eGrund_platta_Xpc, xpc.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eGrund_platta_Ypc, ypc.num, 0, 0)
+        cyraDex.InputParam.SetIndataParamSingle(enumInPar.eGrund_platta_tmur_ok, t_mur.num, 0, 0)
+        cyraDex.InputParam.SetIndataParamSingle(enumInPar.eGrund_platta_bymur, by_mur.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, xm_left.num, 0, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, xm_right.num, 1, 0)
         cyraDex.InputParam.SetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, xv_left.num, 2, 0)
@@ -90,6 +92,8 @@ Public Class clsLasteffekt_bas
         BY.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_ly, 0, 0)
         xpc.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_Xpc, 0, 0)
         ypc.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_Ypc, 0, 0)
+        t_mur.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_tmur_ok, 0, 0)
+        by_mur.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eGrund_platta_bymur, 0, 0)
         xm_left.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, 0, 0)
         xm_right.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, 1, 0)
         xv_left.num = cyraDex.InputParam.GetIndataParamSingle(enumInPar.eSnittkraft_xdim_rad, 2, 0)
@@ -107,6 +111,7 @@ Public Class clsLasteffekt_bas
                                 (BY.Modifierad) Or
                                     (xpc.Modifierad) Or
                                         (ypc.Modifierad) Or
+                                        (t_mur.Modifierad) Or (by_mur.Modifierad) Or
                                             (xm_left.Modifierad) Or
                                                 (xm_right.Modifierad) Or
                                                     (xv_left.Modifierad) Or

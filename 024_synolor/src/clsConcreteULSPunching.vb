@@ -161,7 +161,7 @@ LBLIter:
 
         If clsEcNad.NadSweden Then
             vRdmax = Math.Min(0.5 * vRdmax_Fak * fcd, 1.6 * vRdc * u1 / u0)
-        ElseIf clsEcNad.NadSweden Then
+        ElseIf clsEcNad.NadNorway Then
             vRdmax = Math.Min(0.4 * vRdmax_Fak * fcd, 1.6 * vRdc * u1 / (beta * u0))
         Else
             vRdmax = 0.5 * vRdmax_Fak * fcd
@@ -171,7 +171,7 @@ LBLIter:
         ' output, so no values from an earlier call remain.
         If vEd > vRdc Then
             If Ptyp = "R" Then
-                rload = Math.Sqrt(bx * by) / Math.PI
+                rload = Math.Sqrt(bx * by / Math.PI)
             Else
                 rload = bx
             End If

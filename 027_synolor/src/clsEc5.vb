@@ -964,6 +964,7 @@ Public MustInherit Class clsEc5
         t.G005 = 0.76
         t.E0mean = 13
         t.Gmean = 0.65
+        TraDataLista.Add(t)
     End Sub
 
     Public Sub SetDefaultBalkDimension()

@@ -25,10 +25,11 @@ Partial Public MustInherit Class clsEc5
             ' Board area per beam is the 22 mm thickness times the spacing Delning. A 0.6 m
             ' spacing gives 0.0132 m².
             Dim b2 As Single = 0.022 * lspan
-            ' Centroid weighted by E·A of board and beam. The board's second moment below is
-            ' scaled by Espan/Emed so it counts in beam material.
-            Dim z2 As Double = (b2 * Espan * (Height.num / 2 + 0.011) + Aspan * Emed * Height.num / 2) / (b2 * Espan + Aspan * Emed)
-            Dim Is2 As Single = Espan / Emed * (lspan * 0.022 ^ 3 / 12 + b2 * (Height.num + 0.011 - z2) ^ 2)
+            ' Centroid weighted by E·A of board and beam, the board's 11 mm above the beam's
+            ' top. The board's second moment below is scaled by Espan/Emed so it counts in beam
+            ' material, and the beam's own area adds its offset from that centroid.
+            Dim z2 As Double = (b2 * Espan * (Height.num + 0.011) + Aspan * Emed * Height.num / 2) / (b2 * Espan + Aspan * Emed)
+            Dim Is2 As Single = Espan / Emed * (lspan * 0.022 ^ 3 / 12 + b2 * (Height.num + 0.011 - z2) ^ 2) + Aspan * (z2 - Height.num / 2) ^ 2
             Is1 = Is1 + Is2
         End If
 
@@ -105,7 +106,7 @@ Partial Public MustInherit Class clsEc5
         If b > h Then
             It = (h * b0Moment) / 3
         Else
-            It = (h * b0Moment / 2) * (1 - (0.63 * b / h))
+            It = (h * b0Moment / 3) * (1 - (0.63 * b / h))
         End If
 
         A0 = b * h

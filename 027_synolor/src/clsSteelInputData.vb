@@ -595,7 +595,7 @@ Public Class clsListOfSteelGrades
         Dim szSteelGrade As String = splitStr(0)
         Dim szSteelEC As String = splitStr(1)
         For Each Item In ListOfSteelGrades
-            If Item.Contains(szSteelGrade) Then
+            If Item.Contains(szSteelGrade) AndAlso Item.Standard() = szSteelEC Then
                 pSteelGrade = Item
                 pSteelGrade.Modifierad = True
                 Exit For

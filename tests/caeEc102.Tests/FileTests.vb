@@ -94,6 +94,9 @@ Public Class FileTests
         c.Lasteffekt.Md2ordning.Betong.Index = 6
         c.Lasteffekt.BX.num = 5.5!
         c.Modifierad()
+        ' The wall of dlgLasteffektOppna alone is a change, and is saved.
+        c.Lasteffekt.t_mur.num = 0.6! : c.Lasteffekt.by_mur.num = 5
+        Assert.True(c.Lasteffekt.Modifierad())
         Dim Fore As Single() = CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz)
         cyraDex.InputParam.SetIndataFileName(path)
         Assert.True(cyraDex.SaveInputfile())
@@ -104,7 +107,7 @@ Public Class FileTests
         Assert.Equal(14.4!, c.Lasteffekt.Snittkrafter.AktuellPlusHojd.num)
         Assert.Equal(enumLagerTyp.eLagerTyp_Allsidigt, CType(c.Lasteffekt.Snittkrafter.Lager.Typ.Index, enumLagerTyp))
         Assert.Equal("C40/50", c.Lasteffekt.Md2ordning.Betong.Desc)
-        Assert.Equal(5.5!, c.Lasteffekt.BX.num)
+        Assert.Equal({5.5!, 0.6!, 5.0!}, {c.Lasteffekt.BX.num, c.Lasteffekt.t_mur.num, c.Lasteffekt.by_mur.num})
         c.Modifierad()
         Assert.Equal(Fore, CalcTests.Rad(c, enumSnittkraftTyp.eSnittKraftTyp_Max_Pz))
         IO.File.Delete(path)

@@ -80,6 +80,29 @@ Public Class Ec120Tests
     End Sub
 
     <Fact>
+    Public Sub PointLoadAlongABarGoesMostlyToItsNearerEnd()
+        ' A column held at both ends, L = 4, with a gravity point load P at 1 m below its top j:
+        ' the top takes P (L - a) / L and the bottom P a / L, for a load down or up.
+        For Each P As Single In {10, -10}
+            Dim m As clsEc120 = Ny()
+            Knut(m, 0, 0, "XZY") : Knut(m, 0, 4, "XZY")
+            Stang(m, 1, 2, enumStangTypLista.ePelarea)
+            Dim f As New clsForce
+            f.Typ = clsForce_bas.enumForceType.Punktkraft
+            f.LoadType.Typ = clsLoadType.enumStandard.eDeadweight
+            f.Vanster.num = P : f.Start.num = 1
+            f.AddStangRange({0})
+            m.Load.ForceList.Add(f)
+            Komb(clsLoadType.enumStandard.eDeadweight)
+            m.CheckModifierad(False)
+            Dim R1(6, 4), R2(6, 4) As Single
+            clsFrame.SectionForces.MOMEXT(False, 1, 1, R1, 4, 6)
+            clsFrame.SectionForces.MOMEXT(False, 2, 1, R2, 4, 6)
+            Assert.Equal({0.75 * P, 0.25 * P}, {Math.Round(R1(2, 1), 2), Math.Round(R2(2, 1), 2)})
+        Next
+    End Sub
+
+    <Fact>
     Public Sub FreeLoadIsTakenOnlyWhereItMakesTheMomentWorse()
         ' Two equal spans with the imposed load on both: bound gives qL^2/8 at the middle support and
         ' 9qL^2/128 in the spans; free, the span's own load alone gives the field moment 49qL^2/512.

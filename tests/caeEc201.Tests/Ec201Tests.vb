@@ -90,6 +90,8 @@ Public Class Ec201Tests
         ' 3 fi16 at the top; with them less tension steel is needed.
         Assert.Equal(603, Mm2(c.AsTop), 0)
         Assert.True(Mm2(c.AsBottom) < enkel)
+        ' 40 given top bars do not fit in the section's layers: a section error, not a design.
+        Assert.Equal(enumRebarStatusCode.SectionError, c.SectionDimConcrete.CompressionBarsGiven(0, 0.1, 0.4, 0, 40))
         c = Berakna(enumSecDimMethod.Symmetric, 100, 0)
         ' The compression zone, x = 46 mm, lies above the top bars (d' = 55), which then take
         ' tension (sigma's = -141 MPa): 0.8 x b fcd + As sigma's = As fyd and 0.8 x b fcd

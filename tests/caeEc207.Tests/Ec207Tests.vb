@@ -85,6 +85,19 @@ Public Class Ec207Tests
         Assert.EndsWith("200,0 kN", Rad(s, "Byglar, VRds"))
         Assert.EndsWith("967 mm²/m", Rad(s, "Bygelarea"))
         Assert.EndsWith("234 mm", Rad(s, "Minsta avstånd"))
+        ' dlgBetong's fywd cap limits fyd: 500 MPa leaves it, 300 MPa gives 0.2 / (300 * 0.476).
+        Dim c = Skjuv(400, beta:=0.5)
+        clsfywdmax.om.Value = True
+        Try
+            clsfywdmax.value.num = 500
+            c.Modifierad()
+            Assert.EndsWith("967 mm²/m", Rad(ReportText(c), "Bygelarea"))
+            clsfywdmax.value.num = 300
+            c.Modifierad()
+            Assert.EndsWith("1402 mm²/m", Rad(ReportText(c), "Bygelarea"))
+        Finally
+            clsfywdmax.om.Value = False
+        End Try
     End Sub
 
     <Fact>

@@ -103,6 +103,8 @@ Public Class Ec220Tests
         c.DimMetod.NoOfBars.num = 3
         c.Modifierad()
         Assert.Equal(603, Mm2(c.AsBottom), 0)
+        ' 100 given bars do not fit in the section's layers, and that is what is reported.
+        Assert.Equal(enumRebarStatusCode.ToManyLayers, c.SectionDimConcrete.CompressionBarsGiven(-0.1!, 0.05!, 0.4!, -0.2!, 100, c.Pelare))
     End Sub
 
     <Fact>
@@ -127,6 +129,17 @@ Public Class Ec220Tests
             ' phi,ef = 1.5 * 30 / 50.
             Assert.Contains("Effektivt kryptal.....................   0,90", ReportText(c))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub SymmetricNeedingMoreThanFiftyBarsIsASectionError()
+        ' 1.2 x 1.2 m, NEd 5 MN tension and MEd 5 MNm: about (N/2 + M/z)/fyd = 17 000 mm2 of
+        ' tension steel, more than 50 fi16 (10 053 mm2) give; that area is kept, not the 50 bars.
+        Dim c = Start()
+        c.Tvarsnitt.h.num = 1.2 : c.Tvarsnitt.bw.num = 1.2
+        c.Modifierad()
+        Assert.Equal(enumRebarStatusCode.SectionError, c.SectionDimConcrete.Symmetric(5, 5, 1.2!, -0.6!, c.Pelare))
+        Assert.InRange(Mm2(c.AsBottom), 17000, 18000)
     End Sub
 
     <Fact>

@@ -54,6 +54,20 @@ Public Class Ec230Tests
     End Sub
 
     <Fact>
+    Public Sub NorwegianAnnexFromDlgBetongTakesItsOwnVRdmax()
+        Dim c = Start()
+        ' dlgBetong's "Norge", C25/30: vRd,max = min(0.4 ν fcd, 1.6 vRdc u1/(β u0)) =
+        ' min(0.4 · 0.54 · 16.7, 4.08), where the recommended 0.5 ν fcd would give 4.50.
+        clsEcNad.Nad = enumEcNad.eNorway
+        Try
+            c.Modifierad()
+            Assert.Contains("vRd,max   3,600 MPa", Rapport(c))
+        Finally
+            clsEcNad.NadSweden = True
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AnalysisWithWideSpacingNeedsStirrups()
         Dim c = Start()
         c.Punching.Analys.Value = True
@@ -65,9 +79,10 @@ Public Class Ec230Tests
         Assert.Contains("ρx=0,00252", s)
         Assert.Contains("vRdc   0,449 MPa", s)
         Assert.Contains("Bärförmåga med skjuvarmering", s)
-        ' Asw = (vEd - 0.75 vRdc)(rout,min - rload) u1 / (1.5 fywd,ef), fywd,ef = 250 + 250 d; 1952 / 78.5 legs.
-        Assert.Contains("Asw    1952 mm²", s)
-        Assert.Contains("      25 skär", s)
+        ' Asw = (vEd - 0.75 vRdc)(rout,min - rload) u1 / (1.5 fywd,ef), fywd,ef = 250 + 250 d,
+        ' rload = √(bx·by/π) = 169 mm; 1710 / 78.5 legs.
+        Assert.Contains("Asw    1710 mm²", s)
+        Assert.Contains("      22 skär", s)
         ' Close spacing: no stirrups.
         c.Punching.Delningx.num = 60
         c.Punching.Delningy.num = 60

@@ -53,8 +53,9 @@ Public Class Ec241Tests
         Assert.Contains("Armeringsmängd x-riktning...........................  1460 mm2/dragband", s)
         Assert.Contains("Armeringsmängd y-riktning...........................  1079 mm2/dragband", s)
         Assert.Contains("Förankringslängd....................................   472 mm", s)
-        ' Column node against k4 ν' fcd, pile node against ν' fcd (ν' = 0.84, fcd = 26.7).
-        Assert.Contains("σc0.................................................  26,0 <  67,2 MPa", s)
+        ' Column node against k4 ν' fcd, pile node against ν' fcd (ν' = 0.84, fcd = 26.7), shown
+        ' to a tenth of a MPa.
+        Assert.Contains("σc0.................................................  25,9 <  67,2 MPa", s)
         Assert.Contains("σc3.................................................  13,0 <  22,4 MPa", s)
         ' Splitting: min(fcd ac0 sqrt(ac1/ac0), 3 fcd ac0).
         Assert.Contains("ac1................................................. 0,618 m2", s)

@@ -97,7 +97,8 @@ Public Class SnittTests
 
     ''' <summary>
     ''' Braced: positive MyEd takes the top distance (0.5 m, no lateral buckling), negative the
-    ''' bottom one (4 m: λrel,m 1.30, kcrit 0.586, 6.35 = (0.746/0.586)² = 1.62).
+    ''' bottom one (4 m: It = h b³/3 (1 - 0.63 b/h), λrel,m 1.44, kcrit 1/λ² = 0.484, 6.35 =
+    ''' (0.746/0.484)² = 2.38).
     ''' </summary>
     <Fact>
     Public Sub StagningEfterMomentetsTecken()
@@ -108,7 +109,7 @@ Public Class SnittTests
         c.CheckModifierad(False)
         Assert.Equal(0.746!, LogM(1).Item3, 3)
         Assert.Equal("6.11", LogM(1).Item4)
-        Assert.Equal(1.623!, LogM(2).Item3, 3)
+        Assert.Equal(2.379!, LogM(2).Item3, 3)
         Assert.Equal("6.35", LogM(2).Item4)
     End Sub
 

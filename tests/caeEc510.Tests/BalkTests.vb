@@ -101,6 +101,14 @@ Public Class BalkTests
         Assert.Equal((0.07! * qG + 0.095! * qQ) * 16, Mmax(4), 2)
         ' Svikt: the deflection for 1 kN, factor 0.4..1 on L³/48EI, below it.
         Assert.InRange(b.Section.u, 0.1! * 4 ^ 3 / (48 * 11000000.0! * 0.045! * 0.22! ^ 3 / 12), 4 ^ 3 / (48 * 11000000.0! * 0.045! * 0.22! ^ 3 / 12))
+        ' With the 22 mm board acting (3 GPa, 0.6 m wide, centroid 11 mm above the beam's top), I of
+        ' the composite section about its centroid z, in C24's 11 GPa.
+        b.Section.SviktStyvhet.SamvMedSpanskiva.Value = True
+        b.Calculate.Analys()
+        Dim n As Single = 3 / 11, A2 As Single = n * 0.022! * 0.6!
+        Dim z As Single = (A2 * 0.231! + 0.045! * 0.22! * 0.11!) / (A2 + 0.045! * 0.22!)
+        Dim Is1 As Single = 0.045! * 0.22! ^ 3 / 12 + 0.045! * 0.22! * (z - 0.11!) ^ 2 + n * 0.6! * 0.022! ^ 3 / 12 + A2 * (0.231! - z) ^ 2
+        Assert.Equal(b.Section.SviktStyvhet.u(11000000.0!, Is1, b.NodeList.FaltLengder, 0.6!), b.Section.u, 7)
     End Sub
 
     ''' <summary>dlgEc5Dim ">": 25 mm higher sawn timber, recalculated, lower utilisation.</summary>
@@ -141,6 +149,9 @@ Public Class BalkTests
         Assert.Equal(270, b.Section.Height.nummm, 3)
         Assert.Equal("GL32h", b.Section.Material.text)
         Assert.True(b.CheckModifierad(False))
+        ' The table's last glulam, L40c, can be chosen too.
+        b.Section.Material.text = "L40c"
+        Assert.Equal("L40c", b.Section.Material.text)
         IO.File.Delete(path)
     End Sub
 
